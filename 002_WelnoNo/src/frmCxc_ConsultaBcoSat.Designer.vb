@@ -1,0 +1,269 @@
+Namespace WelnoNo
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCxc_ConsultaBcoSat
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents Grabar As System.Windows.Forms.ToolBarButton
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Clave As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Nombre As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents grdGpo As System.Windows.Forms.DataGrid
+    Friend WithEvents Cve As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DescD As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents ClaveD As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents ClaveN As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents NomN As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DesN As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Insertar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents RfcN As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InsertarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCxc_ConsultaBcoSat))
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtNombre = New System.Windows.Forms.TextBox
+        Me.lblReg = New System.Windows.Forms.Label
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grdGpo = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.ClaveN = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.RfcN = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.NomN = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.DesN = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.InsertarToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdGpo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "save.ico")
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Location = New System.Drawing.Point(8, 24)
+        Me.txtNombre.MaxLength = 60
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(240, 20)
+        Me.txtNombre.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtNombre, "Descripción ")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblReg.Location = New System.Drawing.Point(16, 603)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(40, 16)
+        Me.lblReg.TabIndex = 102
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Número de puestos")
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label2)
+        Me.GroupBox2.Controls.Add(Me.txtNombre)
+        Me.GroupBox2.Location = New System.Drawing.Point(459, 608)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(256, 48)
+        Me.GroupBox2.TabIndex = 0
+        Me.GroupBox2.TabStop = False
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(240, 16)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "Búsqueda por descripción"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdGpo)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 47)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(707, 549)
+        Me.GroupBox1.TabIndex = 66
+        Me.GroupBox1.TabStop = False
+        '
+        'grdGpo
+        '
+        Me.grdGpo.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grdGpo.CaptionForeColor = System.Drawing.Color.White
+        Me.grdGpo.CaptionVisible = False
+        Me.grdGpo.DataMember = ""
+        Me.grdGpo.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdGpo.Location = New System.Drawing.Point(8, 8)
+        Me.grdGpo.Name = "grdGpo"
+        Me.grdGpo.ReadOnly = True
+        Me.grdGpo.Size = New System.Drawing.Size(692, 532)
+        Me.grdGpo.TabIndex = 57
+        Me.grdGpo.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.AlternatingBackColor = System.Drawing.SystemColors.InactiveBorder
+        Me.DataGridTableStyle1.BackColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.DataGrid = Me.grdGpo
+        Me.DataGridTableStyle1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.ClaveN, Me.RfcN, Me.NomN, Me.DesN})
+        Me.DataGridTableStyle1.HeaderBackColor = System.Drawing.Color.DodgerBlue
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.MappingName = "grdGpo"
+        Me.DataGridTableStyle1.ReadOnly = True
+        Me.DataGridTableStyle1.RowHeadersVisible = False
+        '
+        'ClaveN
+        '
+        Me.ClaveN.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ClaveN.Format = ""
+        Me.ClaveN.FormatInfo = Nothing
+        Me.ClaveN.HeaderText = "Clave"
+        Me.ClaveN.MappingName = "aCve"
+        Me.ClaveN.NullText = ""
+        Me.ClaveN.ReadOnly = True
+        Me.ClaveN.Width = 40
+        '
+        'RfcN
+        '
+        Me.RfcN.Format = ""
+        Me.RfcN.FormatInfo = Nothing
+        Me.RfcN.HeaderText = "Rfc"
+        Me.RfcN.MappingName = "aRfc"
+        Me.RfcN.NullText = ""
+        Me.RfcN.ReadOnly = True
+        Me.RfcN.Width = 85
+        '
+        'NomN
+        '
+        Me.NomN.Format = ""
+        Me.NomN.FormatInfo = Nothing
+        Me.NomN.HeaderText = "  Nombre del banco"
+        Me.NomN.MappingName = "aNom"
+        Me.NomN.NullText = ""
+        Me.NomN.ReadOnly = True
+        Me.NomN.Width = 190
+        '
+        'DesN
+        '
+        Me.DesN.Format = ""
+        Me.DesN.FormatInfo = Nothing
+        Me.DesN.HeaderText = "Descripción"
+        Me.DesN.MappingName = "aDes"
+        Me.DesN.NullText = ""
+        Me.DesN.ReadOnly = True
+        Me.DesN.Width = 359
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator1, Me.InsertarToolStripButton, Me.ToolStripSeparator2})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(718, 44)
+        Me.ToolStrip1.TabIndex = 103
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 44)
+        '
+        'InsertarToolStripButton
+        '
+        Me.InsertarToolStripButton.Image = CType(resources.GetObject("InsertarToolStripButton.Image"), System.Drawing.Image)
+        Me.InsertarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.InsertarToolStripButton.Name = "InsertarToolStripButton"
+        Me.InsertarToolStripButton.Size = New System.Drawing.Size(50, 41)
+        Me.InsertarToolStripButton.Text = "&Insertar"
+        Me.InsertarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.InsertarToolStripButton.ToolTipText = "Insertar banco Sat"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 44)
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(16, 634)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 199
+        Me.PicLogo.TabStop = False
+        '
+        'frmCxc_ConsultaBcoSat
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(718, 668)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmCxc_ConsultaBcoSat"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema Cuentas por Cobrar - Bancos SAT"
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdGpo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
+End Namespace

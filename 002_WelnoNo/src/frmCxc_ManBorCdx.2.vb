@@ -1,0 +1,6 @@
+Namespace WelnoNo
+Partial Public Class frmCxc_ManBorCdx
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace
