@@ -1,4 +1,40 @@
 Namespace WelnoNo
+Public Class cyrCuentas3
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrCuentas3.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "WelnoNo.cyrCuentas3.rpt"
+        End Get
+        Set(ByVal Value As String)
+            ' Do Nothing
+        End Set
+    End Property
+
+End Class
+
 ''' <summary>
 ''' Cache wrapper that builds cyrCuentas3. All of its settings are constants, and every setter
 ''' discards its value.

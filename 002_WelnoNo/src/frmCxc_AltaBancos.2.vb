@@ -181,7 +181,7 @@ Partial Public Class frmCxc_AltaBancos
 	Private Sub txtBan_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBan.KeyPress
 		' Enter, Tab and Escape are swallowed here, and navigation is done in KeyDown. Digits and
 		' control keys such as Backspace pass through, and everything else is rejected.
-		If e.KeyChar = vbCr Or e.KeyChar = vbTab Or e.KeyChar = vbEscape Then
+		If e.KeyChar = vbCr Or e.KeyChar = vbTab Or e.KeyChar = ChrW(27) Then
 			e.Handled = True
 		ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
 			GoTo salir
@@ -282,7 +282,7 @@ salir:
 	End Sub
 
 	Private Sub txtForChe_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtForChe.KeyPress
-		If e.KeyChar = vbCr Or e.KeyChar = vbTab Or e.KeyChar = vbEscape Then
+		If e.KeyChar = vbCr Or e.KeyChar = vbTab Or e.KeyChar = ChrW(27) Then
 			e.Handled = True
 		ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
 			GoTo salir

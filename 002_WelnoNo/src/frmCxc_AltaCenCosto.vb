@@ -355,10 +355,10 @@ Public Class frmCxc_AltaCenCosto
 			Dim frmC As New frmCxc_ConsultaCec ' Declara la variable
 			frmC.ShowDialog() ' Despliega el formulario
 			' Clave del centro de costo
-			If modClaveCnt = "" Then ' Se ha seleccionado algún registro
+			If modClaveCec = "" Then ' Se ha seleccionado algún registro
 				txtCc.Focus() ' No, lleva el foco al campo
 			Else
-				txtCc.Text = modClaveCen ' Muestra la clave seleccionada
+				txtCc.Text = modClaveCec ' Muestra la clave seleccionada
 				txtDesc.Focus() ' Lleva el foco al campo
 			End If
 		Catch expErr As Exception

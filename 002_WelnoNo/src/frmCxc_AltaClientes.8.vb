@@ -393,11 +393,23 @@ Partial Public Class frmCxc_AltaClientes
     End Function
 
     Private Function Valida_ClaveIva() As Boolean
-
+        If ctxtClaveIva.Text = "" Then
+            Beep()
+            ErrorProv.SetError(ctxtClaveIva, MsgErr(0))
+            Return False
+        End If
+        ErrorProv.SetError(ctxtClaveIva, "")
+        Return True
     End Function
 
     Private Function Valida_RegistroIva() As Boolean
-
+        If lblIva.Text = "" Then
+            Beep()
+            ErrorProv.SetError(ctxtClaveIva, MsgErr(7))
+            Return False
+        End If
+        ErrorProv.SetError(ctxtClaveIva, "")
+        Return True
     End Function
 
     Private Sub Registra_seguridad()

@@ -158,7 +158,7 @@ Public Class frmCxc_ConsultaDocs
 
         '*******************************************************************************************************
         ' Logo
-        Dim logo As New ralleZo
+        Dim logo As New claseLogoSierra
         logo.clase_ExhibeLogo()
         '
         Try

@@ -87,7 +87,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
             grdDoc.Select(grdDoc.CurrentRowIndex)
         End If
     End Sub
-    Private Sub grdDoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDoc.DoubleClick
+    Private Sub grdDoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDoc.DoubleClick, InsertarToolStripButton.Click
         If Me.grdDoc.CurrentRowIndex <> -1 Then
             Asigna_campos()
             ' The chosen row is left in the mod fields when the form closes. modClaveDoc is
@@ -531,7 +531,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         PBar1.Step = 1
     End Sub
 #End Region
-    Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click, AuditarCxcToolStripButton1.Click
         If fraAud.Visible = False Then
             fraAud.Visible = True
         Else

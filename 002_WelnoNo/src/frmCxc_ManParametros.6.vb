@@ -146,7 +146,7 @@ Partial Public Class frmCxc_ManParametros
 #End Region
 
 
-    Private Sub txtTca_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTca_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTca.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 ' The implicit conversion throws on text the key filter still lets through, such
@@ -161,7 +161,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtTca_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtTca_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTca.KeyPress
         ' Enter, Tab and Escape are swallowed here. Moving between fields is done in KeyDown and
         ' KeyUp.
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
@@ -177,7 +177,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtDig_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDig_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDig.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' The digit count must be 1 to 12. Zero, empty or larger values fall back to 8, e.g.
             ' "15" becomes "08".
@@ -192,7 +192,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtDig_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDig_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDig.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -204,7 +204,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtDig_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDig_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDig.KeyUp
         ' Up or Escape steps back to the previous field; Enter or Down moves forward.
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtTca.Focus()
@@ -217,7 +217,7 @@ Partial Public Class frmCxc_ManParametros
         k = chkIntCnt.Checked
     End Sub
 
-    Private Sub txtGpo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtGpo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGpo.TextChanged
         ' The lookup fires only when the text reaches MaxLength. The zero padding on Enter refills
         ' the box and raises this event again, e.g. "7" becomes "007".
         If Len(txtGpo.Text) = txtGpo.MaxLength Then
@@ -233,7 +233,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtGpo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtGpo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtGpo.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtGpo.Text) <> 0 Then
                 ' StrDup needs a non-negative count, so this padding relies on the box holding at
@@ -243,7 +243,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtGpo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGpo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGpo.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -255,7 +255,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtSel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSel.TextChanged
         If Len(txtSel.Text) = txtSel.MaxLength Then
             Leer_Sel()
             If Not bolExisteSel Then
@@ -269,7 +269,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtSel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSel.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtSel.Text) <> 0 Then
                 txtSel.Text = StrDup(3 - Len(txtSel.Text), "0") & txtSel.Text
@@ -277,7 +277,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtSel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSel.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -289,7 +289,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtForFac_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtForFac_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtForFac.TextChanged
         If Len(txtForFac.Text) = txtForFac.MaxLength Then
             ' The statement layout file is built from the entry, e.g. "001" gives strPF &
             ' strDirZalvirio & strDirCxc & "\EdoCta001.rpt". A missing file keeps focus here.
@@ -308,7 +308,7 @@ Partial Public Class frmCxc_ManParametros
 
         End If
     End Sub
-    Private Sub txtForFac_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtForFac_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtForFac.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtForFac.Text) <> 0 Then
                 txtForFac.Text = StrDup(3 - Len(txtForFac.Text), "0") + txtForFac.Text
@@ -321,7 +321,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtForFac_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtForFac_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtForFac.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -333,13 +333,13 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtForFac_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtForFac_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtForFac.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtSel.Focus()
         End If
     End Sub
 
-    Private Sub txtRec_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtRec_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRec.TextChanged
         If Len(txtRec.Text) = txtForFac.MaxLength Then
             strArchivo = strPF & strDirZalvirio & strDirCxc & "\Recibo" & txtRec.Text & ".rpt"
 
@@ -358,7 +358,7 @@ Partial Public Class frmCxc_ManParametros
 
         End If
     End Sub
-    Private Sub txtRec_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRec_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRec.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtRec.Text) <> 0 Then
                 txtRec.Text = StrDup(3 - Len(txtRec.Text), "0") + txtRec.Text
@@ -368,7 +368,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtRec_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtRec_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRec.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -381,13 +381,13 @@ Partial Public Class frmCxc_ManParametros
     End Sub
 
 
-    Private Sub txtRec_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRec_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRec.KeyUp
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             txtForFac.Focus()
         End If
     End Sub
 
-    Private Sub txtBan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBan.TextChanged
 
         If Len(txtBan.Text) = txtBan.MaxLength Then
             Leer_Banco()
@@ -401,7 +401,7 @@ Partial Public Class frmCxc_ManParametros
             End If
         End If
     End Sub
-    Private Sub txtBan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBan.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtBan.Text) <> 0 Then
                 ' Bank codes are two digits, e.g. "5" becomes "05", which is what triggers the
@@ -414,7 +414,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtBan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtBan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBan.KeyPress
 
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
@@ -427,13 +427,13 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtBan_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBan_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBan.KeyUp
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             txtRec.Focus()
         End If
     End Sub
 
-    Private Sub txtPolCar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPolCar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPolCar.TextChanged
 
         If Len(txtPolCar.Text) = txtPolCar.MaxLength Then
             ' Two blanks fill MaxLength without being a code, so they are rejected before any
@@ -476,21 +476,21 @@ Partial Public Class frmCxc_ManParametros
     End Sub
 
 
-    Private Sub txtPolCar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPolCar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPolCar.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtPolAbo.Focus()
         End If
     End Sub
 
 
-    Private Sub txtPolCar_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPolCar_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPolCar.KeyUp
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             txtBan.Focus()
         End If
     End Sub
 
 
-    Private Sub txtPolAbo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPolAbo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPolAbo.TextChanged
         If Len(txtPolAbo.Text) = txtPolAbo.MaxLength Then
             If txtPolAbo.Text = "  " Then
                 Beep()
@@ -520,19 +520,19 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtPolAbo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPolAbo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPolAbo.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtIva.Focus()
         End If
     End Sub
 
-    Private Sub txtPolAbo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPolAbo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPolAbo.KeyUp
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             txtBan.Focus()
         End If
     End Sub
 
-    Private Sub txtIva_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtIva_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIva.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 ' Unparsable text becomes 0. For example, 16 is shown as "16.0000".
@@ -545,7 +545,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtIva_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtIva_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtIva.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
             Return
@@ -557,7 +557,7 @@ Partial Public Class frmCxc_ManParametros
         End If
     End Sub
 
-    Private Sub txtIva_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtIva_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIva.KeyUp
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             txtPolAbo.Focus()
         End If

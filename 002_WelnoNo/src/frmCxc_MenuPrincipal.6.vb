@@ -279,7 +279,7 @@ Partial Public Class frmCxc_MenuPrincipal
             modCodigo = Mid(strLinea, 87, 8).Trim
             objStreamReader.Close()
         Catch ex As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
             MessageBox.Show(ex.Message.ToString & vbCr & "Licencia temporal.", "Acceso no autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
@@ -504,7 +504,7 @@ Partial Public Class frmCxc_MenuPrincipal
 
             objStreamReader.Close()
         Catch ex As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 

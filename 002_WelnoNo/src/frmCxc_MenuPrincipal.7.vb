@@ -409,7 +409,7 @@ Partial Public Class frmCxc_MenuPrincipal
             objStreamWriter.WriteLine(strLinea)
             objStreamWriter.Close()
         Catch ex
-            objStreamWriter.Close()
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Close()
         End Try
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class frmCxc_Movimientos
 
 #End Region
 
-    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' PROCESSOR_ARCHITECTURE reports the architecture of this process, not of Windows, so a
         ' 32-bit build on 64-bit Windows reads "x86" and takes the other branch. strPf is the
         ' prefix for the program path built in Ejecutar_Recibo.
@@ -92,7 +92,7 @@ Partial Public Class frmCxc_Movimientos
         txtCli.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 #Region "Control"
     Private Sub Ejecutar_Recibo()
@@ -247,14 +247,14 @@ Partial Public Class frmCxc_Movimientos
         ' Client and type are kept before Inicializar_Campos clears the screen.
         strCveCli = txtCli.Text
         strCveTip = txtTip.Text
-        Call Inicializar_Campos()
-        NuevoToolStripButton.Enabled = False
-        txtCli.Enabled = True
-        txtCli.Focus()
         ''Bitácora de seguridad
         strTipo = "A"    ''Alta
         strActividad = "Alta: Documento " & txtDoc.Text.Trim & ", " & dtpFec.Value.ToShortDateString & ", " & txtCli.Text.Trim & "  " & lblCli.Text.Trim & ", " & strClavePol
         Call Registra_seguridad()
+        Call Inicializar_Campos()
+        NuevoToolStripButton.Enabled = False
+        txtCli.Enabled = True
+        txtCli.Focus()
     End Sub
 #End Region
 #Region "Dcl. registros programa"
@@ -299,7 +299,7 @@ Partial Public Class frmCxc_Movimientos
             e.Handled = True
         End If
     End Sub
-    Private Sub txtTip_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTip_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTip.TextChanged
         If Len(txtTip.Text) = Me.txtTip.MaxLength Then
             Call Leer_Tip()
             If bolExisteTip Then
@@ -394,7 +394,7 @@ Partial Public Class frmCxc_Movimientos
             End If
         End If
     End Sub
-    Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtTip.Text) Then
                 ' Pads the type to three digits, e.g. "7" becomes "007".
@@ -404,7 +404,7 @@ Partial Public Class frmCxc_Movimientos
             End If
         End If
     End Sub
-    Private Sub txtTip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtTip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTip.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
@@ -412,7 +412,7 @@ Partial Public Class frmCxc_Movimientos
             e.Handled = True
         End If
     End Sub
-    Private Sub txtTip_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTip_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyUp
         ' Up or Escape discards the entry and returns to client selection.
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Call Inicializar_Campos()
@@ -442,7 +442,7 @@ Partial Public Class frmCxc_Movimientos
             e.Handled = True
         End If
     End Sub
-    Private Sub txtDoc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDoc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDoc.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtDoc.Text) = 0 Then
                 Beep()
@@ -456,7 +456,7 @@ Partial Public Class frmCxc_Movimientos
             End If
         End If
     End Sub
-    Private Sub txtDoc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDoc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDoc.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Or e.KeyChar = ChrW(Keys.Tab) Or e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
@@ -464,7 +464,7 @@ Partial Public Class frmCxc_Movimientos
             e.Handled = True
         End If
     End Sub
-    Private Sub txtDoc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDoc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDoc.KeyUp
         ' Up or Escape clears the document fields and returns to the type. Saving is disabled
         ' until a document is entered again.
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then

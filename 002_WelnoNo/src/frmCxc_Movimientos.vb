@@ -269,7 +269,6 @@ Partial Public Class frmCxc_Movimientos
     Dim strNomCtaContabTip As String
     Dim strCtaCompTip As String
     Dim strNomCtaCompTip As String
-    Dim strTipo As String
 
     Dim strPolX As String
 

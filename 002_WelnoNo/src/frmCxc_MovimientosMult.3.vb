@@ -15,7 +15,7 @@ Partial Public Class frmCxc_MovimientosMult
 
 #Region "Procedimientos del Formulario frmCom_Compras"
 
-	Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' strPf points to the 32-bit Program Files folder when the process reports AMD64.
         strPf = Environment.GetEnvironmentVariable("processor_architecture")
         If strPf = "AMD64" Then strPf = Environment.GetEnvironmentVariable("programfiles(x86)") _
@@ -57,7 +57,7 @@ Partial Public Class frmCxc_MovimientosMult
         txtCli.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 

@@ -1,0 +1,37 @@
+Namespace WelnoNo
+Public Class cyrLoc
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrLoc.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "WelnoNo.cyrLoc.rpt"
+        End Get
+        Set(ByVal Value As String)
+            ' Do Nothing
+        End Set
+    End Property
+
+End Class
+End Namespace

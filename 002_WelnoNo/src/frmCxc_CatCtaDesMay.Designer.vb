@@ -1,0 +1,275 @@
+Namespace WelnoNo
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCxc_CatCtaDesMay
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdCta As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents xCve As WelnoNo.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents xNom As WelnoNo.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents xMay As WelnoNo.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents xSub As WelnoNo.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents xSsb As WelnoNo.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImprimirToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents InsertarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtNombre = New System.Windows.Forms.TextBox
+        Me.lblReg = New System.Windows.Forms.Label
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grdCta = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.xCve = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.xNom = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.xMay = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.xSub = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.xSsb = New WelnoNo.DataGridTextBoxColumnNoActiveCell
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.NuevoToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.ImprimirToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.InsertarToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdCta, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Location = New System.Drawing.Point(8, 24)
+        Me.txtNombre.MaxLength = 60
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(240, 20)
+        Me.txtNombre.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtNombre, "Nombre")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblReg.Location = New System.Drawing.Point(16, 594)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(38, 16)
+        Me.lblReg.TabIndex = 109
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Número de registros")
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label2)
+        Me.GroupBox2.Controls.Add(Me.txtNombre)
+        Me.GroupBox2.Location = New System.Drawing.Point(666, 599)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(256, 48)
+        Me.GroupBox2.TabIndex = 0
+        Me.GroupBox2.TabStop = False
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(240, 16)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "Búsqueda por nombre"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdCta)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 47)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(914, 544)
+        Me.GroupBox1.TabIndex = 66
+        Me.GroupBox1.TabStop = False
+        '
+        'grdCta
+        '
+        Me.grdCta.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grdCta.CaptionForeColor = System.Drawing.Color.White
+        Me.grdCta.CaptionVisible = False
+        Me.grdCta.DataMember = ""
+        Me.grdCta.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdCta.Location = New System.Drawing.Point(8, 8)
+        Me.grdCta.Name = "grdCta"
+        Me.grdCta.ReadOnly = True
+        Me.grdCta.Size = New System.Drawing.Size(898, 527)
+        Me.grdCta.TabIndex = 57
+        Me.grdCta.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.AlternatingBackColor = System.Drawing.SystemColors.InactiveBorder
+        Me.DataGridTableStyle1.BackColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.DataGrid = Me.grdCta
+        Me.DataGridTableStyle1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.xCve, Me.xNom, Me.xMay, Me.xSub, Me.xSsb})
+        Me.DataGridTableStyle1.HeaderBackColor = System.Drawing.Color.DodgerBlue
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.MappingName = "grdCta"
+        Me.DataGridTableStyle1.ReadOnly = True
+        Me.DataGridTableStyle1.RowHeadersVisible = False
+        '
+        'xCve
+        '
+        Me.xCve.Format = ""
+        Me.xCve.FormatInfo = Nothing
+        Me.xCve.HeaderText = "Cuenta"
+        Me.xCve.MappingName = "aCve"
+        Me.xCve.NullText = ""
+        Me.xCve.ReadOnly = True
+        Me.xCve.Width = 115
+        '
+        'xNom
+        '
+        Me.xNom.Format = ""
+        Me.xNom.FormatInfo = Nothing
+        Me.xNom.HeaderText = "Nombre de la cuenta"
+        Me.xNom.MappingName = "aNom"
+        Me.xNom.NullText = ""
+        Me.xNom.ReadOnly = True
+        Me.xNom.Width = 230
+        '
+        'xMay
+        '
+        Me.xMay.Format = ""
+        Me.xMay.FormatInfo = Nothing
+        Me.xMay.HeaderText = "Mayor"
+        Me.xMay.MappingName = "aMay"
+        Me.xMay.NullText = ""
+        Me.xMay.ReadOnly = True
+        Me.xMay.Width = 180
+        '
+        'xSub
+        '
+        Me.xSub.Format = ""
+        Me.xSub.FormatInfo = Nothing
+        Me.xSub.HeaderText = "Subcuenta"
+        Me.xSub.MappingName = "aSub"
+        Me.xSub.NullText = ""
+        Me.xSub.ReadOnly = True
+        Me.xSub.Width = 180
+        '
+        'xSsb
+        '
+        Me.xSsb.Format = ""
+        Me.xSsb.FormatInfo = Nothing
+        Me.xSsb.HeaderText = "Sub-subcuenta"
+        Me.xSsb.MappingName = "aSsb"
+        Me.xSsb.NullText = ""
+        Me.xSsb.ReadOnly = True
+        Me.xSsb.Width = 180
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator1, Me.NuevoToolStripButton, Me.ImprimirToolStripButton, Me.InsertarToolStripButton, Me.ToolStripSeparator2})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(930, 44)
+        Me.ToolStrip1.TabIndex = 208
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 44)
+        '
+        'NuevoToolStripButton
+        '
+        Me.NuevoToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NuevoToolStripButton.Name = "NuevoToolStripButton"
+        Me.NuevoToolStripButton.Size = New System.Drawing.Size(46, 41)
+        Me.NuevoToolStripButton.Text = "&Nuevo"
+        Me.NuevoToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.NuevoToolStripButton.ToolTipText = "Limpiar la búsqueda"
+        '
+        'ImprimirToolStripButton
+        '
+        Me.ImprimirToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ImprimirToolStripButton.Name = "ImprimirToolStripButton"
+        Me.ImprimirToolStripButton.Size = New System.Drawing.Size(57, 41)
+        Me.ImprimirToolStripButton.Text = "&Imprimir"
+        Me.ImprimirToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'InsertarToolStripButton
+        '
+        Me.InsertarToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.InsertarToolStripButton.Name = "InsertarToolStripButton"
+        Me.InsertarToolStripButton.Size = New System.Drawing.Size(50, 41)
+        Me.InsertarToolStripButton.Text = "&Insertar"
+        Me.InsertarToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 44)
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Location = New System.Drawing.Point(26, 625)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 209
+        Me.PicLogo.TabStop = False
+        '
+        'frmCxc_CatCtaDesMay
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(930, 668)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmCxc_CatCtaDesMay"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema de Cuentas por Cobrar - Catálogo de cuentas de detalle"
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdCta, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
+End Namespace

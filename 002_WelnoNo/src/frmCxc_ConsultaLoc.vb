@@ -1,0 +1,197 @@
+Imports System.Data.SqlClient
+
+Namespace WelnoNo
+Public Class frmCxc_ConsultaLoc
+
+    Private cnnBDCxc As New SqlConnection
+    Private dapLoc As New SqlDataAdapter
+    Private dasLoc As New DataSet
+    Private strLoc As String
+    Private davLoc As New DataView
+
+    Private strFiltro, strFilNombre As String
+
+    Private Sub frmCxc_ConsultaLoc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim obj As claseResizeForm
+        Dim ex As claseLogoSierra
+
+        ' Cleared first so that closing without choosing a row leaves no location. frmCxc_AltaLoc reads
+        ' modClave, frmCxc_ManParametros reads modClaveLoc and modNombreLoc.
+        modClave = ""
+        modClaveLoc = ""
+        modNombreLoc = ""
+
+        Inicializar_filtros()
+        Exhibe_grid()
+        Tool_tips()
+        modStrSort = ""
+
+        ' As a report screen (modStaRep = 1) it only lists and prints.
+        If modStaRep = 1 Then
+            InsertarToolStripButton.Enabled = False
+        End If
+
+        obj = New claseResizeForm
+        obj.ResizeForm(Me, mWidht, mHeight)
+        mGrd = grdLoc
+        obj.ResizeGrid()
+
+        Me.CenterToScreen()
+
+        ex = New claseLogoSierra
+        ex.clase_ExhibeLogo()
+
+        ' A missing logo or icon is ignored so the form still opens.
+        Try
+            PicLogo.Image = ex.clase_picLogo1c
+        Catch de As Exception
+        End Try
+
+        Try
+            Me.Icon = ex.clase_icon
+        Catch dw As Exception
+        End Try
+
+        txtNombre.Focus()
+    End Sub
+
+    Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
+        Procesa_grid()
+    End Sub
+
+    Private Sub grdLoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.Click, grdLoc.CurrentCellChanged
+        If grdLoc.CurrentRowIndex = -1 Then
+            Exit Sub
+        End If
+
+        grdLoc.Select(grdLoc.CurrentRowIndex)
+    End Sub
+
+    Private Sub grdLoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.DoubleClick
+        If grdLoc.CurrentRowIndex = -1 Then
+            Exit Sub
+        End If
+
+        Asigna_campos()
+        Me.Close()
+    End Sub
+
+    Private Sub Procesa_grid()
+        Ejecuta_Proceso()
+
+        grdLoc.DataSource = davLoc
+        lblReg.Text = davLoc.Count.ToString
+    End Sub
+
+    Private Sub Ejecuta_Proceso()
+        ' The asterisks on both sides make the typed text match anywhere in the name.
+        strFilNombre = "(aDes LIKE '*" & EscapaFiltro(txtNombre.Text) & "*')"
+        strFiltro = ""
+
+        ' With an empty box the filter stays empty, so every row is shown.
+        If Not txtNombre.Text = "" Then
+            strFiltro = strFilNombre
+        End If
+
+        davLoc.RowFilter = strFiltro
+        modStrFiltro = strFiltro
+    End Sub
+
+    ''' <summary>
+    ''' Escapes text for a DataView LIKE filter: quotes are doubled and wildcard or bracket
+    ''' characters are wrapped in brackets so they match literally.
+    ''' </summary>
+    Private Function EscapaFiltro(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            Select Case c
+                Case "'"c
+                    sb.Append("''")
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
+
+    Private Sub Asigna_campos()
+        ' The grid is bound to davLoc, so CurrentRowIndex is a position in the view. An empty
+        ' filter result has no row to return: the key stays empty.
+        If grdLoc.CurrentRowIndex < 0 Or grdLoc.CurrentRowIndex >= davLoc.Count Then
+            Exit Sub
+        End If
+
+        modClave = davLoc.Item(grdLoc.CurrentRowIndex).Item("aCve").ToString.Trim
+        modClaveLoc = davLoc.Item(grdLoc.CurrentRowIndex).Item("aCve").ToString.Trim
+        modNombreLoc = davLoc.Item(grdLoc.CurrentRowIndex).Item("aDes").ToString.Trim
+    End Sub
+
+    Private Sub Tool_tips()
+        ToolTip1.SetToolTip(Me.grdLoc, "Doble click en registro para insertar" & Chr(13) & "Click en columna para ordenar")
+    End Sub
+
+    Private Sub Exhibe_grid()
+        Try
+            cnnBDCxc.ConnectionString = modstrcnnBDCxc
+            cnnBDCxc.Open()
+
+            strLoc = "SELECT * FROM vwLoc ORDER BY aCve"
+            dapLoc.SelectCommand = New SqlCommand(strLoc, cnnBDCxc)
+            dasLoc = New DataSet
+            dapLoc.Fill(dasLoc, "grdLoc")
+            davLoc = dasLoc.Tables("grdLoc").DefaultView
+            grdLoc.DataSource = davLoc
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        Finally
+            dapLoc.Dispose()
+            dasLoc.Dispose()
+            cnnBDCxc.Close()
+            cnnBDCxc.Dispose()
+        End Try
+        lblReg.Text = davLoc.Count.ToString
+    End Sub
+
+    Private Sub Inicializar_filtros()
+        txtNombre.Text = ""
+    End Sub
+
+    Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
+        Cursor.Current = Cursors.WaitCursor
+
+        Inicializar_filtros()
+
+        Procesa_grid()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub InsertarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertarToolStripButton.Click
+        Asigna_campos()
+        Me.Close()
+    End Sub
+
+    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton.Click
+        Cursor.Current = Cursors.WaitCursor
+        Try
+            modRep = 28
+            ' davLoc carries the current RowFilter and sort.
+            modDataView = davLoc
+
+            Dim frm As New frmCxc_ImpReportes
+            frm.ShowDialog()
+
+            strTipo = "R"
+            strActividad = "Reporte: Catálogo de localizaciones."
+            Registra_seguridad()
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        Cursor.Current = Cursors.Default
+    End Sub
+
+End Class
+End Namespace
