@@ -16,7 +16,6 @@ mkdir -p "$CXC_REPORTES" "$CXC_CORREO"
 dotnet build Cxc.sln -v q -nologo
 
 bash stubs/arrancar.sh
-bash 002_WelnoNo/sql/crear-bases.sh 000999 2026 > "$CXC_TRABAJO/crear-bases.log"
 
 PIDS=$(cat "$CXC_TRABAJO"/*.pid 2>/dev/null || true)
 trap 'kill $PIDS 2>/dev/null || true' EXIT

@@ -34,7 +34,7 @@ Public Module Prueba
 
     ''' <summary>Crea de nuevo la base strBD con uno de los scripts de 002_WelnoNo/sql.</summary>
     Public Sub CrearBase(ByVal strBD As String, ByVal strScript As String)
-        Dim strDll As String = """" & Path.Combine(Raiz(), "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll") & """"
+        Dim strDll As String = """" & If(Environment.GetEnvironmentVariable("SQLSERVER_DLL"), Path.Combine(Raiz(), "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")) & """"
         Correr("dotnet", strDll & " drop " & strBD)
         Correr("dotnet", strDll & " apply " & strBD & " """ & Path.Combine(Raiz(), "002_WelnoNo", "sql", strScript) & """")
     End Sub
@@ -66,6 +66,7 @@ Public Module Prueba
     End Sub
 
     Public Function Raiz() As String
+        If Environment.GetEnvironmentVariable("CXC_RAIZ") IsNot Nothing Then Return Environment.GetEnvironmentVariable("CXC_RAIZ")
         Dim d As New DirectoryInfo(Path.GetDirectoryName(GetType(Prueba).Assembly.Location))
         Do While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "Cxc.sln"))
             d = d.Parent

@@ -46,7 +46,7 @@ End Class
 
 ''' <summary>What every connection shares: where PostgreSQL is, the sa password, the data folder.</summary>
 Public Class ServerConfig
-    Public PgBase As String = "Host=/var/run/postgresql"
+    Public PgBase As String = If(Environment.GetEnvironmentVariable("CXC_PG"), "Host=/var/run/postgresql")
     Public Password As String = ""
     Public DataDir As String = ""
     Public Verbose As Boolean

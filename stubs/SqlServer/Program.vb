@@ -5,7 +5,7 @@
 '   Listens for TDS on 127.0.0.1 (port 1433 unless --port), accepts the login sa with the password
 '   given by --password (default: env CXC_SQLPASSWORD, else Cxc.Prueba1), and serves every SQL Server database from the PostgreSQL database of the same
 '   name (spelled as created; logins find it whatever the case). --pg is the Npgsql connection string
-'   without a database (default: the unix socket, as the user running it). --data is the folder that stands for
+'   without a database (default: env CXC_PG, else the unix socket as the user running it). --data is the folder that stands for
 '   the server's data folder: sp_detach_db writes <db>_Data.MDF and <db>_Log.LDF there (one line naming
 '   the database), and sp_attach_db of a new name makes a copy of the database its file names.
 '   --verbose logs every statement and its PostgreSQL form to stderr.
