@@ -11,6 +11,9 @@ export MONO_IOMAP=all
 export CXC_TRABAJO=${CXC_TRABAJO:-$(mktemp -d)}
 export CXC_REPORTES=$CXC_TRABAJO/reportes
 export CXC_CORREO=$CXC_TRABAJO/correo
+# The program puts its data files under <drive>\SierraBD, <drive> being the first two characters of the
+# folder it runs in: for the tests, the folder of the test assembly.
+export CXC_DATOS=${RAIZ:0:2}/SierraBD/Cxc
 mkdir -p "$CXC_REPORTES" "$CXC_CORREO"
 
 dotnet build Cxc.sln -v q -nologo
@@ -22,7 +25,7 @@ trap 'kill $PIDS 2>/dev/null || true' EXIT
 
 RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 2>/dev/null || ls -d /root/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 set +e
-(cd "$CXC_TRABAJO" && xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER/xunit.console.exe" "$RAIZ/tests/bin/Debug/net48/Tests.dll" -parallel none -noshadow -xml "$CXC_TRABAJO/resultados.xml")
+(cd "$CXC_TRABAJO" && timeout ${CXC_TIEMPO:-2400} xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER/xunit.console.exe" "$RAIZ/tests/bin/Debug/net48/Tests.dll" -parallel none -noshadow -verbose -xml "$CXC_TRABAJO/resultados.xml")
 RC=$?
 set -e
 python3 - "$CXC_TRABAJO/resultados.xml" <<'PY'

@@ -129,14 +129,18 @@ Public Class Vigia
     Public Manejador As Func(Of Form, Boolean)
     Private WithEvents tmr As New Timer
     Private ReadOnly vistas As New HashSet(Of Form)
+    ' Solo contesta la Vigia mas reciente, aunque una prueba anterior haya dejado la suya viva.
+    Private Shared ReadOnly pila As New List(Of Vigia)
 
     Public Sub New(Optional ByVal fnManejador As Func(Of Form, Boolean) = Nothing)
         Manejador = fnManejador
+        pila.Add(Me)
         tmr.Interval = 50
         tmr.Start()
     End Sub
 
     Private Sub tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmr.Tick
+        If pila(pila.Count - 1) IsNot Me Then Exit Sub
         Dim formas As New List(Of Form)
         For Each f As Form In Application.OpenForms
             formas.Add(f)
@@ -160,5 +164,6 @@ Public Class Vigia
     Public Sub Dispose() Implements IDisposable.Dispose
         tmr.Stop()
         tmr.Dispose()
+        pila.Remove(Me)
     End Sub
 End Class

@@ -15,13 +15,8 @@ Public Class frmCxc_AcercaDe
 
     Private Sub frmCxc_AcercaDe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblSistema.Text = "Sistema de Cuentas Por Cobrar"
-        lblVer.Text = "Versión  " & modVersionSoftware
-        ' La versión que exhibe el menú principal, si está abierto.
-        For Each frmAbierta As Form In Application.OpenForms
-            If TypeOf frmAbierta Is frmCxc_MenuPrincipal Then
-                lblVer.Text = CType(frmAbierta, frmCxc_MenuPrincipal).lblVer.Text
-            End If
-        Next
+        ' La versión que exhibe el menú principal (la forma principal de la aplicación).
+        lblVer.Text = frmCxc_MenuPrincipal.lblVer.Text
         lblEmpresa.Text = modNombreEmpresa
         lblLicencia.Text = "Licencia " & modClaveLicencia
         CenterToScreen()

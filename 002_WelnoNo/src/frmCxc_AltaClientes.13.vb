@@ -486,8 +486,6 @@ Partial Public Class frmCxc_AltaClientes
         cnnBDCliRfc.ConnectionString = modstrcnnBDRfc
         cnnBDCliRfc.Open()
 
-        intMax = intKont
-
         Parametros_ProgressBar()
         strFechaG = Format(Now, "yyyyMMdd HH:mm:ss").ToString
 

@@ -240,7 +240,7 @@ Partial Public Class frmCxc_AltaClientes
         Cursor.Current = Cursors.WaitCursor
         PBar1.Visible = True
         PBar1.Minimum = 0
-        PBar1.Maximum = intMax
+        PBar1.Maximum = intKont
         PBar1.Value = 0
         PBar1.Step = 1
     End Sub

@@ -1019,6 +1019,7 @@ Partial Public Class frmCxc_AltaClientes
         '
         Me.txtCorp.ContextMenuStrip = Me.cmsCorp
         Me.txtCorp.Location = New System.Drawing.Point(72, 71)
+        Me.txtCorp.MaxLength = 3
         Me.txtCorp.Name = "txtCorp"
         Me.txtCorp.Size = New System.Drawing.Size(34, 20)
         Me.txtCorp.TabIndex = 7
@@ -1046,6 +1047,7 @@ Partial Public Class frmCxc_AltaClientes
         '
         Me.txtGpo.ContextMenuStrip = Me.cmsGpo
         Me.txtGpo.Location = New System.Drawing.Point(6, 32)
+        Me.txtGpo.MaxLength = 3
         Me.txtGpo.Name = "txtGpo"
         Me.txtGpo.Size = New System.Drawing.Size(34, 20)
         Me.txtGpo.TabIndex = 68

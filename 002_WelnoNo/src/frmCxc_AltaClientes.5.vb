@@ -214,7 +214,7 @@ Partial Public Class frmCxc_AltaClientes
 
 #Region "Eventos del RFC del Cliente "
 
-    Private Sub txtRfc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRfc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRfc.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Inicializar_camposTxt()
             ActivarInactivar_controles(False)

@@ -142,7 +142,7 @@ Partial Public Class frmCxc_ConsultaCiudades
             ' se despliega
             If Not Me.dasCiudades Is Nothing Then
                 Me.grdCiudades.DataSource = Me.dasCiudades.Tables("tblCiu")
-                Me.grdCiudades.TableStyles.Add(Me.DataGridTableStyle1)
+                If Not Me.grdCiudades.TableStyles.Contains(Me.DataGridTableStyle1) Then Me.grdCiudades.TableStyles.Add(Me.DataGridTableStyle1)
                 Me.davCiudades = Me.dasCiudades.Tables("tblCiu").DefaultView
             End If
 

@@ -748,11 +748,10 @@ Public Class frmCxc_ConsultarAntiguedad
         dec90 = 0
         dec120 = 0
         For intK = 0 To davDoc.Count - 1
-            ' Rows are read through the hidden grid's current row, so the index set here must
-            ' match intK.
-            grdDoc.CurrentRowIndex = intK
-            decSal = CDec(davDoc.Item(grdDoc.CurrentRowIndex)("aSal"))
-            intDias = CInt(davDoc.Item(grdDoc.CurrentRowIndex)("aDia"))
+            ' Rows are read by position in davDoc. This runs on the worker thread, so the hidden
+            ' grid's cursor is not moved (Mono refuses it without the grid's window).
+            decSal = CDec(davDoc.Item(intK)("aSal"))
+            intDias = CInt(davDoc.Item(intK)("aDia"))
             If decSal > 0 Then
                 ' Bands by days past due: 1–30 goes to a30, 31–60 to a60, 61–90 to a90, and
                 ' anything above to the rest. Example: 45 days adds to a60. Documents with no

@@ -558,6 +558,9 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 davDoc2 = New DataView
                 davDoc2 = dasDoc2.Tables("tabDoc2").DefaultView
                 grdDoc2.DataSource = davDoc2
+                ' La rejilla oculta recorre sus renglones con CurrentRowIndex; Mono no lo acepta sin su ventana,
+                ' que a un control oculto sólo le da al pedir su Handle.
+                Dim hndGrd As IntPtr = grdDoc2.Handle
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -475,8 +475,8 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
         cnnBDCxcCdx.Open()
 
-        ' The loop index is used both as the grid row and as the davCli index. The grid must show
-        ' davCli in the same order.
+        ' The loop index is the davCli index. This runs on the worker thread, so the grid's cursor is
+        ' not moved here (under Mono a grid moved from another thread can hang the window system).
         For intI = 0 To davCli.Count - 1
 
             ' On cancel, rows already processed keep their new figures. The remaining rows keep
@@ -490,10 +490,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 ' the row count.
                 Bw1.ReportProgress(intI)
 
-                grdCli.CurrentRowIndex = intI
-                grdCli.Select(intI)
-
-                modClaveCli = davCli.Item(grdCli.CurrentRowIndex).Item("aCli")
+                modClaveCli = davCli.Item(intI).Item("aCli")
 
                 ' Opening balance is everything before the start date. The filter is strict, so
                 ' movements on the start date fall in the period.
@@ -506,7 +503,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 ' decCar and decAbo are shared fields overwritten by each Calcular_CarHab_Fecha
                 ' call. The opening balance has to be captured before the period query runs.
                 modDecSalIni = decCar - decAbo
-                davCli.Item(grdCli.CurrentRowIndex).Item("aIni") = modDecSalIni
+                davCli.Item(intI).Item("aIni") = modDecSalIni
 
                 strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
                 ' The upper bound is the day after the end date. Movements carrying a time of day
@@ -516,14 +513,14 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 strFilFecha = "(aFec >= " & PreparaStr(strFec1) & " AND aFec <= " & PreparaStr(strFec2) & ")"
 
                 Calcular_CarHab_Fecha()
-                davCli.Item(grdCli.CurrentRowIndex).Item("aCar") = decCar
-                davCli.Item(grdCli.CurrentRowIndex).Item("aAbo") = decAbo
+                davCli.Item(intI).Item("aCar") = decCar
+                davCli.Item(intI).Item("aAbo") = decAbo
 
                 ' Closing balance is opening plus charges minus payments, e.g. 1,000 + 500 - 300 =
                 ' 1,200.
                 decSal = modDecSalIni + decCar - decAbo
 
-                davCli.Item(grdCli.CurrentRowIndex).Item("aSal") = decSal
+                davCli.Item(intI).Item("aSal") = decSal
 
                 ' strFechaG is switched to today because Calcular_SaldoVencido reads it as
                 ' @aFecha.
@@ -539,9 +536,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 ' -200, shown as 0.
                 If modDecVenc < 0 Then modDecVenc = 0
 
-                davCli.Item(grdCli.CurrentRowIndex).Item("aVen") = modDecVenc
-
-                grdCli.UnSelect(grdCli.CurrentRowIndex)
+                davCli.Item(intI).Item("aVen") = modDecVenc
 
             End If
         Next intI

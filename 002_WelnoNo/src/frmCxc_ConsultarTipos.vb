@@ -148,7 +148,7 @@ Public Class frmCxc_ConsultarTipos
       dapTip.Fill(dasTip, "tabTip")
       If dasTip Is Nothing Then Exit Sub
       grdTip.DataSource = dasTip.Tables("tabTip")
-      grdTip.TableStyles.Add(Me.DataGridTableStyle1)
+      If Not grdTip.TableStyles.Contains(Me.DataGridTableStyle1) Then grdTip.TableStyles.Add(Me.DataGridTableStyle1)
       davTip = dasTip.Tables("tabTip").DefaultView
     Catch ex As Exception
       MessageBox.Show("Error al exhibir grid: " + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -131,14 +131,13 @@ Public Class frmCxc_ManBorDocPag
                 ' The row index is reported, not a percentage; the bar's Maximum was set to
                 ' davDoc.Count, so the index stays within range.
                 Bw1.ReportProgress(intDoc)
-                grdDoc.CurrentRowIndex = intDoc
                 Try
-                    strClave = davDoc(grdDoc.CurrentRowIndex).Item("aCve")
+                    strClave = davDoc(intDoc).Item("aCve")
                 Catch Ex As Exception
                     strClave = ""
                 End Try
                 Try
-                    decCar = davDoc(grdDoc.CurrentRowIndex).Item("aImp")
+                    decCar = davDoc(intDoc).Item("aImp")
                 Catch Ex As Exception
                     decCar = 0
                 End Try

@@ -161,8 +161,9 @@ Partial Public Class frmCxc_ManParametros
             bolExisteCnt = False
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
-            strCuenta = "SELECT * FROM CntCat WHERE CntCat_Clave = " & PreparaStr(strCtaContab)
+            strCuenta = "SELECT * FROM CntCat WHERE CntCat_Clave = @Cta"
             cmdCuenta = New SqlCommand(strCuenta, cnnBDCnt)
+            cmdCuenta.Parameters.AddWithValue("@Cta", strCtaContab & "")
             dapCuenta.SelectCommand = New SqlCommand(strCuenta, cnnBDCnt)
             darCuenta = cmdCuenta.ExecuteReader()
             If darCuenta.HasRows Then
@@ -188,6 +189,7 @@ Partial Public Class frmCxc_ManParametros
             cnnBDCnt2.ConnectionString = modstrcnnBDCnt
             cnnBDCnt2.Open()
             cmdNivInf = New SqlCommand(strNivInf, cnnBDCnt2)
+            cmdNivInf.Parameters.AddWithValue("@Cta", strCtaContab & "")
             dapNivInf.SelectCommand = New SqlCommand(strNivInf, cnnBDCnt2)
             darNivInf = cmdNivInf.ExecuteReader()
             If darNivInf.HasRows Then bolExisteNivInf = True
@@ -207,6 +209,7 @@ Partial Public Class frmCxc_ManParametros
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
+            cmdNomCta.Parameters.AddWithValue("@Cta", strCtaContab & "")
             strCtaM123 = cmdNomCta.ExecuteScalar
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -572,7 +575,7 @@ Partial Public Class frmCxc_ManParametros
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Call Leer_CtaContab()
                     strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,9) = " & PreparaStr(strCtaContab) & " AND LEN(CntCat_Clave)= " & PreparaStr("14") & ""
+                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,9) = @Cta AND LEN(CntCat_Clave) = 14"
                     Call Leer_NivelInf()
                 Case 12
                     strCtaContabAnt = strCtaContab
@@ -583,7 +586,7 @@ Partial Public Class frmCxc_ManParametros
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
                     Call Leer_CtaContab()
                     strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,14) = " & PreparaStr(strCtaContab) & " AND LEN(CntCat_Clave)= " & PreparaStr("19") & ""
+                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,14) = @Cta AND LEN(CntCat_Clave) = 19"
                     Call Leer_NivelInf()
                 Case 16
                     strCtaContabAnt = strCtaContab
@@ -661,7 +664,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Mayor()
         strCtaContab = txtCc1.Text
-        strNomCta = "EXEC sp_NomMayor " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomMayor @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDesc.Text = strCtaM123.Trim
@@ -671,7 +674,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub1()
         strCtaContab = txtCc1.Text & " " & txtCc2.Text
-        strNomCta = "EXEC sp_NomSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDesc.Text = strCtaM123.Trim
@@ -681,7 +684,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub2()
         strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text
-        strNomCta = "EXEC sp_NomSubSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSubSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDesc.Text = strCtaM123.Trim
@@ -691,7 +694,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub3()
         strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text
-        strNomCta = "EXEC sp_NomSubSubSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSubSubSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDesc.Text = strCtaM123.Trim
@@ -901,7 +904,7 @@ Partial Public Class frmCxc_ManParametros
                     strCtaContab = Mid(strCtaContab, 1, 4)
                     Call Leer_CtaContab()
                     strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,9) = " & PreparaStr(strCtaContab) & " AND LEN(CntCat_Clave)= " & PreparaStr("14") & ""
+                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,9) = @Cta AND LEN(CntCat_Clave) = 14"
                     Call Leer_NivelInf()
                 Case 12
                     strCtaContabAnt = strCtaContab
@@ -912,7 +915,7 @@ Partial Public Class frmCxc_ManParametros
                     strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
                     Call Leer_CtaContab()
                     strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,14) = " & PreparaStr(strCtaContab) & " AND LEN(CntCat_Clave)= " & PreparaStr("19") & ""
+                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,14) = @Cta AND LEN(CntCat_Clave) = 19"
                     Call Leer_NivelInf()
                 Case 16
                     strCtaContabAnt = strCtaContab
@@ -990,7 +993,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Mayorx()
         strCtaContab = txtCc1x.Text
-        strNomCta = "EXEC sp_NomMayor " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomMayor @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDescX.Text = strCtaM123.Trim
@@ -1000,7 +1003,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub1x()
         strCtaContab = txtCc1x.Text & " " & txtCc2x.Text
-        strNomCta = "EXEC sp_NomSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDescX.Text = strCtaM123.Trim
@@ -1010,7 +1013,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub2x()
         strCtaContab = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text
-        strNomCta = "EXEC sp_NomSubSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSubSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDescX.Text = strCtaM123.Trim
@@ -1020,7 +1023,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
     Private Sub Exhibe_Sub3x()
         strCtaContab = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text & " " & txtCc4x.Text
-        strNomCta = "EXEC sp_NomSubSubSub " & PreparaStr(strCtaContab)
+        strNomCta = "EXEC sp_NomSubSubSub @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
             lblDescX.Text = strCtaM123.Trim

@@ -404,6 +404,8 @@ Partial Public Class frmCxc_MenuPrincipal
                     Catch sError2
                     End Try
                 End If
+                ' Los estados de cuenta en PDF (Crear_Pdf, Enviar_Email) van a esta carpeta.
+                mPathPdf = strPath & "\"
 
                 strPath = Mid(CurDir, 1, 2) & "\SierraDocs\Cxc\"
                 If Not (System.IO.Directory.Exists(strPath)) Then
@@ -447,6 +449,8 @@ Partial Public Class frmCxc_MenuPrincipal
                     Catch sError5
                     End Try
                 End If
+                ' Los estados de cuenta en PDF (Crear_Pdf, Enviar_Email) van a esta carpeta.
+                mPathPdf = strPath & "\"
 
                 strPath = "\\" & modNomSvrSql & "\c\SierraDocs\Cxc\"
                 If Not (System.IO.Directory.Exists(strPath)) Then

@@ -1102,8 +1102,8 @@ Partial Public Class frmCxc_Movimientos
         Try
             cnnBDCntfolio.ConnectionString = strCnnPol
             cnnBDCntfolio.Open()
-            cmdFolio = New SqlCommand("SELECT MAX(CntPol_Clave) FROM CntPol WHERE CntPol_Clave LIKE @Pre", cnnBDCntfolio)
-            cmdFolio.Parameters.AddWithValue("@Pre", strPre & "%")
+            cmdFolio = New SqlCommand("SELECT MAX(CntPol_Clave) FROM CntPol WHERE SUBSTRING(CntPol_Clave, 1, 4) = @Pre", cnnBDCntfolio)
+            cmdFolio.Parameters.AddWithValue("@Pre", strPre)
             Dim objFol As Object = cmdFolio.ExecuteScalar
             If Not IsDBNull(objFol) And Not objFol Is Nothing Then intFolio = Val(Mid(objFol.ToString.Trim, 5))
         Catch ex As Exception
@@ -1186,8 +1186,7 @@ Partial Public Class frmCxc_Movimientos
 #Region "Transferir y créditos Pos"
     ''' <summary>
     ''' Brings the previous year's CxcCdx movements (BDCxc of modAno - 1) into this year, as the
-    ''' hidden Button1 of frmCxc_ManCieAnu does. A movement already here (same key, nature, date
-    ''' and amounts) is not inserted again.
+    ''' hidden Button1 of frmCxc_ManCieAnu does: every movement is inserted as a new row.
     ''' </summary>
     Private Sub Transferir_Movimientos()
         Dim strAnoPasado As String = Format(Val(modAno) - 1, "0000")
@@ -1215,33 +1214,23 @@ Partial Public Class frmCxc_Movimientos
             cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
             cnnBDCxcCdx.Open()
             For Each dr1 In datCdx3.Rows
-                cmdDatos = New SqlCommand("SELECT COUNT(*) FROM CxcCdx WHERE CxcCdx_Cve = @Cve AND CxcCdx_Nat = @Nat AND CxcCdx_Fec = @Fec AND CxcCdx_Deb = @Deb AND CxcCdx_Hab = @Hab", cnnBDCxcCdx)
-                cmdDatos.Parameters.AddWithValue("@Cve", dr1("CxcCdx_Cve").ToString.Trim)
-                cmdDatos.Parameters.AddWithValue("@Nat", dr1("CxcCdx_Nat").ToString.Trim)
-                cmdDatos.Parameters.AddWithValue("@Fec", Format(CDate(dr1("CxcCdx_Fec")), "yyyyMMdd"))
+                strDatos = "INSERT INTO CxcCdx (CxcCdx_Cve,CxcCdx_Doc,CxcCdx_Num,CxcCdx_Cli,CxcCdx_Nom,CxcCdx_Nat,CxcCdx_Deb,CxcCdx_Hab," & _
+                           "CxcCdx_Fec,CxcCdx_Ven,CxcCdx_Des,CxcCdx_Tca,CxcCdx_Tip,CxcCdx_Pol,CxcCdx_Ban,CxcCdx_Fol) VALUES " & _
+                           "(@Cve,@Doc,@Num,@Cli,@Nom,@Nat,@Deb,@Hab,@Fec,@Ven,@Des,@Tca,@Tip,@Pol,@Ban,@Fol)"
+                cmdDatos = New SqlCommand(strDatos, cnnBDCxcCdx)
+                For Each strCdx3 In New String() {"Cve", "Doc", "Num", "Cli", "Nom", "Nat", "Des", "Tip", "Pol", "Ban"}
+                    cmdDatos.Parameters.AddWithValue("@" & strCdx3, dr1("CxcCdx_" & strCdx3).ToString.Trim)
+                Next
                 cmdDatos.Parameters.AddWithValue("@Deb", CDec(dr1("CxcCdx_Deb")))
                 cmdDatos.Parameters.AddWithValue("@Hab", CDec(dr1("CxcCdx_Hab")))
-                intReg = CInt(cmdDatos.ExecuteScalar)
+                cmdDatos.Parameters.AddWithValue("@Fec", Format(CDate(dr1("CxcCdx_Fec")), "yyyyMMdd"))
+                cmdDatos.Parameters.AddWithValue("@Ven", Format(CDate(dr1("CxcCdx_Ven")), "yyyyMMdd"))
+                Try : decTc = CDec(dr1("CxcCdx_Tca")) : Catch ex As Exception : decTc = 0 : End Try
+                cmdDatos.Parameters.AddWithValue("@Tca", decTc)
+                cmdDatos.Parameters.AddWithValue("@Fol", 0)
+                cmdDatos.ExecuteNonQuery()
                 cmdDatos.Dispose()
-                If intReg = 0 Then
-                    strDatos = "INSERT INTO CxcCdx (CxcCdx_Cve,CxcCdx_Doc,CxcCdx_Num,CxcCdx_Cli,CxcCdx_Nom,CxcCdx_Nat,CxcCdx_Deb,CxcCdx_Hab," & _
-                               "CxcCdx_Fec,CxcCdx_Ven,CxcCdx_Des,CxcCdx_Tca,CxcCdx_Tip,CxcCdx_Pol,CxcCdx_Ban,CxcCdx_Fol) VALUES " & _
-                               "(@Cve,@Doc,@Num,@Cli,@Nom,@Nat,@Deb,@Hab,@Fec,@Ven,@Des,@Tca,@Tip,@Pol,@Ban,@Fol)"
-                    cmdDatos = New SqlCommand(strDatos, cnnBDCxcCdx)
-                    For Each strCdx3 In New String() {"Cve", "Doc", "Num", "Cli", "Nom", "Nat", "Des", "Tip", "Pol", "Ban"}
-                        cmdDatos.Parameters.AddWithValue("@" & strCdx3, dr1("CxcCdx_" & strCdx3).ToString.Trim)
-                    Next
-                    cmdDatos.Parameters.AddWithValue("@Deb", CDec(dr1("CxcCdx_Deb")))
-                    cmdDatos.Parameters.AddWithValue("@Hab", CDec(dr1("CxcCdx_Hab")))
-                    cmdDatos.Parameters.AddWithValue("@Fec", Format(CDate(dr1("CxcCdx_Fec")), "yyyyMMdd"))
-                    cmdDatos.Parameters.AddWithValue("@Ven", Format(CDate(dr1("CxcCdx_Ven")), "yyyyMMdd"))
-                    Try : decTc = CDec(dr1("CxcCdx_Tca")) : Catch ex As Exception : decTc = 0 : End Try
-                    cmdDatos.Parameters.AddWithValue("@Tca", decTc)
-                    cmdDatos.Parameters.AddWithValue("@Fol", 0)
-                    cmdDatos.ExecuteNonQuery()
-                    cmdDatos.Dispose()
-                    intKont += 1
-                End If
+                intKont += 1
             Next
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

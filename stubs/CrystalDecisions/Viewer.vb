@@ -1,5 +1,6 @@
 ' Stands in for Crystal Reports: CrystalDecisions.Windows.Forms. The viewer shows the report it is given
-' as plain text: its name and parameters on top, its rows in a grid below (values as in the text rendering).
+' as plain text: its name and parameters on top, its rows in a grid below (values as in the text rendering);
+' its toolbar's Imprimir (PrintReport) prints the report as PrintToPrinter does.
 Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
@@ -9,10 +10,24 @@ Namespace CrystalDecisions.Windows.Forms
 
         Private mReportSource As Object
         Private ReadOnly mPagina As New PageView
+        Private ReadOnly tlsBarra As New ToolStrip
 
         Public Sub New()
             mPagina.Dock = DockStyle.Fill
             Me.Controls.Add(mPagina)
+            tlsBarra.Dock = DockStyle.Top
+            tlsBarra.Items.Add("Imprimir", Nothing, AddressOf Imprimir_Click)
+            Me.Controls.Add(tlsBarra)
+        End Sub
+
+        ''' <summary>Prints the shown report: one copy of every page, as PrintToPrinter(1, False, 0, 0).</summary>
+        Public Sub PrintReport()
+            Dim rpt = TryCast(mReportSource, ReportDocument)
+            If rpt IsNot Nothing Then rpt.PrintToPrinter(1, False, 0, 0)
+        End Sub
+
+        Private Sub Imprimir_Click(ByVal sender As Object, ByVal e As EventArgs)
+            PrintReport()
         End Sub
 
         ''' <summary>A ReportDocument (or a report class); the viewer shows it at once.</summary>

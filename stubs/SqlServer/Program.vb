@@ -6,7 +6,7 @@
 '   given by --password (default: env CXC_SQLPASSWORD, else Cxc.Prueba1), and serves every SQL Server database from the PostgreSQL database of the same
 '   name (spelled as created; logins find it whatever the case). --pg is the Npgsql connection string
 '   without a database (default: env CXC_PG, else the unix socket as the user running it). --data is the folder that stands for
-'   the server's data folder: sp_detach_db writes <db>_Data.MDF and <db>_Log.LDF there (one line naming
+'   the server's data folder (made at start if missing): sp_detach_db writes <db>_Data.MDF and <db>_Log.LDF there (one line naming
 '   the database), and sp_attach_db of a new name makes a copy of the database its file names.
 '   --verbose logs every statement and its PostgreSQL form to stderr.
 '
@@ -47,6 +47,8 @@ Module Program
                 Return 2
             End If
             cfg.EnsureDatabase("master")
+            ' A server's data folder exists while it runs (the program changes into it before detaching).
+            If cfg.DataDir <> "" Then Directory.CreateDirectory(cfg.DataDir)
             Call New TdsServer(cfg, port).Run()
             Return 0
         Catch ex As Exception
