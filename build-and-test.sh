@@ -24,10 +24,18 @@ PIDS=$(cat "$CXC_TRABAJO"/*.pid 2>/dev/null || true)
 trap 'kill $PIDS 2>/dev/null || true' EXIT
 
 RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 2>/dev/null || ls -d /root/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
-set +e
-(cd "$CXC_TRABAJO" && timeout ${CXC_TIEMPO:-2400} xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER/xunit.console.exe" "$RAIZ/tests/bin/Debug/net48/Tests.dll" -parallel none -noshadow -verbose -xml "$CXC_TRABAJO/resultados.xml")
-RC=$?
-set -e
+# The runner's results file is the verdict: Mono may hang while the runner exits, so once the results are
+# written the runner gets a little time to end and is then stopped.
+rm -f "$CXC_TRABAJO/resultados.xml"
+(cd "$CXC_TRABAJO" && exec xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER/xunit.console.exe" "$RAIZ/tests/bin/Debug/net48/Tests.dll" -parallel none -noshadow -noappdomain -verbose -xml "$CXC_TRABAJO/resultados.xml") &
+CORRIDA=$!
+LIMITE=$((SECONDS + ${CXC_TIEMPO:-2400}))
+while kill -0 $CORRIDA 2>/dev/null && [ $SECONDS -lt $LIMITE ]; do
+  if [ -z "${ESCRITO:-}" ] && [ -s "$CXC_TRABAJO/resultados.xml" ]; then ESCRITO=1; LIMITE=$((SECONDS + 20)); fi
+  sleep 1
+done
+pkill -P $CORRIDA 2>/dev/null || true
+pkill -f "xunit.console.exe $RAIZ/tests" 2>/dev/null || true
 python3 - "$CXC_TRABAJO/resultados.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
@@ -36,7 +44,8 @@ try:
     f = sum(int(a.get('failed', 0)) + int(a.get('errors', 0)) for a in r.iter('assembly'))
     s = sum(int(a.get('skipped', 0)) for a in r.iter('assembly'))
     print(f"{p} passed, {f} failed, {s} skipped")
+    sys.exit(0 if p > 0 and f == 0 else 1)
 except Exception as e:
     print("0 passed, 1 failed")
+    sys.exit(1)
 PY
-exit $RC

@@ -465,4 +465,54 @@ Public Class ReportesTests
             frm.Dispose()
         End Using
     End Sub
+
+    ''' <summary>En las facturas de la base de facturacion elige con doble clic el segundo renglon.</summary>
+    Private Function ElegirFactura(ByVal f As Form) As Boolean
+        Dim d = DirectCast(f, frmCxc_FacturasDetalle)
+        mFormas.Add(f)
+        f.BeginInvoke(New MethodInvoker(Sub()
+                                            d.grdCdx.CurrentRowIndex = 1
+                                            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.grdCdx, {EventArgs.Empty})
+                                        End Sub))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Reportes > Documentos, Referencia: con el documento A1 elegido en la rejilla, "Consultar facturas"
+    ''' abre las facturas de la base de facturacion; la elegida con doble clic pasa a la referencia y
+    ''' Actualizar la graba en el documento.
+    ''' </summary>
+    <Fact>
+    Public Sub Documentos_asigna_a_un_documento_la_factura_elegida_como_referencia()
+        Using v As New Vigia()
+            Dim frm = Preparar(v)
+            Prueba.Vaciar("BDRfc", "RfcFacturas", "RfcClientes", "RfcCardex")
+            Prueba.Ejecutar("BDRfc", "INSERT INTO RfcCardex VALUES (@p0)", Today.AddDays(-10))
+            Prueba.Ejecutar("BDRfc", "INSERT INTO RfcCardex VALUES (@p0)", Today)
+            Dim strInsert As String = "INSERT INTO RfcFacturas (RfcFacturas_Factura, RfcFacturas_Fecha, RfcFacturas_Cli, RfcFacturas_Subtotal, RfcFacturas_Iva, RfcFacturas_Propina, RfcFacturas_IepNet, RfcFacturas_Tip, RfcFacturas_Sfg, RfcFacturas_CreCon) VALUES (@p0, @p1, @p2, @p3, @p4, 0, 0, 'F', '0', '1')"
+            Prueba.Ejecutar("BDRfc", strInsert, 701, Today.AddDays(-5), "00001", 100D, 16D)
+            Prueba.Ejecutar("BDRfc", strInsert, 702, Today, "00001", 200D, 32D)
+            Abrir(v, frm.DocumentosToolStripMenuItem1, Sub(f)
+                                                           Dim c = DirectCast(f, frmCxc_ConsultarDocs)
+                                                           Click(c.NuevoToolStripButton)
+                                                           Click(c.CalcularToolStripButton1)
+                                                           Esperar(c.Bw1)
+                                                           Dim dav = DirectCast(c.grdDoc.DataSource, DataView)
+                                                           For i As Integer = 0 To dav.Count - 1
+                                                               If CStr(dav(i)("aDoc")).Trim = "A1" Then c.grdDoc.CurrentRowIndex = i
+                                                           Next
+                                                           Click(c.ReferenciaToolStripButton2)
+                                                           Assert.True(c.GroupBox11.Visible)
+                                                           Assert.Equal("A1", c.txtDocX.Text.Trim)
+                                                           v.Manejador = AddressOf ElegirFactura
+                                                           Click(c.ToolStripMenuItem1)
+                                                           Assert.Equal("702", c.txtRefX.Text)
+                                                           c.btnActualizar.PerformClick()
+                                                       End Sub)
+            Assert.Equal(702, CInt(Prueba.Escalar("BDCxc", "SELECT CxcDoc_Ref FROM CxcDoc WHERE CxcDoc_Doc = @p0", "A1")))
+            Assert.Equal(0, CInt(Prueba.Escalar("BDCxc", "SELECT CxcDoc_Ref FROM CxcDoc WHERE CxcDoc_Doc = @p0", "A2")))
+            Assert.Equal("", v.Todo())
+            frm.Dispose()
+        End Using
+    End Sub
 End Class
