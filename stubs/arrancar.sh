@@ -7,9 +7,10 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 CXC_TRABAJO=${CXC_TRABAJO:-$(mktemp -d)}
+CXC_SQLSERVER=${CXC_SQLSERVER:-127.0.0.1,1433}
 PUERTO=${CXC_SQLSERVER##*,}
 [ "$PUERTO" = "$CXC_SQLSERVER" ] && PUERTO=1433
-mkdir -p "${CXC_CORREO:=$CXC_TRABAJO/correo}"
+mkdir -p "$CXC_TRABAJO" "${CXC_CORREO:=$CXC_TRABAJO/correo}"
 
 if ! pg_lsclusters -h | grep -q online; then
   VER=$(pg_lsclusters -h | awk 'NR==1{print $1}')
