@@ -277,7 +277,7 @@ Partial Public Class frmCxc_ManParametros
         modBanco = txtBan.Text
         modPolCar = txtPolCar.Text
         modPolAbo = txtPolAbo.Text
-        Call Agregar_espacios()
+        Call Agregar_espacios((txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim).Trim)
         modCtaIva = strCtaContab
         modNomCtaIva = lblDesc.Text
         Try
@@ -287,7 +287,7 @@ Partial Public Class frmCxc_ManParametros
         End Try
         modPiva = decIva
         modForRec = txtRec.Text
-        Call Agregar_espaciosx()
+        Call Agregar_espacios((txtCc1x.Text.Trim & txtCc2x.Text.Trim & txtCc3x.Text.Trim & txtCc4x.Text.Trim).Trim)
         modCtaIva2 = strCtaContab
         modNomCtaIva2 = lblDescX.Text
         modClaveLicenciaAlt = txtLicAlt.Text.Trim
@@ -565,9 +565,16 @@ Partial Public Class frmCxc_ManParametros
     End Sub
 
     Private Sub Verifica_Cc()
-        strClave = (txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim).Trim
+        Verifica_Cuenta(txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim, txtCc1)
+    End Sub
+    ''' <summary>
+    ''' Valida la cuenta de cuatro segmentos: sus cuentas superiores, que no tenga subcuentas y que exista.
+    ''' Sin cuenta regresa el foco al primer segmento. La usan la cuenta de iva y la de iva 2.
+    ''' </summary>
+    Private Sub Verifica_Cuenta(ByVal strCve As String, ByVal txtPrimero As TextBox)
+        strClave = strCve.Trim
         If Len(strClave) <> 0 Then
-            Call Agregar_espacios()
+            Call Agregar_espacios(strClave)
             bolExisteNivInf = True
             Select Case Len(strClave)
                 Case 8
@@ -605,11 +612,11 @@ Partial Public Class frmCxc_ManParametros
             End Select
             Call Leer_CtaContab()
         Else
-            txtCc1.Focus()
+            txtPrimero.Focus()
         End If
     End Sub
-    Private Sub Agregar_espacios()
-        strClave = (txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim).Trim
+    Private Sub Agregar_espacios(ByVal strCve As String)
+        strClave = strCve
         strCtaContab = ""
         Select Case Len(strClave)
             Case 1, 2, 4
@@ -662,45 +669,28 @@ Partial Public Class frmCxc_ManParametros
             MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
-    Private Sub Exhibe_Mayor()
-        strCtaContab = txtCc1.Text
-        strNomCta = "EXEC sp_NomMayor @Cta"
+    ''' <summary>Muestra en lbl el nombre de la cuenta strCta que da el procedimiento strSp de su nivel.</summary>
+    Private Sub Exhibe_NomCta(ByVal strCta As String, ByVal strSp As String, ByVal lbl As Label)
+        strCtaContab = strCta
+        strNomCta = "EXEC " & strSp & " @Cta"
         Call Leer_NomCta()
         If strCtaM123 <> Nothing Then
-            lblDesc.Text = strCtaM123.Trim
+            lbl.Text = strCtaM123.Trim
         Else
-            lblDesc.Text = ""
+            lbl.Text = ""
         End If
+    End Sub
+    Private Sub Exhibe_Mayor()
+        Exhibe_NomCta(txtCc1.Text, "sp_NomMayor", lblDesc)
     End Sub
     Private Sub Exhibe_Sub1()
-        strCtaContab = txtCc1.Text & " " & txtCc2.Text
-        strNomCta = "EXEC sp_NomSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDesc.Text = strCtaM123.Trim
-        Else
-            lblDesc.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1.Text & " " & txtCc2.Text, "sp_NomSub", lblDesc)
     End Sub
     Private Sub Exhibe_Sub2()
-        strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text
-        strNomCta = "EXEC sp_NomSubSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDesc.Text = strCtaM123.Trim
-        Else
-            lblDesc.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text, "sp_NomSubSub", lblDesc)
     End Sub
     Private Sub Exhibe_Sub3()
-        strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text
-        strNomCta = "EXEC sp_NomSubSubSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDesc.Text = strCtaM123.Trim
-        Else
-            lblDesc.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text, "sp_NomSubSubSub", lblDesc)
     End Sub
 #End Region
 
@@ -894,62 +884,7 @@ Partial Public Class frmCxc_ManParametros
     End Sub
 
     Private Sub Verifica_Ccx()
-        strClave = (txtCc1x.Text.Trim & txtCc2x.Text.Trim & txtCc3x.Text.Trim & txtCc4x.Text.Trim).Trim
-        If Len(strClave) <> 0 Then
-            Call Agregar_espaciosx()
-            bolExisteNivInf = True
-            Select Case Len(strClave)
-                Case 8
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,9) = @Cta AND LEN(CntCat_Clave) = 14"
-                    Call Leer_NivelInf()
-                Case 12
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    strNivInf = "SELECT * FROM CntCat WHERE LEFT(CntCat_Clave,14) = @Cta AND LEN(CntCat_Clave) = 19"
-                    Call Leer_NivelInf()
-                Case 16
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    strCtaContabAnt = strCtaContab
-                    strCtaContab = Mid(strCtaContab, 1, 4) & " " & Mid(strCtaContab, 6, 4) & " " & Mid(strCtaContab, 11, 4)
-                    Call Leer_CtaContab()
-                    strCtaContab = strCtaContabAnt
-                    bolExisteNivInf = False
-            End Select
-            Call Leer_CtaContab()
-        Else
-            txtCc1x.Focus()
-        End If
-    End Sub
-    Private Sub Agregar_espaciosx()
-        strClave = (txtCc1x.Text.Trim & txtCc2x.Text.Trim & txtCc3x.Text.Trim & txtCc4x.Text.Trim).Trim
-        strCtaContab = ""
-        Select Case Len(strClave)
-            Case 1, 2, 4
-                strCtaContab = Mid(strClave, 1, 4)
-            Case 8
-                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
-            Case 12
-                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4) & " " & Mid(strClave, 9, 4)
-            Case 16
-                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4) & " " & Mid(strClave, 9, 4) & " " & Mid(strClave, 13, 4)
-        End Select
+        Verifica_Cuenta(txtCc1x.Text.Trim & txtCc2x.Text.Trim & txtCc3x.Text.Trim & txtCc4x.Text.Trim, txtCc1x)
     End Sub
     Private Sub mnuConCatCtax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConCatCtax.Click
         Try
@@ -992,44 +927,16 @@ Partial Public Class frmCxc_ManParametros
         End Try
     End Sub
     Private Sub Exhibe_Mayorx()
-        strCtaContab = txtCc1x.Text
-        strNomCta = "EXEC sp_NomMayor @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDescX.Text = strCtaM123.Trim
-        Else
-            lblDescX.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1x.Text, "sp_NomMayor", lblDescX)
     End Sub
     Private Sub Exhibe_Sub1x()
-        strCtaContab = txtCc1x.Text & " " & txtCc2x.Text
-        strNomCta = "EXEC sp_NomSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDescX.Text = strCtaM123.Trim
-        Else
-            lblDescX.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1x.Text & " " & txtCc2x.Text, "sp_NomSub", lblDescX)
     End Sub
     Private Sub Exhibe_Sub2x()
-        strCtaContab = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text
-        strNomCta = "EXEC sp_NomSubSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDescX.Text = strCtaM123.Trim
-        Else
-            lblDescX.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text, "sp_NomSubSub", lblDescX)
     End Sub
     Private Sub Exhibe_Sub3x()
-        strCtaContab = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text & " " & txtCc4x.Text
-        strNomCta = "EXEC sp_NomSubSubSub @Cta"
-        Call Leer_NomCta()
-        If strCtaM123 <> Nothing Then
-            lblDescX.Text = strCtaM123.Trim
-        Else
-            lblDescX.Text = ""
-        End If
+        Exhibe_NomCta(txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text & " " & txtCc4x.Text, "sp_NomSubSubSub", lblDescX)
     End Sub
 #End Region
 
