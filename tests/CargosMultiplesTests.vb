@@ -27,29 +27,11 @@ Public Class CargosMultiplesTests
     ''' </summary>
     Private Function Registrar(ByVal accion As Action(Of frmCxc_MovimientosMult), Optional ByVal otras As Func(Of Form, Boolean) = Nothing) As Vigia
         Dim v As New Vigia()
-        Dim frmMenu As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
-        Dim falla As Exception = Nothing
-        v.Mensajes.Clear()
-        v.Manejador = Function(f)
-                          If TypeOf f Is frmCxc_MovimientosMult Then
-                              Dim frm As frmCxc_MovimientosMult = DirectCast(f, frmCxc_MovimientosMult)
-                              f.BeginInvoke(New MethodInvoker(Sub()
-                                                                  Try
-                                                                      accion(frm)
-                                                                  Catch ex As Exception
-                                                                      falla = ex
-                                                                  End Try
-                                                                  frm.Close()
-                                                              End Sub))
-                              Return True
-                          End If
-                          Return otras IsNot Nothing AndAlso otras(f)
-                      End Function
-        frmMenu.CargosMúltiplesToolStripMenuItem.PerformClick()
-        v.Dispose()
-        frmMenu.Timer1.Enabled = False
-        frmMenu.Dispose()
-        If falla IsNot Nothing Then Throw New Exception("Dentro de la forma: " & falla.Message & vbLf & v.Todo(), falla)
+        Try
+            Menu.EnForma(Of frmCxc_MovimientosMult)(v, Function(m) m.CargosMúltiplesToolStripMenuItem, accion, otras)
+        Finally
+            v.Dispose()
+        End Try
         Return v
     End Function
 

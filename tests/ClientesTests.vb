@@ -34,31 +34,7 @@ Public Class ClientesTests
     ''' (ShowDialog); otras ventanas modales pasan a fnOtras. Al terminar la forma se cierra.
     ''' </summary>
     Private Sub EnClientes(ByVal v As Vigia, ByVal accion As Action(Of frmCxc_AltaClientes), Optional ByVal fnOtras As Func(Of Form, Boolean) = Nothing)
-        Dim frmMenu As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
-        Dim falla As Exception = Nothing
-        Dim bolVista As Boolean
-        v.Manejador = Function(f)
-                          If TypeOf f Is frmCxc_AltaClientes Then
-                              If bolVista Then Return True
-                              bolVista = True
-                              Dim frm As frmCxc_AltaClientes = DirectCast(f, frmCxc_AltaClientes)
-                              f.BeginInvoke(New MethodInvoker(Sub()
-                                                                  Try
-                                                                      accion(frm)
-                                                                  Catch ex As Exception
-                                                                      falla = ex
-                                                                  End Try
-                                                                  frm.Close()
-                                                              End Sub))
-                              Return True
-                          End If
-                          Return fnOtras IsNot Nothing AndAlso fnOtras(f)
-                      End Function
-        frmMenu.ClientesToolStripMenuItem.PerformClick()
-        frmMenu.Timer1.Enabled = False
-        frmMenu.Dispose()
-        Assert.True(bolVista, "no se abrio la forma de clientes")
-        If falla IsNot Nothing Then Throw New Exception("falla dentro de la forma: " & falla.ToString, falla)
+        Menu.EnForma(Of frmCxc_AltaClientes)(v, Function(m) m.ClientesToolStripMenuItem, accion, fnOtras)
     End Sub
 
     ''' <summary>Escribe la clave del cliente como lo haria el usuario (al completar 5 digitos la forma lo busca).</summary>

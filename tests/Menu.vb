@@ -61,4 +61,38 @@ Public Module Menu
         If vigia Is Nothing Then v.Dispose()
         Return frm
     End Function
+
+    ''' <summary>
+    ''' Abre el menu con la vigia v, hace clic en el elemento que da fnElemento y, dentro de la forma T que
+    ''' este abre (ShowDialog), corre accion y la cierra; las demas ventanas modales pasan a fnOtras. Lo que
+    ''' falle dentro de la forma se lanza al volver.
+    ''' </summary>
+    Public Sub EnForma(Of T As Form)(ByVal v As Vigia, ByVal fnElemento As Func(Of frmCxc_MenuPrincipal, ToolStripItem), ByVal accion As Action(Of T), Optional ByVal fnOtras As Func(Of Form, Boolean) = Nothing)
+        Dim frmMenu As frmCxc_MenuPrincipal = AbrirMenu(v)
+        Dim falla As Exception = Nothing
+        Dim bolVista As Boolean
+        v.Mensajes.Clear()
+        v.Manejador = Function(f)
+                          If TypeOf f Is T Then
+                              If bolVista Then Return True
+                              bolVista = True
+                              Dim frm As T = DirectCast(f, T)
+                              f.BeginInvoke(New MethodInvoker(Sub()
+                                                                  Try
+                                                                      accion(frm)
+                                                                  Catch ex As Exception
+                                                                      falla = ex
+                                                                  End Try
+                                                                  frm.Close()
+                                                              End Sub))
+                              Return True
+                          End If
+                          Return fnOtras IsNot Nothing AndAlso fnOtras(f)
+                      End Function
+        fnElemento(frmMenu).PerformClick()
+        frmMenu.Timer1.Enabled = False
+        frmMenu.Dispose()
+        If falla IsNot Nothing Then Throw New Exception("Dentro de la forma: " & falla.Message & vbLf & v.Todo(), falla)
+        Assert.True(bolVista, "no se abrio " & GetType(T).Name)
+    End Sub
 End Module

@@ -38,29 +38,11 @@ Public Class MovimientosTests
     ''' </summary>
     Private Function Registrar(ByVal accion As Action(Of frmCxc_Movimientos), Optional ByVal otras As Func(Of Form, Boolean) = Nothing) As Vigia
         Dim v As New Vigia()
-        Dim frmMenu As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
-        Dim falla As Exception = Nothing
-        v.Mensajes.Clear()
-        v.Manejador = Function(f)
-                          If TypeOf f Is frmCxc_Movimientos Then
-                              Dim frm As frmCxc_Movimientos = DirectCast(f, frmCxc_Movimientos)
-                              f.BeginInvoke(New MethodInvoker(Sub()
-                                                                  Try
-                                                                      accion(frm)
-                                                                  Catch ex As Exception
-                                                                      falla = ex
-                                                                  End Try
-                                                                  frm.Close()
-                                                              End Sub))
-                              Return True
-                          End If
-                          Return otras IsNot Nothing AndAlso otras(f)
-                      End Function
-        frmMenu.MovimientosToolStripMenuItem.PerformClick()
-        v.Dispose()
-        frmMenu.Timer1.Enabled = False
-        frmMenu.Dispose()
-        If falla IsNot Nothing Then Throw New Exception("Dentro de la forma: " & falla.Message & vbLf & v.Todo(), falla)
+        Try
+            Menu.EnForma(Of frmCxc_Movimientos)(v, Function(m) m.MovimientosToolStripMenuItem, accion, otras)
+        Finally
+            v.Dispose()
+        End Try
         Return v
     End Function
 
