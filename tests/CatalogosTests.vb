@@ -282,7 +282,7 @@ Public Class CatalogosTests
         Assert.Equal("001|NORTE CENTRO|1105 0001 0001|LOCALES|1|", Guion.Filas("BDOpe", "SELECT * FROM OpeZon ORDER BY 1"))
     End Sub
 
-    ''' <summary>Tablas de IVA, como las abre Alta de ivas de la forma de clientes.</summary>
+    ''' <summary>Tablas de IVA, como las abre Alta de ivas de la forma de clientes (la primera sin tocar el DIOT).</summary>
     <Fact>
     Public Sub Tablas_de_iva_alta_cambio_consulta_y_baja()
         Prueba.CrearBases()
@@ -291,7 +291,7 @@ Public Class CatalogosTests
         Using g As New Guion()
             g.AbrirMenu()
             g.Al(Of frmCxc_AltIva)(Sub(f)
-                                       f.txtCve.Text = "1" : f.txtIva.Text = "16" : Guion.Tecla(f.txtIva, Keys.Enter) : f.cmbDiot.SelectedIndex = 0
+                                       f.txtCve.Text = "1" : f.txtIva.Text = "16" : Guion.Tecla(f.txtIva, Keys.Enter)
                                        f.GuardarToolStripButton.PerformClick()
                                        f.txtCve.Text = "2" : f.txtIva.Text = "8" : Guion.Tecla(f.txtIva, Keys.Enter) : f.cmbDiot.SelectedIndex = 1
                                        f.GuardarToolStripButton.PerformClick()

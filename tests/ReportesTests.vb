@@ -305,6 +305,8 @@ Public Class ReportesTests
             Dim visor2 As frmCxc_ImpReportes = Nothing
             Abrir(v, frm.SaldoDeClientesToolStripMenuItem, Sub(f)
                                                                Dim c = DirectCast(f, frmCxc_ConsultarSaldos)
+                                                               Click(c.ImprimirToolStripButton)
+                                                               Assert.Equal(57.89D, Importe(Fila("aCli", "00001"), "aPor"))
                                                                c.txtGpo.Text = "001"
                                                                Click(c.ImprimirToolStripButton)
                                                                lst = Renglones()
@@ -313,6 +315,11 @@ Public Class ReportesTests
                                                                c.txtNombre.Text = "NADIE"
                                                                Click(c.ImprimirToolStripButton)
                                                                visor2 = mVisor
+                                                               c.txtNombre.Text = ""
+                                                               c.dtpFechaIni.Value = Today.AddDays(-25)
+                                                               Click(c.CalcularToolStripButton1)
+                                                               Click(c.ImprimirToolStripButton)
+                                                               Assert.Equal(600D, Importe(Fila("aCli", "00001"), "aIni"))
                                                            End Sub)
             Assert.Equal(1, lst.Count)
             Assert.Equal(1500D, Importe(dic, "aCar"))

@@ -4,8 +4,8 @@ Imports System.Net
 Public Class SeguridadCierreTests
     ''' <summary>
     ''' Dos reportes de catalogo dejan renglones en la bitacora; Consultar Seguridad los muestra para hoy y
-    ''' los imprime (cyrRepSeguridad con el rango de fechas); Borrar Seguridad los borra tras confirmar y
-    ''' solo queda el registro del borrado.
+    ''' los imprime (cyrRepSeguridad con el rango de fechas; con un rango invalido no imprime); Borrar Seguridad
+    ''' los borra tras confirmar y solo queda el registro del borrado.
     ''' </summary>
     <Fact>
     Public Sub La_bitacora_se_consulta_se_imprime_y_se_borra()
@@ -37,6 +37,9 @@ Public Class SeguridadCierreTests
                                   f.BeginInvoke(New MethodInvoker(Sub()
                                                                       intVistos = DirectCast(s.grdSeg.DataSource, DataView).Count
                                                                       s.ImprimirToolStripButton.PerformClick()
+                                                                      s.dtpFechaIni.Value = Today.AddDays(1)
+                                                                      s.ImprimirToolStripButton.PerformClick()
+                                                                      s.UsuariosToolStripButton.PerformClick()
                                                                       s.Close()
                                                                   End Sub))
                               ElseIf TypeOf f Is frmCxc_BorrarSeguridad Then
@@ -82,7 +85,7 @@ Public Class SeguridadCierreTests
     ''' El cierre anual separa la base del año, la copia en la carpeta de datos del servidor con el nombre del
     ''' año siguiente y adjunta las dos; en la nueva quedan los documentos no pagados y la bitácora solo con el
     ''' cierre; los pagados también si el séptimo carácter del vector de parámetros lo pide; SegAnos recibe el
-    ''' año nuevo; el menú se cierra y muestra la pantalla final.
+    ''' año nuevo; el menú se oculta, muestra la pantalla final y después se cierra.
     ''' </summary>
     <Theory>
     <InlineData("0", 1)>
@@ -110,7 +113,7 @@ Public Class SeguridadCierreTests
                                                                   End Sub))
                                   Return True
                               End If
-                              If TypeOf f Is frmCxc_Fin Then bolFin = True
+                              If TypeOf f Is frmCxc_Fin Then bolFin = Not frm.IsDisposed
                               Return Menu.Contestar(f, Menu.Clave)
                           End Function
             Try

@@ -45,9 +45,9 @@ Public Class frmCxc_AltIva
         strIva = ""
         ' MsgErr must be filled before ValidaDesc indexes it.
         Msg_Error()
+        Carga_CmbIva()
         Inicializar_camposTxt()
         ActivarInactivar_campos(False)
-        Carga_CmbIva()
         'REDIMENCIONAR_FORMA_(X/Y)
         Dim Formulario = New claseResizeForm()
         Formulario.ResizeForm(Me, mWidht, mHeight)
@@ -171,8 +171,6 @@ Public Class frmCxc_AltIva
         ' Clearing the key fires TextChanged with length 0, which does not start a lookup.
         txtCve.Text = ""
         txtIva.Text = ""
-        ' Needs items in the combo. In Load this runs before Carga_CmbIva, while the designer
-        ' items are still there.
         cmbDiot.SelectedIndex = 0
         strDiot = "0"
         ErrorProv.SetError(txtIva, "")

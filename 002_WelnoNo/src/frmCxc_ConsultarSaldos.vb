@@ -485,6 +485,7 @@ Public Class frmCxc_ConsultarSaldos
             modNomCli = "Nombre fiscal del cliente"
             mPorcTot = decPorcTot
             modRep = 21
+            grdCli.BindingContext(davCli).EndCurrentEdit()
             modDataView = davCli
             ImprimiReportes = New frmCxc_ImpReportes
             ImprimiReportes.ShowDialog()

@@ -85,9 +85,13 @@ Public Class frmCxc_ConsultarSeguridad
         If dtpFechaIni.Value.Date > dtpFechaFin.Value.Date Then
             Microsoft.VisualBasic.Beep()
             ErrorProv.SetError(dtpFechaFin, "Rango de fecha inválido")
+            ImprimirToolStripButton.Enabled = False
+            UsuariosToolStripButton.Enabled = False
             Exit Sub
         End If
         ErrorProv.SetError(dtpFechaFin, "")
+        ImprimirToolStripButton.Enabled = True
+        UsuariosToolStripButton.Enabled = True
         Try
             cnnBDCxc.ConnectionString = modstrcnnBDCxc
             cnnBDCxc.Open()
@@ -149,6 +153,9 @@ Public Class frmCxc_ConsultarSeguridad
 
     Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton.Click
         Dim ImprimiReportes As frmCxc_ImpReportes
+        If Not ImprimirToolStripButton.Enabled Then
+            Exit Sub
+        End If
         Cursor.Current = Cursors.WaitCursor
         Try
             If davSeg.Count = 0 Then
@@ -172,6 +179,9 @@ Public Class frmCxc_ConsultarSeguridad
 
     Private Sub UsuariosToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsuariosToolStripButton.Click
         Dim ImprimiReportes As frmCxc_ImpReportes
+        If Not UsuariosToolStripButton.Enabled Then
+            Exit Sub
+        End If
         Cursor.Current = Cursors.WaitCursor
         Try
             If davSeg.Count = 0 Then

@@ -33,12 +33,12 @@ Partial Public Class frmCxc_MenuPrincipal
         ' The label is set again after Nombre_Mes recomputes modNomMes from the padded month.
         lblNomMes.Text = modNomMes
         Cursor.Current = Cursors.Default
-        ' After a completed year-end closing, the menu hides and closes before the final dialog is
-        ' shown modally.
+        ' After a completed year-end closing, the menu hides, the final dialog is shown modally and
+        ' then the menu closes, which ends the program.
         If mCieAnu = 1 Then
             Me.Visible = False
-            Me.Close()
             frmfin.ShowDialog()
+            Me.Close()
         End If
     End Sub
 
