@@ -91,7 +91,7 @@ Public Class CargosMultiplesTests
     ''' <summary>
     ''' Tres cargos mensuales de 1,000 con un anticipo de 500: quedan el anticipo y los tres documentos con sus
     ''' cargos, vencidos el mismo dia de cada mes desde el primer vencimiento, y al volver a teclear el cliente
-    ''' su saldo es la suma.
+    ''' su saldo es la suma; Consultar folio fiscal abre el sistema de facturacion (aqui no instalado).
     ''' </summary>
     <Fact>
     Public Sub Registra_tres_cargos_mensuales_con_anticipo_y_muestra_el_saldo()
@@ -101,9 +101,11 @@ Public Class CargosMultiplesTests
                                        Cargos(frm, "1000", New Date(2026, 4, 10), True)
                                        frm.txtCli.Text = Cliente
                                        strSaldo = frm.lblSal.Text
+                                       frm.ConsultarFolioFiscalUUIDCFDIToolStripMenuItem.PerformClick()
                                    End Sub)
-        Assert.Equal(1, v.Mensajes.Count)
-        Assert.Contains("Anticipo por 500.00", v.Todo())
+        Assert.Equal(2, v.Mensajes.Count)
+        Assert.Contains("Anticipo por 500.00", v.Mensajes(0))
+        Assert.Equal("No está instalado el sistema de facturación", v.Mensajes(1))
         RevisarCargos(New Date(2026, 3, 10), New Date(2026, 4, 10), New Date(2026, 5, 10), New Date(2026, 6, 10))
         Assert.Equal("3,500.00", strSaldo)
     End Sub

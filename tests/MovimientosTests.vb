@@ -170,7 +170,8 @@ Public Class MovimientosTests
 
     ''' <summary>
     ''' Con la interfase a contabilidad (posicion 1) el cargo y el pago dejan su poliza en BDCnt (CntPol y sus
-    ''' partidas en CntCdx) y su clave en CxcCdx; Imprimir manda tambien la poliza (reporte 47).
+    ''' partidas en CntCdx) y su clave en CxcCdx; Imprimir manda tambien la poliza (reporte 47). Un banco que no
+    ''' existe no deja a la vista los datos del anterior.
     ''' </summary>
     <Fact>
     Public Sub Con_la_interfase_graba_la_poliza_en_contabilidad()
@@ -180,12 +181,16 @@ Public Class MovimientosTests
         Prueba.Ejecutar("BDCnt", "INSERT INTO ChpBan (ChpBan_Num, ChpBan_Nom, ChpBan_CtaBco, ChpBan_CtaCnt) VALUES (@p0, @p1, @p2, @p3)", "01", "BANCO UNO", "123456", "1102 0001")
         Dim strPoliza As String = Path.Combine(Reportes(), "cyrPoliza2.txt")
         If File.Exists(strPoliza) Then File.Delete(strPoliza)
+        Dim strBanco As String = ""
         Dim v As Vigia = Registrar(Sub(frm)
                                        Movimiento(frm, "001", "101", "1000")
                                        Movimiento(frm, "101", "101", "300")
                                        frm.ImprimirToolStripButton.PerformClick()
+                                       frm.txtBan.Text = "01" : strBanco = frm.lblNombreBanco.Text
+                                       frm.txtBan.Text = "03" : strBanco &= "|" & frm.lblNombreBanco.Text & frm.lblCuentaBanco.Text & frm.lblSaldo.Text
                                    End Sub)
         Assert.Equal("", v.Todo())
+        Assert.Equal("BANCO UNO|", strBanco)
         Dim strMes As String = Format(Today.Month, "00")
         Dim datPol As DataTable = Prueba.Tabla("BDCnt", "SELECT CntPol_Clave FROM CntPol ORDER BY CntPol_Clave")
         Assert.Equal(2, datPol.Rows.Count)
@@ -269,21 +274,30 @@ Public Class MovimientosTests
         Assert.Equal(New Date(2025, 11, 20), CDate(datCdx.Rows(0)("CxcCdx_Fec")))
     End Sub
 
-    ''' <summary>Registrar Creditos Pos da de alta como cargo (origen PDV) cada credito del punto de venta.</summary>
+    ''' <summary>
+    ''' Registrar Creditos Pos da de alta como cargo (origen PDV) cada credito del punto de venta; con la
+    ''' interfase, la venta de un credito con cuenta propia va a esa cuenta con su nombre y la del siguiente a la
+    ''' del tipo de cargo.
+    ''' </summary>
     <Fact>
     Public Sub Registra_los_creditos_del_punto_de_venta_como_cargos()
-        Preparar("0")
+        Preparar("1")
+        Prueba.Ejecutar("BDCnt", "INSERT INTO CntTipPol VALUES (@p0, @p1)", "PF", "FACTURAS")
+        Prueba.Ejecutar("BDCnt", "INSERT INTO CntTipPol VALUES (@p0, @p1)", "PI", "INGRESOS")
+        Prueba.Ejecutar("BDCnt", "DELETE FROM CntCat WHERE CntCat_Clave = @p0", "4300 0001")
+        Prueba.Ejecutar("BDCnt", "INSERT INTO CntCat VALUES (@p0, @p1)", "4300 0001", "VENTAS POS")
         Prueba.Vaciar("BDCxc", "CxcCre")
-        Prueba.Ejecutar("BDCxc", "INSERT INTO CxcCre (CxcCre_Fol, CxcCre_Reg, CxcCre_Cli, CxcCre_Cta, CxcCre_Loc, CxcCre_Fec, CxcCre_Cgo, CxcCre_Cre) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
-                        "00000777", "00001", Cliente, "000001", "001", New Date(2026, 3, 2), 450D, 450D)
+        Dim strInsert As String = "INSERT INTO CxcCre (CxcCre_Fol, CxcCre_Reg, CxcCre_Cli, CxcCre_Cnt, CxcCre_Cta, CxcCre_Loc, CxcCre_Fec, CxcCre_Cgo, CxcCre_Cre) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)"
+        Prueba.Ejecutar("BDCxc", strInsert, "00000776", "00001", Cliente, "4300 0001", "000001", "001", New Date(2026, 3, 2), 116D, 116D)
+        Prueba.Ejecutar("BDCxc", strInsert, "00000777", "00001", Cliente, Nothing, "000001", "001", New Date(2026, 3, 2), 450D, 450D)
         Dim v As Vigia = Registrar(Sub(frm) frm.mnuRegCrePos.PerformClick())
-        Assert.Contains("Se registraron 1 créditos Pos.", v.Todo())
-        Dim datDoc As DataTable = Prueba.Tabla("BDCxc", "SELECT CxcDoc_Cve, CxcDoc_Imp, CxcDoc_Erp FROM CxcDoc")
-        Assert.Equal(1, datDoc.Rows.Count)
+        Assert.Contains("Se registraron 2 créditos Pos.", v.Todo())
+        Dim datDoc As DataTable = Prueba.Tabla("BDCxc", "SELECT CxcDoc_Cve, CxcDoc_Imp, CxcDoc_Erp FROM CxcDoc WHERE CxcDoc_Doc = @p0", "00000777")
         Assert.Equal("0000077701", datDoc.Rows(0)("CxcDoc_Cve").ToString.Trim)
         Assert.Equal(450D, CDec(datDoc.Rows(0)("CxcDoc_Imp")))
         Assert.Equal("PDV", datDoc.Rows(0)("CxcDoc_Erp").ToString.Trim)
-        Assert.Equal(450D, CDec(Prueba.Escalar("BDCxc", "SELECT CxcCdx_Deb FROM CxcCdx")))
+        Assert.Equal(450D, CDec(Prueba.Escalar("BDCxc", "SELECT CxcCdx_Deb FROM CxcCdx WHERE CxcCdx_Doc = @p0", "00000777")))
+        Assert.Equal("4300 0001|VENTAS POS|97.44;4100 0001|VENTAS|378.00", Guion.Filas("BDCnt", "SELECT CntCdx_Cta, CntCdx_Nom, CntCdx_Hab FROM CntCdx WHERE LEFT(CntCdx_Cta, 1) = '4' ORDER BY CntCdx_Con"))
     End Sub
 
     ''' <summary>Un cargo ya registrado (documento y movimiento), como lo deja la forma.</summary>

@@ -1250,11 +1250,29 @@ Partial Public Class frmCxc_Movimientos
     ''' (amount aCgo when it has no credit), otherwise only credits (aCre); 18 creates no journal;
     ''' 19 creates one journal for all of them.
     ''' </summary>
+    ''' <summary>The name of the account in CntCat ("" when it does not exist).</summary>
+    Private Function Nombre_Cuenta(ByVal strCta As String) As String
+        Nombre_Cuenta = ""
+        Try
+            cnnBDCnt.ConnectionString = modstrcnnBDCnt
+            cnnBDCnt.Open()
+            cmdCnt = New SqlCommand("SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave = @Cve", cnnBDCnt)
+            cmdCnt.Parameters.AddWithValue("@Cve", strCta)
+            Nombre_Cuenta = Convert.ToString(cmdCnt.ExecuteScalar).Trim
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            cmdCnt.Dispose()
+            cnnBDCnt.Close()
+            cnnBDCnt.Dispose()
+        End Try
+    End Function
     Private Sub Registrar_CreditosPos()
         Dim datCre As New DataTable
         Dim intKont As Integer = 0
         Dim bolPol As Boolean = (staCnx = "1" And Mid(modVecCxc, 18, 1) <> "1")
         Dim bolUnaPol As Boolean = (Mid(modVecCxc, 19, 1) = "1")
+        Dim strCtaTip As String = "", strNomTip As String = ""
         Respuesta = MessageBox.Show("Este proceso:" & vbCr & "1. Lee los créditos del punto de venta (CxcCre)." & vbCr & _
                                     "     a. El cliente debe existir en CxC." & vbCr & "     b. El importe debe ser mayor de 0." & vbCr & _
                                     "2. Registra el documento en CXC si no existe." & vbCr & "     PDV -> CXC" & vbCr & vbCr & "Confirmar...", _
@@ -1273,8 +1291,8 @@ Partial Public Class frmCxc_Movimientos
             darTip = cmdDatos.ExecuteReader
             If darTip.Read Then
                 strTipoMov = darTip(0).ToString.Trim
-                strCtaContabTip = darTip(2).ToString.Trim
-                strNomCtaContabTip = darTip(3).ToString.Trim
+                strCtaTip = darTip(2).ToString.Trim
+                strNomTip = darTip(3).ToString.Trim
             End If
             darTip.Close()
         Catch ex As Exception
@@ -1327,7 +1345,13 @@ Partial Public Class frmCxc_Movimientos
                     If bolPol Then
                         decIva = decImp * (modPiva / 100)
                         strCon = strDes
-                        If dr1("aCnt").ToString.Trim <> "" Then strCtaContabTip = dr1("aCnt").ToString.Trim
+                        ' Cada crédito parte de la cuenta del tipo de cargo; si trae la suya, con su nombre.
+                        strCtaContabTip = strCtaTip
+                        strNomCtaContabTip = strNomTip
+                        If dr1("aCnt").ToString.Trim <> "" Then
+                            strCtaContabTip = dr1("aCnt").ToString.Trim
+                            strNomCtaContabTip = Nombre_Cuenta(strCtaContabTip)
+                        End If
                         Call Crear_PolizaContab()
                         If Not bolUnaPol Then Call Grabar_poliza()
                     End If
@@ -1441,6 +1465,11 @@ Partial Public Class frmCxc_Movimientos
                 Else
                     Beep()
                     ErrorProv.SetError(txtBan, "No existe el banco")
+                    lblNombreBanco.Text = ""
+                    lblSucursalBanco.Text = ""
+                    lblCuentaBanco.Text = ""
+                    lblCtaContab.Text = ""
+                    lblSaldo.Text = ""
                 End If
             End If
         End If

@@ -404,7 +404,7 @@ Partial Public Class frmCxc_Movimientos
 
     Dim decIvaPol As Decimal
 
-    Dim strDirZalvirio As String
+    Dim strDirZalvirio As String = "\Sistemas SIERRA"
 #End Region
 
 

@@ -145,6 +145,7 @@ Partial Public Class frmCxc_MovimientosMult
     Dim Respuesta
 
     Dim strPf As String
+    Dim strDirZalvirio As String = "\Sistemas SIERRA"
 
     Dim datFec As Date
     Dim datVen As Date
@@ -435,11 +436,13 @@ Partial Public Class frmCxc_MovimientosMult
     End Sub
 
     Private Sub ConsultarFolioFiscalUUIDCFDIToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarFolioFiscalUUIDCFDIToolStripMenuItem.Click
+        ' El sistema de facturación en modo consulta, como en frmCxc_Movimientos.
         Cursor.Current = Cursors.WaitCursor
         Try
-            Process.Start("http://www.sat.gob.mx/")
+            System.Diagnostics.Process.Start(strPf & strDirZalvirio & "\Facturación Rfc\ZalvirioRfc.exe", "3").WaitForExit()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            Beep()
+            MessageBox.Show("No está instalado el sistema de facturación", "Software no instalado", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
