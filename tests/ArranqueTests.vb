@@ -24,6 +24,7 @@ Public Class ArranqueTests
     ''' </summary>
     <Fact>
     Public Sub Detras_de_la_licencia_entra_el_usuario_y_abre_el_menu_con_sus_opciones()
+        Prueba.CrearBases()
         Dim strVector As String = "1" & "0" & New String("1"c, 98)
         Menu.PrepararSeguridad(strVector)
         Menu.PonerLicencia()

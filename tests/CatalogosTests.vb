@@ -10,7 +10,6 @@ Friend Class Guion
     Private ReadOnly pasos As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private Falla As Exception
     Private frmMenu As frmCxc_MenuPrincipal
-    Private strVecAntes As String
 
     ''' <summary>El menu principal detras de la licencia, con este guion atendiendo las ventanas.</summary>
     Public Function AbrirMenu() As frmCxc_MenuPrincipal
@@ -22,10 +21,10 @@ Friend Class Guion
 
     ''' <summary>
     ''' Antes de AbrirMenu: los parametros de Cxc con la interfase a contabilidad encendida (posicion 1 del
-    ''' vector); al terminar el guion el vector vuelve a como estaba.
+    ''' vector).
     ''' </summary>
     Public Sub InterfaseContable()
-        strVecAntes = CStr(Prueba.Escalar("BDCxc", "SELECT CxcPrm_Vec FROM CxcPrm"))
+        Dim strVecAntes As String = CStr(Prueba.Escalar("BDCxc", "SELECT CxcPrm_Vec FROM CxcPrm"))
         Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET CxcPrm_Vec = @p0", "1" & Mid(strVecAntes, 2))
     End Sub
 
@@ -110,7 +109,6 @@ Friend Class Guion
     Public Sub Dispose() Implements IDisposable.Dispose
         Vigia.Dispose()
         If frmMenu IsNot Nothing Then frmMenu.Dispose()
-        If strVecAntes IsNot Nothing Then Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET CxcPrm_Vec = @p0", strVecAntes)
     End Sub
 End Class
 

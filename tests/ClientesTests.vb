@@ -82,47 +82,43 @@ Public Class ClientesTests
         Dim strNomConsultado As String = Nothing
         Dim strCiuConsultada As String = Nothing
         Dim strEtiquetas As String = Nothing
-        ' Liga a contabilidad activa (posicion 1 del vector de parametros de Cxc), solo en esta prueba.
+        ' Liga a contabilidad activa (posicion 1 del vector de parametros de Cxc).
         Dim strVecAntes As String = CStr(Prueba.Escalar("BDCxc", "SELECT CxcPrm_Vec FROM CxcPrm"))
         Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET CxcPrm_Vec = @p0", "1" & Mid(strVecAntes, 2))
         Using v As New Vigia()
-            Try
-                EnClientes(v,
-                    Sub(frm)
-                        Clave(frm, "00001")
-                        Llenar(frm, "GODE561231GR8", "")
-                        strEtiquetas = String.Join("|", frm.lblCiu.Text, frm.lblGpo.Text, frm.lblZon.Text, frm.lblAge.Text, frm.lblIva.Text, frm.lblCveSat.Text, frm.lblSub2.Text)
-                        frm.GuardarToolStripButton.PerformClick()
-                        strAvisoNombre = frm.ErrorProv.GetError(frm.txtNom)
-                        frm.txtNom.Text = "DISTRIBUIDORA DEL NORTE"
-                        frm.GuardarToolStripButton.PerformClick()
+            EnClientes(v,
+                Sub(frm)
+                    Clave(frm, "00001")
+                    Llenar(frm, "GODE561231GR8", "")
+                    strEtiquetas = String.Join("|", frm.lblCiu.Text, frm.lblGpo.Text, frm.lblZon.Text, frm.lblAge.Text, frm.lblIva.Text, frm.lblCveSat.Text, frm.lblSub2.Text)
+                    frm.GuardarToolStripButton.PerformClick()
+                    strAvisoNombre = frm.ErrorProv.GetError(frm.txtNom)
+                    frm.txtNom.Text = "DISTRIBUIDORA DEL NORTE"
+                    frm.GuardarToolStripButton.PerformClick()
 
-                        Clave(frm, "00002")
-                        Llenar(frm, "PEMJ800101AB6", "COMERCIAL DEL SUR")
-                        frm.GuardarToolStripButton.PerformClick()
+                    Clave(frm, "00002")
+                    Llenar(frm, "PEMJ800101AB6", "COMERCIAL DEL SUR")
+                    frm.GuardarToolStripButton.PerformClick()
 
-                        Clave(frm, "00001")
-                        frm.txtNom.Text = "DISTRIBUIDORA DEL NORTE Y ASOCIADOS"
-                        frm.GuardarToolStripButton.PerformClick()
+                    Clave(frm, "00001")
+                    frm.txtNom.Text = "DISTRIBUIDORA DEL NORTE Y ASOCIADOS"
+                    frm.GuardarToolStripButton.PerformClick()
 
-                        frm.ConsultaToolStripButton.PerformClick()
-                        strNomConsultado = frm.txtNom.Text
-                        strCiuConsultada = frm.lblCiu.Text
-                        frm.BorrarToolStripButton.PerformClick()
-                    End Sub,
-                    Function(f)
-                        If TypeOf f Is frmCxc_ConsultaClientes Then
-                            Dim c As frmCxc_ConsultaClientes = DirectCast(f, frmCxc_ConsultaClientes)
-                            c.txtNombre.Text = "SUR"
-                            c.grdCli.CurrentRowIndex = 0
-                            f.BeginInvoke(New MethodInvoker(AddressOf c.InsertarToolStripButton.PerformClick))
-                            Return True
-                        End If
-                        Return False
-                    End Function)
-            Finally
-                Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET CxcPrm_Vec = @p0", strVecAntes)
-            End Try
+                    frm.ConsultaToolStripButton.PerformClick()
+                    strNomConsultado = frm.txtNom.Text
+                    strCiuConsultada = frm.lblCiu.Text
+                    frm.BorrarToolStripButton.PerformClick()
+                End Sub,
+                Function(f)
+                    If TypeOf f Is frmCxc_ConsultaClientes Then
+                        Dim c As frmCxc_ConsultaClientes = DirectCast(f, frmCxc_ConsultaClientes)
+                        c.txtNombre.Text = "SUR"
+                        c.grdCli.CurrentRowIndex = 0
+                        f.BeginInvoke(New MethodInvoker(AddressOf c.InsertarToolStripButton.PerformClick))
+                        Return True
+                    End If
+                    Return False
+                End Function)
             Assert.Equal("MEXICALI, BAJA CALIFORNIA|MAYOREO|CENTRO|AGENTE UNO|16.00|BANAMEX|CLIENTES 1105 0001 0001", strEtiquetas)
             Assert.Equal("Este campo requiere información", strAvisoNombre)
             Assert.Equal("COMERCIAL DEL SUR", strNomConsultado)

@@ -6,7 +6,6 @@ Imports System.Reflection
 ''' cobrar contra contabilidad, cada uno abierto desde su opcion del menu, con la interfase contable activa.
 ''' </summary>
 Public Class MantenimientoTests
-    Implements IDisposable
     Private Const Cliente As String = "00001"
     Private Const CtaCliente As String = "1105 0001"
     Private Const CtaBanco As String = "1102 0001"
@@ -34,11 +33,6 @@ Public Class MantenimientoTests
         Next
         Return frm
     End Function
-
-    ''' <summary>Deja los parametros como los da el script, para las pruebas que siguen.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET CxcPrm_Vec = @p0, CxcPrm_CtaIva = NULL, CxcPrm_NomCtaIva = NULL, CxcPrm_Piva = 0", New String("0"c, 100))
-    End Sub
 
     ''' <summary>Un documento con su cargo y su poliza (cliente a ventas e IVA).</summary>
     Private Function PonerCargo(ByVal strDoc As String, ByVal datFec As Date, ByVal decImp As Decimal, ByVal strPol As String, Optional ByVal strCli As String = Cliente) As Integer

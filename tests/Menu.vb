@@ -9,9 +9,8 @@ Public Module Menu
     Public Const Usuario As String = "0001"
     Public Const Clave As String = "secreto"
 
-    ''' <summary>Usuario, opciones y anos de la base de seguridad.</summary>
+    ''' <summary>Usuario, opciones y anos de la base de seguridad (con las bases ya creadas: Prueba.CrearBases).</summary>
     Public Sub PrepararSeguridad(Optional ByVal strVectorOpciones As String = Nothing)
-        Prueba.CrearBases()
         Prueba.Vaciar("BDSeg", "SegUsuarios", "SegOpciones", "SegAnos")
         Prueba.Ejecutar("BDSeg", "INSERT INTO SegUsuarios VALUES (@p0, @p1, @p2)", Usuario, "USUARIO DE PRUEBA", Clave)
         Prueba.Ejecutar("BDSeg", "INSERT INTO SegOpciones VALUES (@p0, @p1, @p2)", Usuario & "03", "USUARIO DE PRUEBA", If(strVectorOpciones, New String("1"c, 100)))

@@ -5,29 +5,14 @@ Imports System.IO
 ''' procesos Auditar CxC, Registrar, Auditar Fac y Transferir.
 ''' </summary>
 Public Class ParametrosTests
-    Implements IDisposable
     Private Const Cliente As String = "00001"
     Private Const NombreCliente As String = "CLIENTE UNO"
-    Private dtPrm As DataTable
 
-    ''' <summary>Abre el menu y guarda el renglon de CxcPrm como lo dejo el arranque.</summary>
+    ''' <summary>Abre el menu con los parametros de CxC como los dejan las bases de prueba.</summary>
     Private Function AbrirMenu(ByVal v As Vigia) As frmCxc_MenuPrincipal
-        Dim frm As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
-        If dtPrm Is Nothing Then dtPrm = Prueba.Tabla("BDCxc", "SELECT * FROM CxcPrm")
-        Return frm
+        Prueba.CrearBases()
+        Return Menu.AbrirMenu(v)
     End Function
-
-    ''' <summary>Deja el renglon de CxcPrm como estaba, para las demas pruebas de la corrida.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If dtPrm Is Nothing Then Exit Sub
-        Dim lstColumnas As New List(Of String)
-        Dim lstValores As New List(Of Object)
-        For Each col As DataColumn In dtPrm.Columns
-            lstColumnas.Add(col.ColumnName & " = @p" & lstValores.Count)
-            lstValores.Add(dtPrm.Rows(0)(col))
-        Next
-        Prueba.Ejecutar("BDCxc", "UPDATE CxcPrm SET " & String.Join(", ", lstColumnas), lstValores.ToArray())
-    End Sub
 
     ''' <summary>Abre Parametros desde su opcion del menu y corre accion sobre la forma ya mostrada.</summary>
     Private Shared Sub AbrirParametros(ByVal frm As frmCxc_MenuPrincipal, ByVal v As Vigia, ByVal accion As Action(Of frmCxc_ManParametros), Optional ByVal otras As Func(Of Form, Boolean) = Nothing)

@@ -10,6 +10,7 @@ Public Module Prueba
     Public Const Ano As String = "2026"
     Public Const Empresa As String = "EMPRESA DE PRUEBA"
     Private bolBasesCreadas As Boolean
+    Private dtParametros As DataTable
 
     Public Function Servidor() As String
         Return If(Environment.GetEnvironmentVariable("CXC_SQLSERVER"), "127.0.0.1,1433")
@@ -58,11 +59,25 @@ Public Module Prueba
     End Function
 
 
-    ''' <summary>Crea, una vez por corrida, el juego de bases de la licencia y el ano de prueba.</summary>
+    ''' <summary>
+    ''' Crea, una vez por corrida, el juego de bases de la licencia y el ano de prueba (BDCxc ya actualizada) y,
+    ''' en cada llamada, deja el renglon de parametros de CxC (CxcPrm) como quedo al crearlas: cada prueba parte
+    ''' de el y pone encima los parametros que lee.
+    ''' </summary>
     Public Sub CrearBases()
-        If bolBasesCreadas Then Exit Sub
-        Correr("bash", """" & Path.Combine(Raiz(), "002_WelnoNo", "sql", "crear-bases.sh") & """ " & Licencia & " " & Ano)
-        bolBasesCreadas = True
+        If Not bolBasesCreadas Then
+            Correr("bash", """" & Path.Combine(Raiz(), "002_WelnoNo", "sql", "crear-bases.sh") & """ " & Licencia & " " & Ano)
+            Call New dllActualizaBDCxc.claActBDCxc().AutVerCxc(Cadena("BDCxc"))
+            dtParametros = Tabla("BDCxc", "SELECT * FROM CxcPrm")
+            bolBasesCreadas = True
+        End If
+        Dim lstColumnas As New List(Of String)
+        Dim lstValores As New List(Of Object)
+        For Each col As DataColumn In dtParametros.Columns
+            lstColumnas.Add(col.ColumnName & " = @p" & lstValores.Count)
+            lstValores.Add(dtParametros.Rows(0)(col))
+        Next
+        Ejecutar("BDCxc", "UPDATE CxcPrm SET " & String.Join(", ", lstColumnas), lstValores.ToArray())
     End Sub
 
     Public Function Raiz() As String

@@ -179,6 +179,7 @@ Public Class ReportesTests
     ''' </summary>
     <Fact>
     Public Sub Catalogo_de_ciudades_se_ve_en_el_visor_y_se_imprime()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm = Menu.AbrirMenu(v)
             Prueba.Vaciar("BDOpe", "OpeCiu")
@@ -416,6 +417,7 @@ Public Class ReportesTests
     ''' </summary>
     <Fact>
     Public Sub Alta_de_servidor_smtp_graba_los_parametros_de_correo()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm = Menu.AbrirMenu(v)
             Abrir(v, frm.AltaDeServidorSmtpEmisorYMensajeToolStripMenuItem, Sub(f)
@@ -447,6 +449,7 @@ Public Class ReportesTests
     ''' </summary>
     <Fact>
     Public Sub Ventanas_de_consulta_imprimen_sus_catalogos()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm = Menu.AbrirMenu(v)
             Prueba.Vaciar("BDOpe", "OpeIva", "OpeAge")

@@ -9,6 +9,7 @@ Public Class SeguridadCierreTests
     ''' </summary>
     <Fact>
     Public Sub La_bitacora_se_consulta_se_imprime_y_se_borra()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
             frm.Timer1.Enabled = False
@@ -91,6 +92,7 @@ Public Class SeguridadCierreTests
     <InlineData("0", 1)>
     <InlineData("1", 2)>
     Public Sub El_cierre_anual_crea_el_ano_siguiente_con_los_documentos_no_pagados(ByVal strConservar As String, ByVal intDocs As Integer)
+        Prueba.CrearBases()
         Dim strNueva As String = "BDCxc_" & Prueba.Licencia & "_2027"
         Dim strDir As String = CurDir()
         Using v As New Vigia()
@@ -145,6 +147,7 @@ Public Class SeguridadCierreTests
     ''' </summary>
     <Fact>
     Public Sub El_cierre_anual_se_niega_con_usuarios_conectados_y_en_internet()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
             frm.Timer1.Enabled = False
@@ -182,6 +185,7 @@ Public Class SeguridadCierreTests
     ''' <summary>A&amp;cerca De muestra el nombre del programa y la versión como la muestra el menú.</summary>
     <Fact>
     Public Sub Acerca_de_muestra_el_programa_y_su_version()
+        Prueba.CrearBases()
         Using v As New Vigia()
             Dim frm As frmCxc_MenuPrincipal = Menu.AbrirMenu(v)
             frm.Timer1.Enabled = False
@@ -209,6 +213,7 @@ Public Class SeguridadCierreTests
     ''' </summary>
     <Fact>
     Public Sub El_manual_se_trae_del_servidor_y_se_abre_con_el_visor()
+        Prueba.CrearBases()
         Dim strDirVisor As String = Path.Combine(Path.GetTempPath(), "visor-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDirVisor)
         Dim strAbierto As String = Path.Combine(strDirVisor, "abierto.txt")
