@@ -1244,12 +1244,6 @@ Partial Public Class frmCxc_Movimientos
         Call Registra_seguridad()
         MessageBox.Show("Se transfirieron " & intKont.ToString & " movimientos de " & strBDAnoPasado & ".", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
-    ''' <summary>
-    ''' Registers the point-of-sale credits of vwCre (CxcCre) not yet in CxcDoc as charges of origin
-    ''' PDV, as frmCxc_ManParametros registers invoices. CxcPrm options: 21 registers every ticket
-    ''' (amount aCgo when it has no credit), otherwise only credits (aCre); 18 creates no journal;
-    ''' 19 creates one journal for all of them.
-    ''' </summary>
     ''' <summary>The name of the account in CntCat ("" when it does not exist).</summary>
     Private Function Nombre_Cuenta(ByVal strCta As String) As String
         Nombre_Cuenta = ""
@@ -1267,6 +1261,12 @@ Partial Public Class frmCxc_Movimientos
             cnnBDCnt.Dispose()
         End Try
     End Function
+    ''' <summary>
+    ''' Registers the point-of-sale credits of vwCre (CxcCre) not yet in CxcDoc as charges of origin
+    ''' PDV, as frmCxc_ManParametros registers invoices. CxcPrm options: 21 registers every ticket
+    ''' (amount aCgo when it has no credit), otherwise only credits (aCre); 18 creates no journal;
+    ''' 19 creates one journal for all of them.
+    ''' </summary>
     Private Sub Registrar_CreditosPos()
         Dim datCre As New DataTable
         Dim intKont As Integer = 0
