@@ -12,7 +12,6 @@ Public Class MovimientosTests
     ''' <summary>Cliente, tipos de movimiento y parametros; sin documentos ni movimientos.</summary>
     Private Sub Preparar(ByVal strVector As String)
         Prueba.CrearBases()
-        Call New dllActualizaBDCxc.claActBDCxc().AutVerCxc(Prueba.Cadena("BDCxc"))
         ' La forma prueba la contabilidad de los dos anos anteriores; sin ellas cada prueba de conexion
         ' tarda lo que el cliente de Mono espera para reintentar.
         If Not bolAnteriores Then
