@@ -376,9 +376,9 @@ Public Class claActBDCxc
     End Sub
 
     ''' <summary>
-    ''' Loads the first column of the first row of CxcVersion into strVector. With no rows, or on
-    ''' any exception (a NULL value makes GetString throw), strVector keeps its previous value and
-    ''' bolError is True.
+    ''' Loads the first column of the first row of CxcVersion into strVector. A NULL, empty or short
+    ''' value read is padded with "0" to at least twelve characters, one per block. With no rows, or
+    ''' on any exception, strVector keeps its previous value and bolError is True.
     ''' </summary>
     Private Sub Leer_TablaVersionCxc()
         Try
@@ -394,7 +394,7 @@ Public Class claActBDCxc
                     bolError = False
                     ' Trim removes padding, so the length of a char column does not add trailing
                     ' spaces to the vector.
-                    strVector = darVersion.GetString(0).Trim
+                    strVector = If(darVersion.IsDBNull(0), "", darVersion.GetString(0).Trim).PadRight(12, "0"c)
                 End If
             Else
                 bolError = True
