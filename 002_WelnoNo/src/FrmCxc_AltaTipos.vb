@@ -311,7 +311,7 @@ Public Class frmCxc_AltaTipos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -422,7 +422,7 @@ Public Class frmCxc_AltaTipos
         Finally
             cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
             cnnBDCxcTip.Close()
             cnnBDCxcTip.Dispose()
         End Try
@@ -433,9 +433,9 @@ Public Class frmCxc_AltaTipos
 #Region " Proceso grabar/cancelar/borrar "
 
     ''' <summary>
-    ''' Saves the loaded type. A validation failure exits without clearing the form, so the user can
-    ''' correct the entry. After any save attempt that gets past validation, the form is cleared and
-    ''' the key unlocked.
+    ''' Saves the loaded type. A validation failure or a failed statement exits without clearing the
+    ''' form, so the user can correct the entry. After a successful save, the form is cleared and the
+    ''' key unlocked.
     ''' </summary>
     Private Sub Proceso_grabar()
         If ValidaCampos() = False Then
@@ -453,6 +453,7 @@ Public Class frmCxc_AltaTipos
             strCtaContab = ""
             strDescX = ""
         End If
+        strCtaComp = (txtCc1x.Text & " " & txtcc2x.Text & " " & txtcc3x.Text & " " & txtcc4x.Text).Trim
 
         ' Leer_Tip set bolExisteTip when the key reached three digits. The key box has been locked
         ' since then, so the flag still describes this key and chooses between UPDATE and INSERT.
@@ -480,6 +481,7 @@ Public Class frmCxc_AltaTipos
                 Beep()
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 dapCxc.Dispose()
             End Try
@@ -511,6 +513,7 @@ Public Class frmCxc_AltaTipos
                 Beep()
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 dapTip.Dispose()
             End Try
@@ -575,9 +578,8 @@ Public Class frmCxc_AltaTipos
         End Try
     End Sub
     ''' <summary>
-    ''' Runs the statement in strDatos on the receivables database. Errors are shown here and not
-    ''' rethrown, so the caller's Catch does not see them and the caller goes on to log the change
-    ''' and clear the form.
+    ''' Runs the statement in strDatos on the receivables database. Errors are rethrown, so the
+    ''' caller's Catch shows them and the change is not logged.
     ''' </summary>
     Private Sub Actualiza_datosCxc()
         Try
@@ -586,7 +588,7 @@ Public Class frmCxc_AltaTipos
             cmdDatos = New SqlCommand(strDatos, cnnBDCxc)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCxc.Close()
@@ -740,7 +742,7 @@ Public Class frmCxc_AltaTipos
         Finally
             cmdTrans.Dispose()
             dapTrans.Dispose()
-            darTrans.Close()
+            If darTrans IsNot Nothing Then darTrans.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try
@@ -1347,6 +1349,7 @@ Public Class frmCxc_AltaTipos
     ''' empty name counts as not found.
     ''' </summary>
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
@@ -1388,7 +1391,7 @@ Public Class frmCxc_AltaTipos
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1557,6 +1560,7 @@ Public Class frmCxc_AltaTipos
                     bolExisteNivInf = False
             End Select
             Leer_CtaContab()
+            strDescComp = strDesc
         Else
             txtCc1x.Focus()
         End If
@@ -1573,7 +1577,7 @@ Public Class frmCxc_AltaTipos
         strClave = (txtCc1.Text.Trim + txtCc2.Text.Trim + txtCc3.Text.Trim + txtCc4.Text.Trim).Trim
         strCtaContab = ""
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -1588,7 +1592,7 @@ Public Class frmCxc_AltaTipos
         strClave = (txtCc1x.Text.Trim + txtcc2x.Text.Trim + txtcc3x.Text.Trim + txtcc4x.Text.Trim).Trim
         strCtaContab = ""
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -1618,7 +1622,7 @@ Public Class frmCxc_AltaTipos
 
     ''' <summary>
     ''' Sets bolExisteNivInf when the query in strNivInf returns any row. It is cleared before
-    ''' connecting, so it stays False if the query fails.
+    ''' connecting, and set to True if the query fails, so a failed lookup does not pass as last level.
     ''' </summary>
     Private Sub Leer_NivelInf()
         Try
@@ -1632,11 +1636,12 @@ Public Class frmCxc_AltaTipos
                 bolExisteNivInf = True
             End If
         Catch exc As Exception
+            bolExisteNivInf = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -1937,7 +1942,7 @@ Public Class frmCxc_AltaTipos
     ''' still fails if Verifica_Cc reports sub-accounts.
     ''' </summary>
     Private Function ValidaCtaContab() As Boolean
-        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text).Trim
+        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayor()
