@@ -112,6 +112,7 @@ Public Class frmCxc_AltIva
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Inicializar_camposTxt()
             ActivarInactivar_campos(False)
+            txtCve.Enabled = True
             txtCve.Focus()
         End If
     End Sub
@@ -239,7 +240,7 @@ Public Class frmCxc_AltIva
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -249,6 +250,12 @@ Public Class frmCxc_AltIva
     Private Sub Proceso_grabar()
 
         If ValidaDesc() = False Then txtIva.Focus() : Exit Sub
+        Try
+            decIva = CDec(txtIva.Text)
+        Catch ex As Exception
+            decIva = 0
+        End Try
+        If decIva > 99.9999 Then Beep() : ErrorProv.SetError(txtIva, "Valor inválido") : txtIva.Focus() : Exit Sub
         ' Only the combo position is stored, so Carga_CmbIva must keep its four items in the same
         ' order.
         strDiot = cmbDiot.SelectedIndex.ToString
@@ -262,6 +269,7 @@ Public Class frmCxc_AltIva
                 ' Actualiza_datos runs whatever text strDatos holds.
                 strDatos = strIva
                 Actualiza_datos()
+                If bolError Then Exit Try
                 ' strTipo and strActividad must be set before Registra_seguridad is called. "M"
                 ' means a change, "A" an addition and "B" a removal.
                 strTipo = "M"
@@ -277,6 +285,7 @@ Public Class frmCxc_AltIva
                 dapIva.InsertCommand = New SqlCommand(strIva, cnnBDOpe)
                 strDatos = strIva
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Tabla de iva, " & txtCve.Text & ", " & txtIva.Text.Trim
                 Registra_seguridad()
@@ -315,6 +324,7 @@ Public Class frmCxc_AltIva
                 dapIva.DeleteCommand = New SqlCommand(strIva, cnnBDOpe)
                 strDatos = strIva
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "B"
                 strActividad = "Baja: Tabla de iva, " & txtCve.Text & ", " & txtIva.Text.Trim
                 Registra_seguridad()
@@ -352,11 +362,12 @@ Public Class frmCxc_AltIva
             End If
 
         Catch ex As Exception
+            bolExisteIva = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -364,12 +375,14 @@ Public Class frmCxc_AltIva
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -486,7 +499,7 @@ Public Class frmCxc_AltIva
     Private Sub BorrarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarToolStripButton.Click
         Existe_IvaEnIns()
         ' bolExisteIva was just set by Existe_IvaEnIns, so True means a row in vwIns uses this
-        ' key.
+        ' key or the check could not be made.
         If bolExisteIva Then
             MessageBox.Show("No se permite la baja de esta tabla de iva" & Chr(13) & txtCve.Text & "  " & txtIva.Text.Trim & Chr(13) & "Ya que está asignada a un insumo. ", "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
