@@ -251,7 +251,7 @@ Public Class frmCxc_AltaAgente
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             'Se hace por seguridad, ya que no puede haber 2 conexiones abiertas
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
@@ -294,6 +294,9 @@ Public Class frmCxc_AltaAgente
     Private Sub Leer_Agente()
         Try
             bolExisteAge = False
+            Me.txtDesc.Text = ""
+            Me.txtGpo.Text = ""
+            Me.lblGpo.Text = ""
             'Abre la BDOpe
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
@@ -327,7 +330,7 @@ Public Class frmCxc_AltaAgente
         Finally
             cmdAge.Dispose()
             dapAge.Dispose()
-            darAge.Close()
+            If darAge IsNot Nothing Then darAge.Close()
             'Se hace por seguridad, ya que no puede haber 2 conexiones abiertas
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
@@ -353,13 +356,13 @@ Public Class frmCxc_AltaAgente
                     'Este bloque va ligado con soloLectura
                     strDatos = strAge
                     ' Actualiza_datos shows its own errors and does not rethrow them. The audit
-                    ' entry below is therefore written either way.
+                    ' entry below is written only when bolError stays False.
                     Actualiza_datos()
                     ' The type letter matches the activity text: M for Modificación, A for Alta, B
                     ' for Baja. Example activity text: "Modificación: Agente, 0012, JUAN PEREZ".
                     strTipo = "M"
                     strActividad = "Modificación: Agente, " & Me.txtCve.Text & ", " & Me.txtDesc.Text.Trim
-                    Registra_seguridad()
+                    If Not bolError Then Registra_seguridad()
 
                     Beep()
                 Else
@@ -374,7 +377,7 @@ Public Class frmCxc_AltaAgente
                     Actualiza_datos()
                     strTipo = "A"
                     strActividad = "Alta: Agente, " & Me.txtCve.Text & ", " & Me.txtDesc.Text.Trim
-                    Registra_seguridad()
+                    If Not bolError Then Registra_seguridad()
 
                     Beep()
                 End If
@@ -410,7 +413,7 @@ Public Class frmCxc_AltaAgente
                 Actualiza_datos()
                 strTipo = "B"
                 strActividad = "Baja: Agente, " & Me.txtCve.Text & ", " & Me.txtDesc.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
 
                 Beep()
             Catch exc As System.Exception
@@ -423,7 +426,8 @@ Public Class frmCxc_AltaAgente
     End Sub
 
     ''' <summary>
-    ''' Runs whatever query the caller left in strAge and reports only whether any row came back.
+    ''' Runs whatever query the caller left in strAge and reports whether any row came back, or
+    ''' True when the query fails.
     ''' </summary>
     Private Sub Existe_Agente()
         Try
@@ -440,10 +444,11 @@ Public Class frmCxc_AltaAgente
             End If
         Catch exc As System.Exception
             MessageBox.Show(exc.Message.ToString)
+            bolExisteAge = True
         Finally
             cmdAge.Dispose()
             dapAge.Dispose()
-            darAge.Close()
+            If darAge IsNot Nothing Then darAge.Close()
             'Se hace por seguridad, ya que no puede haber 2 conexiones abiertas
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
@@ -451,6 +456,7 @@ Public Class frmCxc_AltaAgente
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             'Abre la BDOpe
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -459,6 +465,7 @@ Public Class frmCxc_AltaAgente
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch exc As System.Exception
+            bolError = True
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
