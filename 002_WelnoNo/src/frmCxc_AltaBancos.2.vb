@@ -209,12 +209,16 @@ salir:
 	End Sub
 
 	Private Sub cmbBan_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbBan.SelectedIndexChanged
+        Dim imgAnterior As Image = imgLogo
 		Try
             imgLogo = Image.FromFile(strPF & modPathDirZalvirio & modPathDirLog & "\" & cmbBan.SelectedItem)
             Me.PicLogoBanco.Image = imgLogo
         Catch ex As Exception
             imgLogo = Nothing
 		End Try
+        If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot Me.PicLogoBanco.Image Then
+            imgAnterior.Dispose()
+        End If
 	End Sub
 
 	Private Sub txtFol_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFol.LostFocus
@@ -532,6 +536,7 @@ salir:
                         txtDig.Text = StrDup(2 - (Len(txtDig.Text.Trim)), "0") + txtDig.Text.Trim
                     Catch ex As Exception
                         Me.txtDig.Text = intFolio.ToString
+                        intDig = intFolio
                     End Try
 
                     Try
@@ -592,18 +597,22 @@ salir:
                 End If 'If darBan.Read
 
                 ' Carga el logo del banco en el combobox
+                Dim imgAnterior As Image = Nothing
                 Try
                     strBan = darBan.GetString(9).Trim()
                     ' Selecting the item also raises cmbBan_SelectedIndexChanged, which loads the
-                    ' same logo file.
+                    ' same logo file. That copy is released below once this one replaces it.
                     Me.cmbBan.SelectedItem = strBan
-
+                    imgAnterior = imgLogo
                     imgLogo = Image.FromFile(strPF & modPathDirZalvirio & modPathDirLog & "\" & cmbBan.SelectedItem)
                     Me.PicLogoBanco.Image = imgLogo
 
                 Catch ex As Exception
                     imgLogo = Nothing
                 End Try
+                If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot Me.PicLogoBanco.Image Then
+                    imgAnterior.Dispose()
+                End If
 
                 ' Lee datos del SAT
                 Try
@@ -638,7 +647,7 @@ salir:
 
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
 
