@@ -4,6 +4,8 @@ Namespace WelnoNo
 Partial Public Class frmCxc_AltaBancos
     Inherits System.Windows.Forms.Form
 
+    Private bolFallaDatos As Boolean
+
     Private Sub Proceso_grabar()
         'Verifica que hayan expresado el nombre del banco
         If ValidaNom() = False Then
@@ -61,13 +63,13 @@ Partial Public Class frmCxc_AltaBancos
                 'Actualiza datos
                 strDatos = strBan
                 Actualiza_datos()
+                If bolFallaDatos Then Exit Sub
                 'Registra seguridad
                 strTipo = "M"
                 strActividad = "Modificación: Banco, " & txtBan.Text & ", " & txtNom.Text
                 Registra_seguridad()
                 Beep()
             Else
-                bolExisteBan = True
                 'Prepara Insert
                 strBan = "INSERT INTO ChpBan VALUES (" & _
                     PreparaStr(txtBan.Text) & "," & _
@@ -88,6 +90,8 @@ Partial Public Class frmCxc_AltaBancos
                 'Actualiza datos
                 strDatos = strBan
                 Actualiza_datos()
+                If bolFallaDatos Then Exit Sub
+                bolExisteBan = True
                 'Registra seguridad
                 strTipo = "A"
                 strActividad = "Alta: Banco, " & txtBan.Text & ", " & txtNom.Text
@@ -124,6 +128,7 @@ Partial Public Class frmCxc_AltaBancos
                 'Actualiza datos
                 strDatos = strBan
                 Actualiza_datos()
+                If bolFallaDatos Then Exit Sub
                 'Registra seguridad
                 strTipo = "B"
                 strActividad = "Baja: Banco, " & txtBan.Text & ", " & txtNom.Text
@@ -142,12 +147,14 @@ Partial Public Class frmCxc_AltaBancos
     End Sub
 
     Private Sub Actualiza_datos()
+        bolFallaDatos = False
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolFallaDatos = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
