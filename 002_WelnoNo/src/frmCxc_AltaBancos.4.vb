@@ -130,6 +130,7 @@ Partial Public Class frmCxc_AltaBancos
     ''' closed and disposed in Finally.
     ''' </summary>
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
@@ -167,9 +168,9 @@ Partial Public Class frmCxc_AltaBancos
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -249,7 +250,7 @@ Partial Public Class frmCxc_AltaBancos
     Private Sub Verifica_Ccx()
         strClave = (txtCc1x.Text.Trim & txtcc2x.Text.Trim & txtcc3x.Text.Trim & txtcc4x.Text.Trim).Trim
         If Len(strClave) <> 0 Then
-            Agregar_espacios()
+            Agregar_espaciosx()
             Inicializa_MensajeCuentax()
             bolExisteNivInf = True
             Select Case Len(strClave)
@@ -327,7 +328,21 @@ Partial Public Class frmCxc_AltaBancos
         strClave = (txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim).Trim
         strCtaContab = ""
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
+                strCtaContab = Mid(strClave, 1, 4)
+            Case 8
+                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
+            Case 12
+                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4) & " " & Mid(strClave, 9, 4)
+            Case 16
+                strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4) & " " & Mid(strClave, 9, 4) & " " & Mid(strClave, 13, 4)
+        End Select
+    End Sub
+    Private Sub Agregar_espaciosx()
+        strClave = (txtCc1x.Text.Trim & txtcc2x.Text.Trim & txtcc3x.Text.Trim & txtcc4x.Text.Trim).Trim
+        strCtaContab = ""
+        Select Case Len(strClave)
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -350,8 +365,8 @@ Partial Public Class frmCxc_AltaBancos
         lblSub3x.Text = ""
     End Sub
     ''' <summary>
-    ''' Sets bolExisteNivInf from whether strNivInf returns any row. It is reset first, so a failed
-    ''' query leaves it False.
+    ''' Sets bolExisteNivInf from whether strNivInf returns any row. It is reset first, and a failed
+    ''' query sets it True, so the account is not taken as last level.
     ''' </summary>
     Private Sub Leer_NivelInf()
         Try
@@ -363,11 +378,12 @@ Partial Public Class frmCxc_AltaBancos
             darNivInf = cmdNivInf.ExecuteReader()
             If darNivInf.HasRows Then bolExisteNivInf = True
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
