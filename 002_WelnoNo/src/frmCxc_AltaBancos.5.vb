@@ -11,7 +11,11 @@ Partial Public Class frmCxc_AltaBancos
                 ' Left-pads with zeros to three characters. For example, "7" becomes "007" and
                 ' "45" becomes "045".
                 txtCveSat.Text = StrDup(3 - Len(txtCveSat.Text), "0") & txtCveSat.Text
-                txtNom.Focus()
+                If bolExisteBanSat Then
+                    txtNom.Focus()
+                Else
+                    txtCveSat.Focus()
+                End If
             Else
                 txtCveSat.Focus()
             End If
@@ -79,7 +83,7 @@ Partial Public Class frmCxc_AltaBancos
         Finally
             cmdBanSat.Dispose()
             dapBanSat.Dispose()
-            darBanSat.Close()
+            If darBanSat IsNot Nothing Then darBanSat.Close()
             cnnBDCntSat.Close()
             cnnBDCntSat.Dispose()
         End Try
