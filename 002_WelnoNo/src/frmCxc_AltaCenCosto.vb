@@ -188,7 +188,7 @@ Public Class frmCxc_AltaCenCosto
 			' Libera recursos
 			cmdCec.Dispose() ' Libera recursos
 			dapCec.Dispose() ' Libera recursos
-			darCec.Close()
+			If darCec IsNot Nothing Then darCec.Close()
 			cnnBDCnt.Close()
 			cnnBDCnt.Dispose()
 		End Try
@@ -207,8 +207,8 @@ Public Class frmCxc_AltaCenCosto
 				prmDatos.Clear()
 				prmDatos.Add(New SqlClient.SqlParameter("@Nombre", PreparaStr(txtDesc.Text)))
 				prmDatos.Add(New SqlClient.SqlParameter("@Clave", PreparaStr(txtCc.Text)))
-				' Actualiza_datos shows its own error and does not rethrow. The lines after it run
-				' whether or not the write succeeded.
+				' Actualiza_datos rethrows its error to the Catch below, which shows it. The lines
+				' after it run only when the write succeeded.
 				Actualiza_datos()
 				' "M", "A" and "B" mark modification, addition and deletion for
 				' Registra_seguridad.
@@ -295,8 +295,7 @@ Public Class frmCxc_AltaCenCosto
 			cmdDatos.ExecuteNonQuery() ' Ejecuta lo que se haya solicitado
 
 		Catch ex As Exception
-			MessageBox.Show("Error al actualizar datos:" + CStr(Err.Number) + " " + Err.Description, _
-			"Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Throw
 
 		Finally
 			cmdDatos.Dispose() ' Libera recursos
