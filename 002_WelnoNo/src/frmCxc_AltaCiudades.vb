@@ -86,8 +86,10 @@ Public Class frmCxc_AltaCiudades
         ' Down or Enter starts the lookup for a key shorter than three characters.
         ' Valida_ClaveCiudad still rejects an empty key.
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
-            Proceso_claveCiudad()
-            txtClaveCiudad.Enabled = False
+            If Valida_ClaveCiudad() = True Then
+                Proceso_claveCiudad()
+                txtClaveCiudad.Enabled = False
+            End If
         End If
     End Sub
     Private Sub cstrNombreCiudad_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cstrNombreCiudad.KeyUp
@@ -304,7 +306,7 @@ Public Class frmCxc_AltaCiudades
             'Se cierra el DataReader
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
@@ -315,8 +317,8 @@ Public Class frmCxc_AltaCiudades
     End Sub
     ''' <summary>
     ''' Runs strDatos with the parameters in lstParametros, so both must be set just before the
-    ''' call. Errors are shown here and not rethrown, so the caller's logging and beep still run
-    ''' after a failed statement.
+    ''' call. Errors are rethrown to the caller's Catch, which shows them, so the caller's logging
+    ''' and beep are skipped after a failed statement.
     ''' </summary>
     Private Sub Actualiza_datos()
 
@@ -330,8 +332,7 @@ Public Class frmCxc_AltaCiudades
             cmdDatos.Parameters.AddRange(lstParametros.ToArray())
             cmdDatos.ExecuteNonQuery()
         Catch objError As Exception
-
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -488,14 +489,14 @@ Public Class frmCxc_AltaCiudades
         Try
             Proceso_consultarCiudades()
         Catch err As Exception
-
+            MessageBox.Show(err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub GuardarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuardarToolStripButton.Click
         Try
             Proceso_grabar()
         Catch err As Exception
-
+            MessageBox.Show(err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
