@@ -135,9 +135,9 @@ Partial Public Class frmCxc_AltaClientes
 
         strCtaContab = ""
         Select Case Len(strClave)
-            ' Lengths 1 and 2 pass through as they are. Length 3 and any length not listed leave
-            ' strCtaContab empty.
-            Case 1, 2, 4
+            ' Lengths 1 to 3 pass through as they are. Any length not listed leaves strCtaContab
+            ' empty.
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -159,7 +159,7 @@ Partial Public Class frmCxc_AltaClientes
         strCtaContab = ""
         ' Same spacing rule as Agregar_espacios, applied to the second set of segment boxes.
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -193,7 +193,7 @@ Partial Public Class frmCxc_AltaClientes
 
         Try
             ' Cleared before opening. If the open or the query fails, the message is shown and the
-            ' flag stays False, so the caller treats the account as last level.
+            ' flag is set to True, so the caller does not treat the account as last level.
             bolExisteNivInf = False
             cnnBDCnt2.ConnectionString = modstrcnnBDCnt
             cnnBDCnt2.Open()
@@ -207,11 +207,12 @@ Partial Public Class frmCxc_AltaClientes
             End If
 
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -331,7 +332,7 @@ Partial Public Class frmCxc_AltaClientes
     Private Function ValidaCtaContab() As Boolean
 
         strCtaContab = (Me.txtCc1.Text & " " & Me.txtCc2.Text & " " & _
-                        Me.txtCc3.Text).Trim
+                        Me.txtCc3.Text & " " & Me.txtCc4.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Call Exhibe_Mayor()
@@ -379,7 +380,7 @@ Partial Public Class frmCxc_AltaClientes
     Private Function ValidaCtaContabX() As Boolean
 
         strCtaContab = (Me.txtCc1x.Text & " " & Me.txtcc2x.Text & " " & _
-                        Me.txtcc3x.Text).Trim
+                        Me.txtcc3x.Text & " " & Me.txtcc4x.Text).Trim
         ' All key boxes blank means no account was entered. The function returns True without any
         ' lookup.
         If strCtaContab <> "" Then
@@ -675,7 +676,7 @@ Partial Public Class frmCxc_AltaClientes
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
