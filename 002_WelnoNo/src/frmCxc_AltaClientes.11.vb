@@ -328,9 +328,9 @@ Partial Public Class frmCxc_AltaClientes
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdBanSat.Dispose()
+            If cmdBanSat IsNot Nothing Then cmdBanSat.Dispose()
             dapBanSat.Dispose()
-            darBanSat.Close()
+            If darBanSat IsNot Nothing Then darBanSat.Close()
             cnnBDOpeSat.Close()
             cnnBDOpeSat.Dispose()
         End Try
@@ -430,9 +430,9 @@ Partial Public Class frmCxc_AltaClientes
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdAge.Dispose()
+            If cmdAge IsNot Nothing Then cmdAge.Dispose()
             dapAge.Dispose()
-            darAge.Close()
+            If darAge IsNot Nothing Then darAge.Close()
             cnnBDOpeAge.Close()
             cnnBDOpeAge.Dispose()
         End Try
@@ -488,9 +488,9 @@ Partial Public Class frmCxc_AltaClientes
             End If
         Catch ex As Exception
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
