@@ -146,6 +146,7 @@ Partial Public Class frmCxc_AltaClientes
                 bolExiCliRfc = True
             End If
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The cleanup also runs when Open or the query fails. cmdCli and darCli must then
             ' still hold objects from an earlier call, or the cleanup itself throws.
@@ -204,6 +205,7 @@ Partial Public Class frmCxc_AltaClientes
                 bolExiCliRfcCredRango = True
             End If
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
@@ -216,6 +218,7 @@ Partial Public Class frmCxc_AltaClientes
 
     ''' <summary>
     ''' Same query as Leer_CliRfcCredRango, but it only sets the flag and leaves the controls alone.
+    ''' A failed query also sets the flag, so the caller updates instead of inserting a second row.
     ''' </summary>
     Private Sub Existe_CliRfcCredRango()
         Try
@@ -230,10 +233,12 @@ Partial Public Class frmCxc_AltaClientes
                 bolExiCliRfcCredRango = True
             End If
         Catch exc As Exception
+            bolExiCliRfcCredRango = True
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -507,12 +512,12 @@ Partial Public Class frmCxc_AltaClientes
                 bolExiCliPdv = True
             End If
         Catch exc As Exception
-            ' Unlike the other readers, a read failure here is shown to the user.
+            ' A read failure here is shown to the user.
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
