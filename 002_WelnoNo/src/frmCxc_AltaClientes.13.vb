@@ -216,9 +216,9 @@ Partial Public Class frmCxc_AltaClientes
             MessageBox.Show(ex.Message.ToString)
         Finally
             'Estas instrucciones se ejecutan siempre, ya sea que se genere o no una excepcion
-            cmdIvas.Dispose()
+            If cmdIvas IsNot Nothing Then cmdIvas.Dispose()
             dapIvas.Dispose()
-            darIvas.Close()
+            If darIvas IsNot Nothing Then darIvas.Close()
             cnnBDOpeIvas.Close()
             cnnBDOpeIvas.Dispose()
         End Try
@@ -473,6 +473,7 @@ Partial Public Class frmCxc_AltaClientes
 
         FileOpen(intArchivo, strTxt, OpenMode.Input)
 
+        Try
         intAlt = 0
         intPriReg = 0
 
@@ -523,7 +524,7 @@ Partial Public Class frmCxc_AltaClientes
                     Alta_ClienteOpe()
 
                     'Alta en PdvCli si no existe, de lo contrario actualiza nombre
-                    If mintCnxPdv = 1 Then
+                    If mintCnxPdv = 1 AndAlso Not bolError Then
                         Leer_CliPdv2()
                         Alta_ClientePdv2()
 
@@ -541,6 +542,7 @@ Partial Public Class frmCxc_AltaClientes
 
         PBar1.Visible = False
 
+        Finally
         'Se cierra la conexion con la base de datos
         cnnBDCli.Close()
         cnnBDCli.Dispose()
@@ -551,6 +553,7 @@ Partial Public Class frmCxc_AltaClientes
 
 
         FileClose(intArchivo)
+        End Try
 
         'Para saber si el usuario hizo consultas por tipo de consulta 
         strTipo = "A"
@@ -567,6 +570,7 @@ Partial Public Class frmCxc_AltaClientes
 
 #Region "Codigo Alta_ClienteOpe()"
     Private Sub Alta_ClienteOpe()
+        bolError = False
         If bolExisteCli Then
             If Mid(modVecCxc, 31, 1) = "1" Then
                 Try
@@ -625,7 +629,7 @@ Partial Public Class frmCxc_AltaClientes
 
             strDatos = strClientes
             Actualiza_datosOpe2()
-            intAlt = intAlt + 1
+            If Not bolError Then intAlt = intAlt + 1
         End If
     End Sub
 #End Region
