@@ -47,12 +47,13 @@ Partial Public Class frmCxc_AltaClientes
 
 
         Catch ex As Exception
+           bolExisteCli = True
            MessageBox.Show(ex.Message.ToString)
         Finally
             'Cerrar conexiones.
             cmdClientes.Dispose()
             dapClientes.Dispose()
-            darClientes.Close()
+            If darClientes IsNot Nothing Then darClientes.Close()
         End Try
     End Sub
 
@@ -137,12 +138,13 @@ Partial Public Class frmCxc_AltaClientes
 
 
         Catch ex As Exception
+            bolExiCliPdv = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             'Cerrar conexiones.
             cmdCliPdv.Dispose()
             dapCliPdv.Dispose()
-            darCliPdv.Close()
+            If darCliPdv IsNot Nothing Then darCliPdv.Close()
         End Try
     End Sub
 
@@ -228,11 +230,13 @@ Partial Public Class frmCxc_AltaClientes
 
 
         Catch ex As Exception
+            bolExiCliRfc = True
+            MessageBox.Show(ex.Message.ToString)
         Finally
             'Cerrar conexiones.
             cmdCliRfc.Dispose()
             dapCliRfc.Dispose()
-            darCliRfc.Close()
+            If darCliRfc IsNot Nothing Then darCliRfc.Close()
         End Try
     End Sub
 
