@@ -94,11 +94,12 @@ Partial Public Class frmCxc_AltaClientes
                 bolExisteCli = True
             End If
         Catch ex As Exception
+            bolExisteCli = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdMov.Dispose()
             dapMov.Dispose()
-            darMov.Close()
+            If darMov IsNot Nothing Then darMov.Close()
             cnnBDOpeMov.Close()
             cnnBDOpeMov.Dispose()
         End Try
@@ -114,10 +115,12 @@ Partial Public Class frmCxc_AltaClientes
         cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
         cnnBDOpeCli.Open()
         ' Returns the lowest free five-digit number: 7 becomes "00007". If all 99999 numbers
-        ' exist, txtCli is left unchanged and the message is shown.
+        ' exist, txtCli is left unchanged and the message is shown. A failed lookup stops the scan
+        ' after its error message and also leaves txtCli unchanged.
         For intI = 1 To 99999
             strClave = StrDup(5 - Len(intI.ToString.Trim), "0") & intI.ToString.Trim
             Existe_Cli()
+            If bolError Then Exit For
             If Not bolExisteCli Then
                 txtCli.Text = strClave
                 txtCli.Focus()
@@ -126,7 +129,7 @@ Partial Public Class frmCxc_AltaClientes
                 Exit Sub
             End If
         Next
-        MessageBox.Show("No hay espacio disponible", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If Not bolError Then MessageBox.Show("No hay espacio disponible", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         txtCli.Focus()
         cnnBDOpeCli.Close()
         cnnBDOpeCli.Dispose()
@@ -522,6 +525,7 @@ Partial Public Class frmCxc_AltaClientes
     Private Sub Existe_Cli()
         Try
             bolExisteCli = False
+            bolError = False
             strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(strClave)
             cmdCli = New SqlCommand(strCli, cnnBDOpeCli)
             dapCli.SelectCommand = New SqlCommand(strCli, cnnBDOpeCli)
@@ -530,11 +534,13 @@ Partial Public Class frmCxc_AltaClientes
                 bolExisteCli = True
             End If
         Catch ex As Exception
+            bolExisteCli = True
+            bolError = True
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
 
@@ -558,16 +564,16 @@ Partial Public Class frmCxc_AltaClientes
                         strNomGpo = darGpo.GetString(1).Trim
                         bolExisteGpo = True
                     Catch ex As Exception
-                        lblGpo.Text = ""
+                        strNomGpo = ""
                     End Try
                 End If
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdGpo.Dispose()
+            If cmdGpo IsNot Nothing Then cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -631,7 +637,7 @@ Partial Public Class frmCxc_AltaClientes
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
