@@ -14,6 +14,7 @@ Partial Public Class frmCxc_AltaClientes
 
         ' Never changed; it only serves as the True label in the Select Case blocks below.
         Dim bolUpdate As Boolean = True
+        Dim bolErrGrabar As Boolean = False
 
         'VALIDA CAMPOS VACIOS
         If ValidaCampos() = False Then Exit Sub
@@ -265,6 +266,7 @@ Partial Public Class frmCxc_AltaClientes
             End If
 
         Catch ex As Exception
+            bolErrGrabar = True
             MessageBox.Show("Error al grabar cliente: " & Err.Number & " " & Err.Description, "Error", _
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -275,7 +277,7 @@ Partial Public Class frmCxc_AltaClientes
         strCve = Me.txtCli.Text
         ' Only keys of exactly 5 characters, counted without trimming, sync the RFC and
         ' point-of-sale tables; "123" or "00123 " skips both.
-        If Len(strCve) = 5 Then 'REVISA QUE SEA UNA CLAVE VALIDA
+        If Len(strCve) = 5 AndAlso Not bolErrGrabar Then 'REVISA QUE SEA UNA CLAVE VALIDA
 
             '****RFC***DESHABILITAR->mintCnxRfc = 1
             If mintCnxRfc = 1 Then
