@@ -322,7 +322,7 @@ Partial Public Class frmCxc_AltaClientes
         Finally
             cmdClientes.Dispose()
             dapClientes.Dispose()
-            darClientes.Close()
+            If darClientes IsNot Nothing Then darClientes.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -330,8 +330,8 @@ Partial Public Class frmCxc_AltaClientes
 
     ''' <summary>
     ''' Runs the statement already placed in strDatos against the operations database. Callers must
-    ''' build strDatos first. Errors are shown in a message box and not rethrown, so callers cannot
-    ''' tell whether the update succeeded.
+    ''' build strDatos first. Errors are rethrown, so the caller's Catch shows them and skips the
+    ''' steps that follow a successful update.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -340,7 +340,7 @@ Partial Public Class frmCxc_AltaClientes
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -381,14 +381,16 @@ Partial Public Class frmCxc_AltaClientes
 
     ''' <summary>
     ''' This uses cnnBDCli as it is, without opening or closing it, so the caller must have it open.
-    ''' Any exception is swallowed, so a failed statement produces no message.
+    ''' Errors are shown in a message box and not rethrown; they set bolError, which the caller
+    ''' clears first.
     ''' </summary>
     Private Sub Actualiza_datosOpe2()
         Try
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCli)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-
+            bolError = True
+            MessageBox.Show("Error al actualizar datos:" & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
