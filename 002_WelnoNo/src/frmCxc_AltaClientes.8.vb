@@ -153,9 +153,9 @@ Partial Public Class frmCxc_AltaClientes
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCiudades.Dispose()
+            If Not cmdCiudades Is Nothing Then cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If Not darCiudades Is Nothing Then darCiudades.Close()
             cnnBDOpeCiudades.Close()
             cnnBDOpeCiudades.Dispose()
         End Try
@@ -276,9 +276,9 @@ Partial Public Class frmCxc_AltaClientes
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdSel.Dispose()
+            If Not cmdSel Is Nothing Then cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If Not darSel Is Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -441,9 +441,9 @@ Partial Public Class frmCxc_AltaClientes
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdFolioF.Dispose()
+            If Not cmdFolioF Is Nothing Then cmdFolioF.Dispose()
             dapFolioF.Dispose()
-            darFolioF.Close()
+            If Not darFolioF Is Nothing Then darFolioF.Close()
             cnnBDOpeFolio.Close()
             cnnBDOpeFolio.Dispose()
         End Try
