@@ -342,6 +342,7 @@ Partial Public Class frmCxc_AltaClientes
                     strCtaM123 = ""
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
     Private Sub mniConCatComp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniConCatComp.Click
@@ -381,6 +382,7 @@ Partial Public Class frmCxc_AltaClientes
                     Exhibe_Sub3x()
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
 #End Region
@@ -395,6 +397,7 @@ Partial Public Class frmCxc_AltaClientes
         ' the end of each call.
         Try
             'Leer la cuenta
+            strCtaM123 = Nothing
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
@@ -440,9 +443,9 @@ Partial Public Class frmCxc_AltaClientes
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
