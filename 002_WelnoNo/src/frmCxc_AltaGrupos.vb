@@ -185,7 +185,7 @@ Public Class frmCxc_AltaGrupos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -210,8 +210,8 @@ Public Class frmCxc_AltaGrupos
                 strGpo = "UPDATE OpeGpo SET OpeGpo_Desc = " & PreparaStr(txtDesc.Text) & " ,OpeGpo_Scv = " & PreparaStr(strCtoVta) & " WHERE OpeGpo_Clave = " & PreparaStr(txtCve.Text)
                 dapGpo.UpdateCommand = New SqlCommand(strGpo, cnnBDOpe)
                 strDatos = strGpo
-                ' Actualiza_datos runs strDatos, not the adapter command. It reports its own
-                ' errors and does not throw, so the log entry and Beep below run either way.
+                ' Actualiza_datos runs strDatos, not the adapter command. Its errors reach the
+                ' Catch below, so the log entry and Beep run only when the statement succeeds.
                 Actualiza_datos()
                 '***********************************************************************************
                 '   REGISTRO DE SEGURIDAD - CLAVE DE ORIGEN EN EL MENU DE OPCIONES
@@ -321,11 +321,12 @@ Public Class frmCxc_AltaGrupos
                 bolExisteGpo = True
             End If
         Catch exc As Exception
+            bolExisteGpo = True
             MessageBox.Show(exc.Message.ToString)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -337,7 +338,7 @@ Public Class frmCxc_AltaGrupos
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
