@@ -285,7 +285,7 @@ Partial Public Class frmCxc_AltaLoc
         Finally
             cmdLoc.Dispose()
             dapLoc.Dispose()
-            DarLoc.Close()
+            If DarLoc IsNot Nothing Then DarLoc.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try
@@ -301,8 +301,8 @@ Partial Public Class frmCxc_AltaLoc
     End Sub
 
     ''' <summary>
-    ''' Runs strDatos with whatever is in prmDatos at that moment. Errors are shown here and not
-    ''' rethrown, so the caller goes on to its next steps either way.
+    ''' Runs strDatos with whatever is in prmDatos at that moment. Errors are rethrown, so the
+    ''' caller's Catch shows them and skips its next steps.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -313,7 +313,7 @@ Partial Public Class frmCxc_AltaLoc
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCxc.Close()
