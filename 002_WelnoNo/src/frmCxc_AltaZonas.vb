@@ -17,6 +17,7 @@ Public Class frmCxc_AltaZonas
 
     Dim strDatos As String
     Dim cmdDatos As New SqlClient.SqlCommand
+    Dim bolErrorDatos As Boolean
 
     Dim bolExisteZon As Boolean
     'Manejo de mensajes
@@ -616,7 +617,9 @@ Public Class frmCxc_AltaZonas
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then
+                darZon.Close()
+            End If
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -666,8 +669,11 @@ Public Class frmCxc_AltaZonas
                 dapZon.UpdateCommand = New SqlClient.SqlCommand(strZon, cnnBDOpe)
                 strDatos = strZon
                 ' The log entry is written after the statement runs. Actualiza_datos shows its own
-                ' errors and does not rethrow, so this line runs either way.
+                ' errors and flags them, and a failed statement leaves the form as it is.
                 Call Actualiza_datos()
+                If bolErrorDatos = True Then
+                    Exit Sub
+                End If
                 ' The type code tells the log record apart: M for modification, A for new zone, B
                 ' for deletion.
                 strTipo = "M"
@@ -682,6 +688,10 @@ Public Class frmCxc_AltaZonas
                 dapZon.InsertCommand = New SqlClient.SqlCommand(strZon, cnnBDOpe)
                 strDatos = strZon
                 Call Actualiza_datos()
+                If bolErrorDatos = True Then
+                    bolExisteZon = False
+                    Exit Sub
+                End If
                 strTipo = "A"
                 strActividad = "Alta: Zona, " & txtCve.Text & ", " & txtDesc.Text.Trim
                 Call Registra_seguridad()
@@ -737,7 +747,7 @@ Public Class frmCxc_AltaZonas
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpeIva.Close()
             cnnBDOpeIva.Dispose()
         End Try
@@ -772,6 +782,9 @@ Public Class frmCxc_AltaZonas
                             dapZon.DeleteCommand = New SqlClient.SqlCommand(strZon, cnnBDOpe)
                             strDatos = strZon
                             Call Actualiza_datos()
+                            If bolErrorDatos = True Then
+                                Exit Sub
+                            End If
                             strTipo = "B"
                             strActividad = "Baja: Zona, " & txtCve.Text & ", " & txtDesc.Text.Trim
                             Call Registra_seguridad()
@@ -800,23 +813,26 @@ Public Class frmCxc_AltaZonas
                 bolExisteZon = True
             End If
         Catch ex As Exception
+            bolExisteZon = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
     End Sub
 
     Private Sub Actualiza_datos()
+        bolErrorDatos = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrorDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -918,7 +934,7 @@ Public Class frmCxc_AltaZonas
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -993,9 +1009,9 @@ Public Class frmCxc_AltaZonas
         strClave = txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim
         strClave = strClave.Trim
         strCtaContab = ""
-        ' Any other length, such as 3 or 5 to 7, leaves strCtaContab empty.
+        ' Any other length, such as 5 to 7, leaves strCtaContab empty.
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) + " " + Mid(strClave, 5, 4)
@@ -1012,13 +1028,13 @@ Public Class frmCxc_AltaZonas
         lblSub3.Text = ""
     End Sub
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
             ' If no row comes back, ExecuteScalar returns Nothing, which callers treat as a
-            ' nonexistent account. If the call fails, strCtaM123 keeps whatever the previous
-            ' lookup left.
+            ' nonexistent account. If the call fails, strCtaM123 stays Nothing as well.
             strCtaM123 = cmdNomCta.ExecuteScalar
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -1040,11 +1056,12 @@ Public Class frmCxc_AltaZonas
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -1091,10 +1108,10 @@ Public Class frmCxc_AltaZonas
     End Sub
     'VALIDA CON EL CATALOGO DE CUENTAS
     Private Function ValidaCtaContab() As Boolean
-        ' Only the first three boxes are joined here, and the trim removes the trailing separators
+        ' The four boxes are joined here, and the trim removes the trailing separators
         ' left by empty boxes. For example, with only the first box filled the key is "1101",
         ' length 4.
-        strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text
+        strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text
         strCtaContab = strCtaContab.Trim
         Select Case Len(strCtaContab)
             Case 4
