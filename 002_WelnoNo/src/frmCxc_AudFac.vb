@@ -43,7 +43,7 @@ Public Class frmCxc_AudFac
     Dim strCveCliRfc, strCveCliOpe As String
     Dim intI, intT, intP, intJ As Integer
     Dim decSub, decIva, decTot, decPro As Decimal
-    Dim bLoad, bolExiste As Boolean
+    Dim bLoad, bolExiste, bolCliOk As Boolean
 
     Private Sub frmRfc_AudFac_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -741,15 +741,16 @@ Public Class frmCxc_AudFac
                         Exit For
                     End If
                 Next
-                If Not bolExiste Then
+                If Not bolExiste AndAlso bolCliOk Then
                     ' Flags a credit invoice whose trimmed aCli matches no trimmed aCve in vwCli.
-                    ' When davCli has no rows, every invoice gets flagged.
+                    ' When vwCli is read but has no rows, every invoice gets flagged.
                     davCdx.Item(intI).Item("aSta") = 1
                 End If
             Next
             ' Only rows flagged in the loop above are kept. PreparaStr turns the 1 into '1'. The
             ' aSta column exists only in the filter 3 query, which starts every row at 0.
             davCdx.RowFilter = "(aSta = " & PreparaStr(1) & ")"
+            Call Exhibir_Totales()
         End If
 
     End Sub
@@ -760,6 +761,7 @@ Public Class frmCxc_AudFac
         Try
             ' Fill adds its rows to an existing tabCli, so the old rows are cleared first. Without
             ' this, each run of filter 3 would add another copy of vwCli.
+            bolCliOk = False
             dasCli.Clear()
 
             ' vwCli is read through modstrcnnBDOpe, not the connection used for RfcFacturas, so
@@ -777,9 +779,10 @@ Public Class frmCxc_AudFac
 
             davCli = New DataView()
             davCli = dasCli.Tables("tabCli").DefaultView
+            bolCliOk = True
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCli.Dispose()
             cnnBDCli.Close()
@@ -829,7 +832,7 @@ Public Class frmCxc_AudFac
         Catch ex As Exception
 
         Finally
-            cmdRfc.Dispose()
+            If cmdRfc IsNot Nothing Then cmdRfc.Dispose()
             cnnBDRfcFec.Close()
             cnnBDRfcFec.Dispose()
         End Try
@@ -910,7 +913,7 @@ Public Class frmCxc_AudFac
         Call Calcular_Auditoria()
 
         '*** Impresion de variable.
-        If davCdx2.Count > 0 Then
+        If intT + mFactCanc_Num > 0 Then
 
             Dim formReporte As New frmCxc_ImpReportes
             formReporte.ShowDialog()
