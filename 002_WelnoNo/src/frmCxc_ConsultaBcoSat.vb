@@ -252,8 +252,10 @@ Public Class frmCxc_ConsultaBcoSat
     End Function
 
     Private Sub InsertarToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertarToolStripButton.Click
-        Insertar_BcoSat()
-        Me.Close()
+        If Me.grdGpo.CurrentRowIndex <> -1 Then
+            Insertar_BcoSat()
+            Me.Close()
+        End If
     End Sub
 End Class
 End Namespace
