@@ -196,6 +196,7 @@ Partial Public Class frmCxc_ConsultaCiudades
             Registra_seguridad()
 
         Catch eEventButton As Exception
+            MessageBox.Show("Error al imprimir reporte: " + eEventButton.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
