@@ -230,12 +230,15 @@ Public Class frmCxc_ConsultaClientes
     Private Sub txtCorp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCorp.TextChanged
         If Len(txtCorp.Text) = txtCorp.MaxLength Then
             strGpo = "SELECT * FROM OpeGpo WHERE OpeGpo_Clave = " & PreparaStr(txtCorp.Text)
+            Dim strGpoDesAnt As String = strGpoDes
             Leer_GpoCorp()
             ' Leer_GpoCorp writes the same strGpoDes used by the group lookup. The name is copied
             ' out at once so the report caption keeps the corporate group's name.
             strNomGpoCorp = strGpoDes
+            strGpoDes = strGpoDesAnt
             If bolExisteGpo Then
                 Procesa_grid()
+                ErrorProv.SetError(txtCorp, "")
                 txtGpo.Focus()
             Else
                 Beep()
@@ -327,8 +330,9 @@ Public Class frmCxc_ConsultaClientes
 
     Private Sub Ejecuta_Proceso()
         ' DataView LIKE with * at both ends gives a substring match. Quotes are doubled, so O'Neil
-        ' becomes (aNom LIKE '*O''Neil*').
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        ' becomes (aNom LIKE '*O''Neil*'), and *, %, [ and ] typed by the user are bracketed so
+        ' they match literally.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         strFilGpoCorp = "(aFam = " & PreparaStr(txtCorp.Text) & ")"
         ' aSel holds one character per selection. A row belongs to selection N when its Nth
@@ -460,7 +464,7 @@ Public Class frmCxc_ConsultaClientes
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -493,7 +497,7 @@ Public Class frmCxc_ConsultaClientes
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -504,6 +508,7 @@ Public Class frmCxc_ConsultaClientes
     ''' text, the name stays blank.
     ''' </summary>
     Private Sub Leer_Sel()
+        strSelDes = ""
         bolExisteSel = False
         Try
             cnnBDOpeSel.ConnectionString = modstrcnnBDOpe
@@ -526,7 +531,7 @@ Public Class frmCxc_ConsultaClientes
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -644,7 +649,7 @@ Public Class frmCxc_ConsultaClientes
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -677,7 +682,7 @@ Public Class frmCxc_ConsultaClientes
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If darZon IsNot Nothing Then darZon.Close()
             cnnBDOpeZon.Close()
             cnnBDOpeZon.Dispose()
         End Try
@@ -804,7 +809,7 @@ Public Class frmCxc_ConsultaClientes
             If modFiltro = "" Then
                 modFiltro = "Corp:" & txtCorp.Text & " " & strNomGpoCorp
             Else
-                modFiltro = modFiltro & "  -  Corp::" & txtCorp.Text & " " & strNomGpoCorp
+                modFiltro = modFiltro & "  -  Corp:" & txtCorp.Text & " " & strNomGpoCorp
             End If
         End If
         Try
@@ -818,7 +823,7 @@ Public Class frmCxc_ConsultaClientes
             strActividad = "Reporte: " & strMsg
             Registra_seguridad()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
