@@ -194,8 +194,37 @@ Public Class frmCxc_ConsultaDocs
             Exit Sub
         End If
 
+        If Not IsNumeric(txtPag.Text) Then
+            System.Windows.Forms.MessageBox.Show("El pago no es un importe válido", _
+                                                "Pago no autorizado", _
+                                                System.Windows.Forms.MessageBoxButtons.OK, _
+                                                System.Windows.Forms.MessageBoxIcon.Error)
+            txtPag.Focus()
+            Exit Sub
+        End If
+
         decPago = txtPag.Text
         txtPag.Text = Format(decPago, "#,##0.00")
+
+        If decPago < 0 Then
+            System.Windows.Forms.MessageBox.Show("El pago no puede ser negativo", _
+                                                "Pago no autorizado", _
+                                                System.Windows.Forms.MessageBoxButtons.OK, _
+                                                System.Windows.Forms.MessageBoxIcon.Error)
+            txtPag.Focus()
+            Exit Sub
+        End If
+
+        Dim decAnt As Decimal
+        Try
+            If radTod.Checked Then
+                decAnt = CDec(davDoc.Item(intI)("aPago"))
+            Else
+                decAnt = CDec(davDoc.Item(grdDoc.CurrentRowIndex)("aPago"))
+            End If
+        Catch exAnt As Exception
+            decAnt = 0
+        End Try
 
         ' Character 12 of modVecCxc set to "1" turns on the check against the saldo shown for the
         ' selected document.
@@ -216,7 +245,7 @@ Public Class frmCxc_ConsultaDocs
         End If
 
         ' decFalta is what is left of the cheque after the payments already applied.
-        If decPago > decFalta Then
+        If decPago > decFalta + decAnt Then
             strMsg1 = Format(decPago, "#,##0.00").ToString
             strMsg2 = Format(decFalta, "#,##0.00").ToString
             strMsg3 = Format(CDec(lblImporte.Text), "").ToString
@@ -241,7 +270,7 @@ Public Class frmCxc_ConsultaDocs
             decTotal = 0
         End Try
 
-        If (decTotal + decPago) > moddecImp Then
+        If (decTotal - decAnt + decPago) > moddecImp Then
             System.Windows.Forms.MessageBox.Show("Los pagos exceden al importe", _
                                                 "Pago no autorizado", _
                                                 System.Windows.Forms.MessageBoxButtons.OK, _
@@ -250,8 +279,7 @@ Public Class frmCxc_ConsultaDocs
             Exit Sub
         End If
 
-        ' decSal is the saldo of the clicked row, or in the radTod loop, that row's saldo minus
-        ' its existing payment.
+        ' decSal is the saldo of the clicked row, or in the radTod loop, that row's saldo.
         If decPago > decSal Then
             System.Windows.Forms.MessageBox.Show("El pago excede el saldo del documento", _
                                                 "Pago no autorizado", _
@@ -396,10 +424,11 @@ Public Class frmCxc_ConsultaDocs
     End Sub
 
     ''' <summary>
-    ''' Handles both Click and DoubleClick. The selected row is copied into the header labels, each
-    ''' field in its own Try so a missing value blanks only its label.
+    ''' Handles Click only: a double click raises Click before DoubleClick, so it applies a payment
+    ''' once. The selected row is copied into the header labels, each field in its own Try so a
+    ''' missing value blanks only its label.
     ''' </summary>
-    Private Sub grdDoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDoc.DoubleClick, grdDoc.Click
+    Private Sub grdDoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDoc.Click
 
         Dim ex1, ex2, ex3, ex4, ex5, ex6, ex7, ex8, ex9, ex10 As Exception
 
@@ -529,7 +558,7 @@ Public Class frmCxc_ConsultaDocs
                         Catch exbb As Exception
                             decPago = 0
                         End Try
-                        decSal = decSal - decPago
+                        lblSaldo.Text = Format(decSal, "#,##0.00")
                         txtPag.Text = decSal.ToString
                         Proceso_Enter()
                     End If
@@ -611,6 +640,7 @@ Public Class frmCxc_ConsultaDocs
                 Try
                     dr2 = dasCdx.Tables.Item("tabCdx").Rows(0)
                 Catch ex2
+                    dr2 = Nothing
                 End Try
 
                 Try
@@ -711,7 +741,7 @@ Public Class frmCxc_ConsultaDocs
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -741,16 +771,19 @@ Public Class frmCxc_ConsultaDocs
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
-        ' One day is added to the end date so that documents dated on the last day with a time of
-        ' day are still included.
+        ' One day is added to the end date, compared exclusively, so that documents dated on the
+        ' last day with a time of day are still included and those of the next day are not.
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND " & _
-                        "aFec <= " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
+                        "aFec < " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
 
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text.Trim) & ")"
 
-        If cmbSigno.SelectedIndex <> 0 AndAlso Len(txtImp.Text) <> 0 Then
-            ' For example, sign ">" with amount 500 gives "(aSal >'500')".
+        If cmbSigno.SelectedIndex <> 0 AndAlso Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
+            ' For example, sign ">" with amount 500 gives "(aSal >'500')". Text that is not a
+            ' number, such as a lone "-", adds no amount filter.
             strFilSal = "(aSal " & cmbSigno.Text & PreparaStr(CDec(txtImp.Text)) & ")"
+        Else
+            strFilSal = ""
         End If
 
         strFiltro = ""
@@ -782,7 +815,7 @@ Public Class frmCxc_ConsultaDocs
         modStrFiltro = strFiltro
 
         ' The amount is redisplayed with separators. CDec reads "1,000.00" back on the next pass.
-        If Len(txtImp.Text) <> 0 Then txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
+        If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
 
     End Sub
 
@@ -872,7 +905,7 @@ Public Class frmCxc_ConsultaDocs
         Next
 
         Try
-            mDoc = strDoc.Trim
+            If intKont = 0 Then mDoc = strDoc.Trim
         Catch ex5
             mDoc = ""
         End Try
@@ -1187,7 +1220,7 @@ Public Class frmCxc_ConsultaDocs
 
             modFiltros = modFiltros & "Del " & dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString
 
-            If cmbSigno.SelectedIndex <> 0 AndAlso Len(txtImp.Text) <> 0 Then
+            If cmbSigno.SelectedIndex <> 0 AndAlso Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
                 modFiltros = modFiltros & ",  Saldo " & cmbSigno.Text & " " & Format(CDec(txtImp.Text), "#,##0.00")
             End If
 
