@@ -451,7 +451,7 @@ Partial Class frmCxc_ConsultarAntiguedad
         '
         'txtSel
         '
-        Me.txtSel.ContextMenu = Me.cmnuConCli
+        Me.txtSel.ContextMenu = Me.cmnuSel
         Me.txtSel.Location = New System.Drawing.Point(40, 24)
         Me.txtSel.MaxLength = 3
         Me.txtSel.Name = "txtSel"
