@@ -148,11 +148,13 @@ Public Class frmCxc_ConsultarAntiguedad
         modClaveDoc = ""
         ' bLoad stays True while the filters are reset, so handlers that test it skip their work.
         ' Calcular_CliSalTotal must follow Exhibe_grid because it shows davCli.Count.
+        ' Procesa_grid then applies the preset filters to the new view.
         bLoad = True
         Inicializar_filtros()
         bLoad = False
         Exhibe_grid()
         Calcular_CliSalTotal()
+        Procesa_grid()
         ImprimirToolStripButton.Enabled = False
         CalcularToolStripButton1.Enabled = True
         Tool_tips()
@@ -193,7 +195,15 @@ Public Class frmCxc_ConsultarAntiguedad
         txtNombre.Focus()
     End Sub
     Private Sub txtImp_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
+        Dim decImp As Decimal
         If Not Len(txtImp.Text) = 0 Then
+            If Not Decimal.TryParse(txtImp.Text, System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture, decImp) Then
+                Microsoft.VisualBasic.Beep()
+                ErrorProv.SetError(txtImp, "Importe inválido")
+                txtImp.Text = ""
+                Exit Sub
+            End If
+            ErrorProv.SetError(txtImp, "")
             If Not cmbSigno.SelectedIndex = 0 Then
                 ' Example: 1500 is shown as 1,500.00. Formatting happens only when a comparison
                 ' sign is chosen.
@@ -206,14 +216,8 @@ Public Class frmCxc_ConsultarAntiguedad
     End Sub
     Private Sub txtImp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImp.KeyDown
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
-            If Not Len(txtImp.Text) = 0 Then
-                If Not cmbSigno.SelectedIndex = 0 Then
-                    txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
-                    If Not Mid(modVecCxc, 32, 1) = "1" Then
-                        Procesa_grid()
-                    End If
-                End If
-            End If
+            ' Same check and formatting as when the box loses focus.
+            txtImp_LostFocus(sender, e)
         End If
     End Sub
 
@@ -224,8 +228,8 @@ Public Class frmCxc_ConsultarAntiguedad
             Exit Sub
         End If
 
-        ' Only digits, control keys, the decimal point and the minus sign are accepted, so the
-        ' later CDec calls get numeric text.
+        ' Only digits, control keys, the decimal point and the minus sign are accepted. Text such
+        ' as a lone "-" still gets through, so the later CDec calls check it is a number first.
         If Char.IsNumber(e.KeyChar) = True Or _
         Char.IsControl(e.KeyChar) = True Or _
         e.KeyChar = "." Or e.KeyChar = "-" Then
@@ -426,7 +430,8 @@ Public Class frmCxc_ConsultarAntiguedad
                     Procesa_grid()
                 End If
                 Cursor.Current = Cursors.Default
-                CalcularToolStripButton1.Enabled = False
+                ImprimirToolStripButton.Enabled = False
+                CalcularToolStripButton1.Enabled = True
                 txtNombre.Focus()
                 ErrorProv.SetError(txtLoc, "")
             Else
@@ -498,27 +503,27 @@ Public Class frmCxc_ConsultarAntiguedad
     Private Sub chkCom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCom.CheckedChanged
         If bLoad = False Then
             ' A single connection is opened for the whole loop, and Leer_Cli uses it without
-            ' opening it. Only rows visible under the current filter are switched. Because the
+            ' opening it. Only rows visible under the current filter are switched; they are taken
+            ' first because a changed name can drop a row from the filtered view. Because the
             ' name filter matches aNom, it then works on whichever name is shown.
             intMax = davCli.Count
             Parametros_ProgressBar()
             cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCli.Open()
-            For intI = 0 To davCli.Count - 1
+            Dim arrCli(davCli.Count - 1) As DataRowView
+            davCli.CopyTo(arrCli, 0)
+            For intI = 0 To arrCli.Length - 1
                 PBar1.PerformStep()
-                grdCli.CurrentRowIndex = intI
-                grdCli.Select(intI)
-                strClave = CStr(davCli.Item(grdCli.CurrentRowIndex)("aCli"))
+                strClave = CStr(arrCli(intI)("aCli"))
                 Leer_Cli()
                 If chkCom.Checked = True Then
                     ' The trade name replaces the fiscal name only when it is not empty.
                     If Len(strNomCom) Then
-                        davCli.Item(grdCli.CurrentRowIndex)("aNom") = strNomCom
+                        arrCli(intI)("aNom") = strNomCom
                     End If
                 Else
-                    davCli.Item(grdCli.CurrentRowIndex)("aNom") = strNomCli
+                    arrCli(intI)("aNom") = strNomCli
                 End If
-                grdCli.UnSelect(grdCli.CurrentRowIndex)
             Next
         End If
         PBar1.Visible = False
@@ -540,6 +545,7 @@ Public Class frmCxc_ConsultarAntiguedad
         Me.Close()
     End Sub
     Private Sub Bw1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Bw1.DoWork
+        Try
         cnnBDCxc.ConnectionString = modstrcnnBDCxc
         cnnBDCxc.Open()
         cnnBDCxcDoc.ConnectionString = modstrcnnBDCxc
@@ -568,7 +574,7 @@ Public Class frmCxc_ConsultarAntiguedad
                 ' included.
                 strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString()
                 strFec2 = Format(dtpFechaFin.Value.Date.AddDays(1), "yyyyMMdd").ToString()
-                strFilFecha = "(aFec >= " & PreparaStr(strFec1) & " AND aFec <= " & PreparaStr(strFec2) & ")"
+                strFilFecha = "(aFec >= " & PreparaStr(strFec1) & " AND aFec < " & PreparaStr(strFec2) & ")"
                 Calcular_CarHab_Fecha()
                 ' This must run before Calcular_SaldoVencido, which overwrites decCar and decAbo
                 ' with its own sums.
@@ -615,6 +621,7 @@ Public Class frmCxc_ConsultarAntiguedad
                 End If
             End If
         Next
+        Finally
         cnnBDCxc.Close()
         cnnBDCxc.Dispose()
         cnnBDCxcDoc.Close()
@@ -623,6 +630,7 @@ Public Class frmCxc_ConsultarAntiguedad
         cnnBDCxcSal.Dispose()
         cnnBDCxcCdx.Close()
         cnnBDCxcCdx.Dispose()
+        End Try
     End Sub
     Private Sub Bw1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles Bw1.ProgressChanged
         PBar1.Value = e.ProgressPercentage
@@ -640,6 +648,11 @@ Public Class frmCxc_ConsultarAntiguedad
             Microsoft.VisualBasic.Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf Not (e.Error Is Nothing) Then
+            ImprimirToolStripButton.Enabled = False
+            CalcularToolStripButton1.Enabled = True
+            ActivarInactivar_Campos(True)
+            btnCancelar.Visible = False
+            PBar1.Visible = False
             Microsoft.VisualBasic.Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -1037,7 +1050,7 @@ Public Class frmCxc_ConsultarAntiguedad
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
     ''' <summary>
@@ -1067,7 +1080,7 @@ Public Class frmCxc_ConsultarAntiguedad
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -1095,7 +1108,7 @@ Public Class frmCxc_ConsultarAntiguedad
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -1107,7 +1120,8 @@ Public Class frmCxc_ConsultarAntiguedad
     End Sub
     Private Sub Ejecuta_Proceso()
         ' The DataView filter syntax uses * as the wildcard, so the name matches anywhere in aNom.
-        strFilNombre = "(aNom LIKE '*" & txtNombre.Text & "*')"
+        ' *, %, [ and ] typed by the user are bracketed so they match literally.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
         strFilCli = "(aCli = " & PreparaStr(txtCli.Text.Trim) & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' DataView SUBSTRING is 1-based. Selection "005" requires the fifth character of aSel to
@@ -1115,9 +1129,9 @@ Public Class frmCxc_ConsultarAntiguedad
         strFilSel = "(SUBSTRING(aSel," & Val(txtSel.Text) & ",1) = " & PreparaStr(1) & ")"
         strFilSal = ""
         If Not cmbSigno.SelectedIndex = 0 _
-        And Not Len(txtImp.Text) = 0 Then
+        And Not Len(txtImp.Text) = 0 AndAlso IsNumeric(txtImp.Text) Then
             ' The comparison operator is the literal combo text. Index 0 is the blank entry, which
-            ' is why it disables the balance filter.
+            ' is why it disables the balance filter. Text that is not a number adds no filter.
             strFilSal = "(aSal " & cmbSigno.Text & PreparaStr(CDec(txtImp.Text)) & ")"
         End If
         strFiltro = ""
@@ -1157,7 +1171,7 @@ Public Class frmCxc_ConsultarAntiguedad
         ' in Cargar_DocsVencPorCli.
         davCli.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        If Not Len(txtImp.Text) = 0 Then
+        If Not Len(txtImp.Text) = 0 AndAlso IsNumeric(txtImp.Text) Then
             txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
         End If
     End Sub
@@ -1181,6 +1195,7 @@ Public Class frmCxc_ConsultarAntiguedad
                 decM90 = decM90 + CDec(davCli.Item(grdCli.CurrentRowIndex)("aM90"))
                 grdCli.UnSelect(grdCli.CurrentRowIndex)
             Next
+        End If
             If decTotSal > 0 Then
                 ' The filtered balance is shown as a share of the grand total from
                 ' Calcular_CliSalTotal. Example: 250,000 of 1,000,000 shows 25.0.
@@ -1200,7 +1215,6 @@ Public Class frmCxc_ConsultarAntiguedad
             lbl90.Text = Format(dec90, "#,##0.00")
             lblm90.Text = Format(decM90, "#,##0.00")
 
-        End If
     End Sub
     Private Sub Inicializar_filtros()
         lblSal.Text = ""
@@ -1333,7 +1347,7 @@ Public Class frmCxc_ConsultarAntiguedad
             modFiltros = ""
             modFiltros = modFiltros & "Del " & dtpFechaIni.Value.ToShortDateString() & " al " & dtpFechaFin.Value.ToShortDateString()
             If Not cmbSigno.SelectedIndex = 0 _
-            And Not Len(txtImp.Text) = 0 Then
+            And Not Len(txtImp.Text) = 0 AndAlso IsNumeric(txtImp.Text) Then
                 modFiltros = modFiltros & ",  Saldo " & cmbSigno.Text & " " & Format(CDec(txtImp.Text), "#,##0.00")
             End If
             If Not txtGpo.Text = "" Then
