@@ -133,12 +133,14 @@ Partial Public Class frmCxc_ConsultarAudCnt
                     ' Writes "1" or "0" over the '-' placeholder from the query. Ejecuta_Proceso
                     ' filters aCnt on exactly these two values.
                     If bolExistePol = True Then
-                        dr1("aCnt") = "1"
+                        Me.Invoke(New MarcarCntDelegate(AddressOf Marcar_Cnt), dr1, "1")
                     Else
                         intErr = intErr + 1
-                        dr1("aCnt") = "0"
+                        Me.Invoke(New MarcarCntDelegate(AddressOf Marcar_Cnt), dr1, "0")
                     End If
                 Catch ex As Exception
+                    intErr = intErr + 1
+                    Me.Invoke(New MarcarCntDelegate(AddressOf Marcar_Cnt), dr1, "0")
                 End Try
             Catch aa As Exception
                 MessageBox.Show(aa.Message.ToString)
@@ -158,7 +160,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Bw1.CancelAsync()
     End Sub
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
-        ' Only a cancel re-enables the audit button. After a completed run it stays disabled.
+        ' Only a cancel or an error re-enables the audit button. After a completed run it stays disabled.
         If e.Cancelled Then
             Me.ImprimirToolStripButton.Enabled = False
             Me.AuditarCntToolStripButton1.Enabled = True
@@ -168,6 +170,10 @@ Partial Public Class frmCxc_ConsultarAudCnt
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            Me.AuditarCntToolStripButton1.Enabled = True
+            Me.ActivarInactivar_Campos(True)
+            Me.btnCancelar.Visible = False
+            Me.PBar1.Visible = False
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -210,6 +216,10 @@ Partial Public Class frmCxc_ConsultarAudCnt
         GroupBox3.Enabled = bolValor
         GroupBox7.Enabled = bolValor
     End Sub
+    Private Delegate Sub MarcarCntDelegate(ByVal drFila As DataRow, ByVal strValor As String)
+    Private Sub Marcar_Cnt(ByVal drFila As DataRow, ByVal strValor As String)
+        drFila("aCnt") = strValor
+    End Sub
     Private Sub Leer_PolCnt()
         'catalogo de polizas
         Try
@@ -231,7 +241,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
             dapPol.Dispose()
             ' The reader must be closed before the next row's ExecuteReader on the same
             ' connection.
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
         End Try
     End Sub
     Private Sub Procesa_grid()
@@ -259,15 +269,16 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 strTip = "0"
         End Select
         ' This is DataView filter syntax, where * is the LIKE wildcard. Single quotes are doubled
-        ' so a name such as O'Neil does not break the expression.
-        strFilNombre = "(aNom LIKE '*" + Replace(txtNombre.Text, "'", "''") + "*')"
+        ' so a name such as O'Neil does not break the expression, and *, %, [ and ] typed by the
+        ' user are bracketed so they match literally.
+        strFilNombre = "(aNom LIKE '*" + System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") + "*')"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilAudCxp = "(aCnt = " + PreparaStr(strAudCxp) + ")"
         strFilTip = "(aNat = " + PreparaStr(strTip) + ")"
         ' The upper bound is the day after the end date, so end-date movements that carry a time
         ' of day are still included.
-        strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND aFec <= " + PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) + ")"
+        strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND aFec < " + PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) + ")"
         strFilSal = ""
         strFiltro = ""
         If txtNombre.Text <> "" Then
@@ -352,11 +363,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 datFec2 = DateSerial(modAno, "12", "31")
             End If
             strFecha1 = Format(datFec1.Date, "yyyyMMdd")
-            ' The bound is the day after the end, compared inclusively as yyyyMMdd. For a past
+            ' The bound is the day after the end, compared exclusively as yyyyMMdd. For a past
             ' year it is 1 Jan of the next year.
             strFecha2 = Format(datFec2.Date.AddDays(1), "yyyyMMdd")
             strFilFecha = "(CxcCdx.CxcCdx_Fec >= " + PreparaStr(strFecha1) + _
-                " AND CxcCdx.CxcCdx_Fec <= " + PreparaStr(strFecha2) + ")"
+                " AND CxcCdx.CxcCdx_Fec < " + PreparaStr(strFecha2) + ")"
             strDoc = "SELECT CxcCdx.CxcCdx_Con AS aCon, " + _
                 "CxcCdx.CxcCdx_Cve AS aCve, " + _
                 "CxcCdx.CxcCdx_Doc AS aDoc, " + _
@@ -404,21 +415,19 @@ Partial Public Class frmCxc_ConsultarAudCnt
         ' Totals are read at grdDoc.CurrentRowIndex, so the grid's current row is walked from 0
         ' and moved to the next row on each pass.
         For intI = 0 To davDoc.Count - 1
-            decTotDeb = decTotDeb + davDoc(grdDoc.CurrentRowIndex).Item("aDeb")
-            decTotHab = decTotHab + davDoc(grdDoc.CurrentRowIndex).Item("aHab")
+            If Not IsDBNull(davDoc(grdDoc.CurrentRowIndex).Item("aDeb")) Then decTotDeb = decTotDeb + davDoc(grdDoc.CurrentRowIndex).Item("aDeb")
+            If Not IsDBNull(davDoc(grdDoc.CurrentRowIndex).Item("aHab")) Then decTotHab = decTotHab + davDoc(grdDoc.CurrentRowIndex).Item("aHab")
             grdDoc.UnSelect(grdDoc.CurrentRowIndex)
             grdDoc.CurrentRowIndex = intI + 1
         Next
-        If davDoc.Count > 0 Then
-            ' Balance is debit minus credit, e.g. 1,500.00 charged and 400.00 paid gives 1,100.00.
-            ' With no rows the labels keep their previous values.
-            decTotSal = decTotDeb - decTotHab
-            decTotSal = decTotDeb - decTotHab
-            lblDocs.Text = Format(davDoc.Count, "##0")
-            lblCar.Text = Format(decTotDeb, "#,##0.00")
-            lblAbo.Text = Format(decTotHab, "#,##0.00")
-            lblSal.Text = Format(decTotSal, "#,##0.00")
-        End If
+        ' Balance is debit minus credit, e.g. 1,500.00 charged and 400.00 paid gives 1,100.00.
+        ' With no rows the labels show zero.
+        decTotSal = decTotDeb - decTotHab
+        decTotSal = decTotDeb - decTotHab
+        lblDocs.Text = Format(davDoc.Count, "##0")
+        lblCar.Text = Format(decTotDeb, "#,##0.00")
+        lblAbo.Text = Format(decTotHab, "#,##0.00")
+        lblSal.Text = Format(decTotSal, "#,##0.00")
         If davDoc.Count > 0 Then
             grdDoc.CurrentRowIndex = 0
         End If
@@ -454,7 +463,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 datFecha1 = dtpFechaIni.Value
             Catch ex As Exception
                 dtpFechaIni.Value = Today.Date
-                datFecha2 = Today.Date
+                datFecha1 = Today.Date
             End Try
             strFec = "SELECT MAX(CxcCdx_Fec) FROM CxcCdx"
             cmdFec = New SqlCommand(strFec, cnnBDCxcFec)
@@ -619,7 +628,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
 End Class
