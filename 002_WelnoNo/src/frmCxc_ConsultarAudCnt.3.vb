@@ -178,6 +178,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
         cnnBDCxcSal.ConnectionString = modstrcnnBDCxc
         cnnBDCxcSal.Open()
+        Try
 
         strTxt = "AuditarCxc1.txt"
         ' Takes the drive of the current directory, e.g. "C:" gives
@@ -327,8 +328,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                   MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
 
+        Finally
+        FileClose(1)
         cnnBDCxcSal.Close()
         cnnBDCxcSal.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -341,6 +345,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
         cnnBDCxcSal.ConnectionString = modstrcnnBDCxc
         cnnBDCxcSal.Open()
+        Try
 
         strTxt = "AuditarCxc2.txt"
         strArch = Mid(CurDir, 1, 2) & "\SierraDocs\" & strTxt
@@ -462,8 +467,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                   MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
 
+        Finally
+        FileClose(1)
         cnnBDCxcSal.Close()
         cnnBDCxcSal.Dispose()
+        End Try
     End Sub
 
 End Class
