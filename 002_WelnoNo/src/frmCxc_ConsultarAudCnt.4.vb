@@ -39,6 +39,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         ' File number 1 is shared by every report in this form, so it must be closed before the
         ' next pass opens it again.
         FileOpen(1, strArch, OpenMode.Output) ' Abre archivo de salida
+        Try
 
         ' bolStatus stays False until the first error, so the header is written once and the final
         ' message can tell success from errors.
@@ -88,7 +89,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
                     intKont = CInt(dblVal)
                 End If
             Catch ex As Exception
-                decCar = 0
+                intKont = 0
             End Try
 
 
@@ -176,6 +177,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 intErr = intErr + 1
             End If
         Next intI 'Movimientos de cardex
+        Catch ex As Exception
+            FileClose(1)
+            cnnBDCxcSal.Close()
+            Throw
+        End Try
 
         Cursor.Current = Cursors.Default
         PBar1.Visible = False
@@ -236,6 +242,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Catch ex As Exception
         End Try
         FileOpen(1, strArch, OpenMode.Output) ' Abre archivo de salida
+        Try
 
         bolStatus = False
 
@@ -328,6 +335,12 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
             End If
         Next intI
+        Catch ex As Exception
+            FileClose(1)
+            cnnBDCxcSal.Close()
+            cnnBDOpe.Close()
+            Throw
+        End Try
 
         Cursor.Current = Cursors.Default
         PBar1.Visible = False
@@ -376,6 +389,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Catch ex As Exception
         End Try
         FileOpen(1, strArch, OpenMode.Output) ' Abre archivo de salida
+        Try
 
         ' Reset so the movement report gets its own header and its own final message.
         bolStatus = False
@@ -483,6 +497,12 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
             End If
         Next intI
+        Catch ex As Exception
+            FileClose(1)
+            cnnBDCxcSal.Close()
+            cnnBDOpe.Close()
+            Throw
+        End Try
 
         Cursor.Current = Cursors.Default
         PBar1.Visible = False
