@@ -103,7 +103,7 @@ Public Class frmCxc_ConsultarBancos
     Private Sub Ejecuta_Proceso()
         ' Single quotes are doubled because RowFilter wraps literals in single quotes, so
         ' "O'Brien" becomes '*O''Brien*'. The asterisks match the text anywhere in aNom.
-        strFilNombre = "(aNom LIKE '*" + txtNombre.Text.Replace("'", "''") + "*')"
+        strFilNombre = "(aNom LIKE '*" + EscapaLike(txtNombre.Text) + "*')"
         strFiltro = ""
 
         ' Empty text leaves the filter empty, so the view shows every row.
@@ -166,6 +166,22 @@ Public Class frmCxc_ConsultarBancos
         txtNombre.Text = ""
     End Sub
 
+    ' Doubles single quotes and encloses *, %, [ and ] in brackets so they match literally.
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            Select Case c
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
+
     Private Function PreparaStr(ByVal strValor As String) As String
         If strValor.Trim = "" Then
             Return "NULL"
@@ -213,7 +229,7 @@ Public Class frmCxc_ConsultarBancos
             Registra_seguridad()
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Cursor.Current = System.Windows.Forms.Cursors.Default
