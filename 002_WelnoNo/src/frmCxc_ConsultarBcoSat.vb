@@ -215,6 +215,7 @@ Public Class frmCxc_ConsultarBcoSat
             ' entry.
             Registra_seguridad()
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default       ' Default cursor value
     End Sub
