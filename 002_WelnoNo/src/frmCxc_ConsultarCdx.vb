@@ -115,7 +115,7 @@ Public Class frmCxc_ConsultarCdx
     Private Sub txtImp_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
         If Len(Me.txtImp.Text) <> 0 Then
             If Me.cmbSigno.SelectedIndex <> 0 Then
-                Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
+                If IsNumeric(Me.txtImp.Text) Then Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
                 If Mid(modVecCxc, 32, 1) <> "1" Then Procesa_grid()
             End If
         End If
@@ -124,7 +124,7 @@ Public Class frmCxc_ConsultarCdx
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(Me.txtImp.Text) <> 0 Then
                 If Me.cmbSigno.SelectedIndex <> 0 Then
-                    Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
+                    If IsNumeric(Me.txtImp.Text) Then Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
                     If Mid(modVecCxc, 32, 1) <> "1" Then Procesa_grid()
                 End If
             End If
@@ -437,7 +437,7 @@ Public Class frmCxc_ConsultarCdx
                 intCli = CType(dObj, Integer)
             End If
         Catch E As System.Exception
-            decCar = 0
+            intCli = 0
         End Try
         Me.lblTotCli.Text = intCli.ToString
         cnnBDOpe.Close()
@@ -472,7 +472,7 @@ Public Class frmCxc_ConsultarCdx
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -548,13 +548,13 @@ Public Class frmCxc_ConsultarCdx
     ''' LIKE '*text*' matches the text anywhere in the name.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aNom LIKE '*" & Replace(Me.txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(Me.txtNombre.Text), "'", "''") & "*')"
         strFecha1 = Format(Me.dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(Me.dtpFechaFin.Value.Date, "yyyyMMdd")
         ' The upper bound is the end date plus one day, so movements stamped with a time on the
         ' last selected day are still included.
         strFilFecha = "(aFec >= " & PreparaStr(Me.dtpFechaIni.Value.ToShortDateString) & _
-                            " AND aFec <= " & _
+                            " AND aFec < " & _
                             PreparaStr(Me.dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
         strFilCli = "(aCli = " & PreparaStr(Me.txtCli.Text.Trim) & ")"
         strFilGpo = "(aGpo = " & PreparaStr(Me.txtGpo.Text.Trim) & ")"
@@ -617,7 +617,7 @@ Public Class frmCxc_ConsultarCdx
         ' Publishes the active filter at module scope.
         modStrFiltro = strFiltro
         ' Normalizes the typed amount, e.g. "1500" becomes "1,500.00".
-        If Len(Me.txtImp.Text) <> 0 Then
+        If Len(Me.txtImp.Text) <> 0 AndAlso IsNumeric(Me.txtImp.Text) Then
             Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
         End If
     End Sub
@@ -669,7 +669,7 @@ Public Class frmCxc_ConsultarCdx
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
     ''' <summary>
@@ -679,7 +679,7 @@ Public Class frmCxc_ConsultarCdx
         Try : bolExisteDoc = False : cnnBDCxcDoc.ConnectionString = modstrcnnBDCxc : cnnBDCxcDoc.Open()
             cmdDoc = New SqlCommand(strDoc, cnnBDCxcDoc) : cmdDoc.Parameters.AddWithValue("@Doc", ParametroStr(Me.txtDoc.Text)) : dapDoc.SelectCommand = New SqlCommand(strDoc, cnnBDCxcDoc)
             darDoc = cmdDoc.ExecuteReader : If darDoc.HasRows Then : If darDoc.Read Then : bolExisteDoc = True : End If : End If
-        Catch ex As Exception : MessageBox.Show(ex.Message.ToString) : Finally : cmdDoc.Dispose() : dapDoc.Dispose() : darDoc.Close()
+        Catch ex As Exception : MessageBox.Show(ex.Message.ToString) : Finally : cmdDoc.Dispose() : dapDoc.Dispose() : If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDCxcDoc.Close() : cnnBDCxcDoc.Dispose() : End Try
     End Sub
     ''' <summary>
@@ -745,6 +745,17 @@ Public Class frmCxc_ConsultarCdx
             Return "'" & strValor.Trim & "'"
         End If
     End Function
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            If c = "*"c Or c = "%"c Or c = "["c Or c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
     ''' <summary>
     ''' A blank or Nothing value is sent as DBNull. A SQL "=" comparison with it matches no row.
     ''' </summary>
@@ -761,6 +772,10 @@ Public Class frmCxc_ConsultarCdx
     ''' </summary>
     Private Sub Limite_Fechas()
         Try
+            Me.dtpFechaIni.MinDate = DateTimePicker.MinimumDateTime
+            Me.dtpFechaIni.MaxDate = DateTimePicker.MaximumDateTime
+            Me.dtpFechaFin.MinDate = DateTimePicker.MinimumDateTime
+            Me.dtpFechaFin.MaxDate = DateTimePicker.MaximumDateTime
             cnnBDCxcFec.ConnectionString = modstrcnnBDCxc
             cnnBDCxcFec.Open()
             strFec = "SELECT MIN(CxcCdx_Fec) FROM CxcCdx"
@@ -770,7 +785,7 @@ Public Class frmCxc_ConsultarCdx
                 Me.datFecha1 = Me.dtpFechaIni.Value
             Catch ex As Exception
                 Me.dtpFechaIni.Value = Today.Date
-                Me.datFecha2 = Today.Date
+                Me.datFecha1 = Today.Date
             End Try
             strFec = "SELECT MAX(CxcCdx_Fec) FROM CxcCdx"
             cmdFec = New SqlCommand(strFec, cnnBDCxcFec)
@@ -844,7 +859,7 @@ Public Class frmCxc_ConsultarCdx
         Cursor.Current = Cursors.WaitCursor
         ' Refreshing first makes the printed view match the current filter controls, even when
         ' automatic refresh is off.
-        If Mid(modVecCxc, 32, 1) <> "1" Then Procesa_grid()
+        Procesa_grid()
         modFiltros = ""
         Select Case Me.cmbRep.SelectedIndex
             Case 0 : strMsg = "Subtotal por fecha"
@@ -879,7 +894,7 @@ Public Class frmCxc_ConsultarCdx
             modFiltros = strMsg
             modFiltros &= " - Del " & dtpFechaIni.Value.ToShortDateString() & " al " & dtpFechaFin.Value.ToShortDateString()
             If Me.cmbSigno.SelectedIndex <> 0 Then
-                If Len(Me.txtImp.Text) <> 0 Then
+                If Len(Me.txtImp.Text) <> 0 AndAlso IsNumeric(Me.txtImp.Text) Then
                     modFiltros &= ",  Saldo " & Me.cmbSigno.Text & " " & Format(CDec(Me.txtImp.Text), "#,##0.00")
                 End If
             End If
@@ -947,6 +962,7 @@ Public Class frmCxc_ConsultarCdx
             strActividad = "Reporte: Movimientos " & strMsg
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
