@@ -310,7 +310,7 @@ Partial Public Class frmCxc_ConsultarDocs
     End Sub
 
     Private Sub txtImp_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
-        If Len(txtImp.Text) <> 0 Then
+        If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
             If Not cmbSigno.SelectedIndex = 0 Then
                 ' "1234.5" becomes "1,234.50". Formatting and the refresh happen only when
                 ' cmbSigno is not on index 0.
@@ -324,7 +324,7 @@ Partial Public Class frmCxc_ConsultarDocs
 
     Private Sub txtImp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImp.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtImp.Text) <> 0 Then
+            If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
                 If Not cmbSigno.SelectedIndex = 0 Then
                     txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
                     If Mid(modVecCxc, 32, 1) <> "1" Then
