@@ -10,6 +10,7 @@ Partial Public Class frmCxc_ConsultarDocs
         Carga_Cdx()
         Carga_Cli()
 
+        Try
         cnnBDCxc.ConnectionString = modstrcnnBDCxc
         cnnBDCxc.Open()
 
@@ -152,7 +153,7 @@ Partial Public Class frmCxc_ConsultarDocs
                 ' connection starts with no open reader.
                 cmdCli.Dispose()
                 dapCli.Dispose()
-                darCli.Close()
+                If darCli IsNot Nothing Then darCli.Close()
 
             End Try
 
@@ -197,7 +198,7 @@ Partial Public Class frmCxc_ConsultarDocs
 
                 cmdCdx.Dispose()
                 dapCdx.Dispose()
-                darCdx.Close()
+                If darCdx IsNot Nothing Then darCdx.Close()
 
             End Try
 
@@ -212,7 +213,8 @@ Partial Public Class frmCxc_ConsultarDocs
 
         Next intI
 
-        ' These close only when the loop ends normally or exits through cancellation.
+        Finally
+        ' These close whether the loop ends normally, through cancellation or with an exception.
         cnnBDCxc.Close()
         cnnBDCxc.Dispose()
         cnnBDCxcSal.Close()
@@ -221,6 +223,7 @@ Partial Public Class frmCxc_ConsultarDocs
         cnnBDOpeCli.Dispose()
         cnnBDCxcCdx.Close()
         cnnBDCxcCdx.Dispose()
+        End Try
 
     End Sub
 
@@ -244,6 +247,11 @@ Partial Public Class frmCxc_ConsultarDocs
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            ImprimirToolStripButton.Enabled = False
+            CalcularToolStripButton1.Enabled = True
+            ActivarInactivar_Campos(True)
+            btnCancelar.Visible = False
+            PBar1.Visible = False
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -312,9 +320,9 @@ Partial Public Class frmCxc_ConsultarDocs
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdGpo.Dispose()
+            If cmdGpo IsNot Nothing Then cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
 
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
@@ -343,8 +351,9 @@ Partial Public Class frmCxc_ConsultarDocs
     Private Sub Ejecuta_Proceso()
 
         ' Doubling single quotes keeps a name containing an apostrophe valid inside the RowFilter
-        ' literal. The asterisks match the text anywhere in aNom.
-        strFilNombre = "(aNom LIKE '*" & txtNombre.Text.Replace("'", "''") & "*')"
+        ' literal, and *, %, [ and ] typed by the user are bracketed so they match literally. The
+        ' outer asterisks match the text anywhere in aNom.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
 
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
@@ -352,7 +361,7 @@ Partial Public Class frmCxc_ConsultarDocs
         ' The upper bound adds one day, so documents stamped later in the day on the end date
         ' still match.
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _
-                        " AND " & "aFec <= " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
+                        " AND " & "aFec < " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
 
         strFilCli = "(aCli = " & PreparaStr(txtCli.Text.Trim) & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text.Trim) & ")"
@@ -360,10 +369,10 @@ Partial Public Class frmCxc_ConsultarDocs
 
         strFilSal = ""
         ' Index 0 means no amount filter. The combo text is inserted as the comparison operator,
-        ' so every other item must be a valid RowFilter operator. txtImp must hold a number,
-        ' because CDec throws otherwise.
+        ' so every other item must be a valid RowFilter operator. Text that is not a number, such
+        ' as a lone "-", adds no amount filter.
         If (cmbSigno.SelectedIndex) <> 0 Then
-            If Len(txtImp.Text) <> 0 Then
+            If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
                 strFilSal = "(aSal " & cmbSigno.Text & PreparaStr(CDec(txtImp.Text)) & ")"
             End If
         End If
@@ -421,7 +430,7 @@ Partial Public Class frmCxc_ConsultarDocs
         davDoc.RowFilter = strFiltro
         modStrFiltro = strFiltro
 
-        If Len(txtImp.Text) <> 0 Then
+        If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
             ' Reformatting happens only after the filter has used the parsed value.
             txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
         End If
@@ -487,7 +496,7 @@ Partial Public Class frmCxc_ConsultarDocs
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
         End Try
     End Sub
     ''' <summary>
@@ -572,7 +581,7 @@ Partial Public Class frmCxc_ConsultarDocs
                 intCli = objVal
             End If
         Catch ex As Exception
-            decCar = 0
+            intCli = 0
         End Try
         lblTotCli.Text = intCli.ToString
         cnnBDOpe.Close()
