@@ -127,16 +127,20 @@ Partial Public Class frmCxc_ConsultarDocs
 
                     ' The upper bound is the day after the end date so that documents with a time
                     ' part on the end date still match.
-                    strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
+                    strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec < " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
                     strFiltro = strFiltro & " AND " & strFilFecha
 
                     davDoc.RowFilter = strFiltro
                 End If
 
                 If chkConSal.Checked = True Then
-                    ' Assigning RowFilter replaces any filter set above, so only "aSal > 0"
-                    ' applies when this box is checked.
-                    davDoc.RowFilter = "aSal > 0"
+                    ' With a corporate group, "aSal > 0" is added to the filter built above;
+                    ' otherwise only "aSal > 0" applies when this box is checked.
+                    If txtCorp.Text <> "" Then
+                        davDoc.RowFilter = strFiltro & " AND aSal > 0"
+                    Else
+                        davDoc.RowFilter = "aSal > 0"
+                    End If
                 End If
                 modDataView = davDoc
 
@@ -162,6 +166,8 @@ Partial Public Class frmCxc_ConsultarDocs
             cnnBDSum.Open()
 
             Dim drwInfAnu As DataRowView
+            ' The last error of a monthly sum query, shown once before the report opens.
+            Dim strErrSum As String = ""
 
             ' Seeds the four report rows (Facturado, Pagado, %Porc, Saldo) with zeros so that
             ' every month column exists before the loop fills them.
@@ -278,7 +284,8 @@ Partial Public Class frmCxc_ConsultarDocs
                     Dim oCar As Object
                     oCar = cmdSum.ExecuteScalar
                     ' SUM over no matching rows returns NULL, which counts as 0. The GoTo only
-                    ' skips to the next step, and a failed query also counts as 0.
+                    ' skips to the next step. A failed query also counts as 0, and its error is
+                    ' kept in strErrSum.
                     If IsDBNull(oCar) Then
                         decCar = 0
                         GoTo Sig_Cargos
@@ -287,6 +294,7 @@ Partial Public Class frmCxc_ConsultarDocs
                     End If
                 Catch ex As Exception
                     decCar = 0
+                    strErrSum = ex.Message.ToString
                 End Try
 
 Sig_Cargos:
@@ -305,6 +313,7 @@ Sig_Cargos:
                     End If
                 Catch ex As Exception
                     decAbo = 0
+                    strErrSum = ex.Message.ToString
                 End Try
 
 Sig_NotCred:
@@ -329,6 +338,7 @@ Sig_NotCred:
                     End If
                 Catch ex As Exception
                     decAbo = 0
+                    strErrSum = ex.Message.ToString
                 End Try
 
 Sig_Ent:
@@ -378,6 +388,7 @@ Sig_Ent:
                         End If
                     Catch ex As Exception
                         decTotCar = 0
+                        strErrSum = ex.Message.ToString
                     End Try
 
 Sig_TotCar:
@@ -396,6 +407,7 @@ Sig_TotCar:
                         End If
                     Catch ex As Exception
                         decTotAbo = 0
+                        strErrSum = ex.Message.ToString
                     End Try
 
 Sig_TotAbo:
@@ -418,6 +430,7 @@ Sig_TotAbo:
                         End If
                     Catch ex As Exception
                         decTotAbo = 0
+                        strErrSum = ex.Message.ToString
                     End Try
 
 Sig_TotEnt:
@@ -459,6 +472,7 @@ Sig_TotEnt:
             cnnBDSum.Close()
             cnnBDSum.Dispose()
 
+            If strErrSum <> "" Then MessageBox.Show(strErrSum)
             modRep = 51
             modDataView = davInfAnu
             ofrmRInfAnu = New frmCxc_ImpReportes
