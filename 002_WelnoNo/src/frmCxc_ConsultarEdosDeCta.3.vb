@@ -360,7 +360,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         '
         'txtSel
         '
-        Me.txtSel.ContextMenu = Me.cmnuConCli
+        Me.txtSel.ContextMenu = Me.cmnuSel
         Me.txtSel.Location = New System.Drawing.Point(40, 24)
         Me.txtSel.MaxLength = 3
         Me.txtSel.Name = "txtSel"
