@@ -31,6 +31,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         ' Row 0 is made current before the movements are loaded.
         grdCli.CurrentRowIndex = 0
 
+        Try
         cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
         cnnBDCxcCdx.Open()
 
@@ -38,10 +39,12 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         cnnBDCxcSal.ConnectionString = modstrcnnBDCxc
         cnnBDCxcSal.Open()
         Exhibe_Cardex()
+        Finally
         cnnBDCxcCdx.Close()
         cnnBDCxcCdx.Dispose()
         cnnBDCxcSal.Close()
         cnnBDCxcSal.Dispose()
+        End Try
 
         Tool_tips()
 
@@ -111,7 +114,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
     Private Sub txtImp_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
         ' Selected index 0 of cmbSigno means no amount comparison, so the amount is only
         ' reformatted and applied when a sign is chosen.
-        If Len(txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 Then
+        If Len(txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 AndAlso IsNumeric(txtImp.Text) Then
             txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
             Procesa_grid()
         End If
@@ -119,7 +122,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
     Private Sub txtImp_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtImp.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 Then
+            If Len(txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 AndAlso IsNumeric(txtImp.Text) Then
                 txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
                 Procesa_grid()
             End If
@@ -463,6 +466,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
     Private Sub Bw1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Bw1.DoWork
 
 
+        Try
         cnnBDCxc.ConnectionString = modstrcnnBDCxc
         cnnBDCxc.Open()
 
@@ -510,7 +514,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 ' on the end date therefore still fall inside the period.
                 strFec2 = Format(dtpFechaFin.Value.Date.AddDays(1), "yyyyMMdd").ToString
 
-                strFilFecha = "(aFec >= " & PreparaStr(strFec1) & " AND aFec <= " & PreparaStr(strFec2) & ")"
+                strFilFecha = "(aFec >= " & PreparaStr(strFec1) & " AND aFec < " & PreparaStr(strFec2) & ")"
 
                 Calcular_CarHab_Fecha()
                 davCli.Item(intI).Item("aCar") = decCar
@@ -541,6 +545,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
             End If
         Next intI
 
+        Finally
         cnnBDCxc.Close()
         cnnBDCxc.Dispose()
 
@@ -552,6 +557,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
         cnnBDCxcCdx.Close()
         cnnBDCxcCdx.Dispose()
+        End Try
 
     End Sub
 
@@ -578,6 +584,10 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
         ElseIf Not (e.Error Is Nothing) Then
             'Si hubo un error se informará de ello
+            CalcularToolStripButton1.Enabled = True
+            ActivarInactivar_Campos(True)
+            btnCancelar.Visible = False
+            PBar1.Visible = False
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
 
@@ -745,6 +755,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
     Private Sub Exhibe_Cdx()
 
+        Try
         cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
         cnnBDCxcCdx.Open()
 
@@ -752,10 +763,12 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         cnnBDCxcSal.Open()
 
         Exhibe_Cardex()
+        Finally
         cnnBDCxcCdx.Close()
         cnnBDCxcCdx.Dispose()
         cnnBDCxcSal.Close()
         cnnBDCxcSal.Dispose()
+        End Try
 
     End Sub
 
