@@ -228,8 +228,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                     ' Charges of 800.00 against payments of 300.00 leave 500.00, so aSta becomes
                     ' "0" and the row stays. Equal or larger payments give "1" and the row is
                     ' hidden.
-                    DecSalTot = decCar - decAbo
-                    If DecSalTot > 0 Then
+                    If decCar - decAbo > 0 Then
                         ' Writing through the view changes the underlying table, so vwCdx must
                         ' return an aSta column.
                         davCdx.Item(grdCdx.CurrentRowIndex)("aSta") = "0"
@@ -249,10 +248,10 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
     Private Sub Exhibe_Movs()
         Try
             strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
-            ' One day is added to the end date because the test is <=. Movements during the end
-            ' date then pass, and so does anything dated exactly at the following midnight.
+            ' One day is added to the end date and the test is <. Movements during the end
+            ' date then pass, and nothing dated on the following day does.
             strFecha2 = Format(dtpFechaFin.Value.Date.AddDays(1), "yyyyMMdd")
-            strFilFecha = "(aFec >= " & PreparaStr(strFecha1) & " AND aFec <= " & PreparaStr(strFecha2) & ")"
+            strFilFecha = "(aFec >= " & PreparaStr(strFecha1) & " AND aFec < " & PreparaStr(strFecha2) & ")"
             ' Mid is 1-based, so this reads the 27th character of modVecCxc. When it is "1" the
             ' query carries no ORDER BY.
             If Mid(modVecCxc, 27, 1) = "1" Then
@@ -323,9 +322,9 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If Not cmdCli Is Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
         End Try
     End Sub
     ''' <summary>
@@ -355,9 +354,9 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdZon.Dispose()
+            If Not cmdZon Is Nothing Then cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If Not darZon Is Nothing Then darZon.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -372,19 +371,23 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Exhibe_Totales()
         ' Both connections use the same receivables database and are opened only for the length of
         ' Exhibe_Cardex.
-        cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
-        cnnBDCxcCdx.Open()
-        cnnBDCxcSal.ConnectionString = modstrcnnBDCxc
-        cnnBDCxcSal.Open()
-        Exhibe_Cardex()
-        cnnBDCxcCdx.Close()
-        cnnBDCxcCdx.Dispose()
-        cnnBDCxcSal.Close()
-        cnnBDCxcSal.Dispose()
+        Try
+            cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc
+            cnnBDCxcCdx.Open()
+            cnnBDCxcSal.ConnectionString = modstrcnnBDCxc
+            cnnBDCxcSal.Open()
+            Exhibe_Cardex()
+        Finally
+            cnnBDCxcCdx.Close()
+            cnnBDCxcCdx.Dispose()
+            cnnBDCxcSal.Close()
+            cnnBDCxcSal.Dispose()
+        End Try
     End Sub
     Private Sub Ejecuta_Proceso()
-        ' Single quotes are doubled so a name containing one does not end the filter string early.
-        strFilNombre = "(aNom LIKE '*" & txtNombre.Text.Replace("'", "''") & "*')"
+        ' Single quotes are doubled so a name containing one does not end the filter string early,
+        ' and *, %, [ and ] are bracketed so they match literally.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
         strFilCli = "(aCli = " & PreparaStr(txtCli.Text.Trim) & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' SUBSTRING in a DataView expression is 1-based. txtSel "3" keeps customers whose third
@@ -394,8 +397,8 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         ' Index 0 means no amount comparison. The combo text is pasted in as the operator, so its
         ' other items must be valid expression operators such as > or <.
         If cmbSigno.SelectedIndex <> 0 Then
-            If Len(txtImp.Text) <> 0 Then
-                ' CType fails on text that is not a number, and the error is not caught here.
+            If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
+                ' Text that is not a number, such as a lone "-", adds no amount filter.
                 strFilSal = "(aSal " & cmbSigno.Text & PreparaStr(CStr(CType(txtImp.Text, Decimal))) & ")"
             End If
         End If
@@ -436,7 +439,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         ' A copy of the filter is kept in modStrFiltro.
         davCli.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        If Len(txtImp.Text) <> 0 Then
+        If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
             ' Reformatted only after the filter is built, so the comparison used the plain value
             ' typed in.
             txtImp.Text = Format(CType(txtImp.Text, Decimal), "#,##0.00")
@@ -469,7 +472,8 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         ' The balance total is rebuilt from the other three rather than taken from the summed
         ' aSal. An opening of 1,000.00 plus 500.00 charges minus 300.00 payments gives 1,200.00.
         decTotSal = decTotIni + decTotDeb - decTotHab
-        If decTotSal > 0 Then
+        ' lblPorcTot is the share of the grand balance DecSalTot, as its tooltip says.
+        If decTotSal > 0 AndAlso DecSalTot > 0 Then
             decPorcTot = (decTotSal / DecSalTot) * 100
         Else
             decPorcTot = 0
@@ -482,9 +486,9 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         lblVen.Text = Format(decTotVen, "#,##0.00")
         lblPorcTot.Text = Format(decPorcTot, "##0.0")
         If decTotSal < 0 Then
-            lblSalCdx.ForeColor = System.Drawing.Color.Red
+            lblSal.ForeColor = System.Drawing.Color.Red
         Else
-            lblSalCdx.ForeColor = System.Drawing.Color.Black
+            lblSal.ForeColor = System.Drawing.Color.Black
         End If
         If davCli.Count > 0 Then
             grdCli.CurrentRowIndex = 0
