@@ -48,7 +48,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
 
@@ -83,7 +83,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
 
@@ -286,6 +286,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
             ' the outer handler with bolInter still False, and the caller logs the customer as
             ' failed.
             attachment = New System.Net.Mail.Attachment(strPath1)
+            attachment.Dispose()
 
             Try
                 Dim smtp As New SmtpClient()
@@ -351,6 +352,9 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 Catch exc As Exception
                     MessageBox.Show(exc.Message.ToString)
 
+                Finally
+                    message.Dispose()
+                    smtp.Dispose()
                 End Try
 
             Catch exc2 As Exception
@@ -476,7 +480,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
-            darCxc.Close()
+            If darCxc IsNot Nothing Then darCxc.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
 
