@@ -195,9 +195,11 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                 Call Crear_ArchivoTxt()
                 For intImp = 0 To Me.davCli.Count - 1
                     PBar1.PerformStep()
-                    Call Exhibe_Cardex()
-                    Me.grdCli.UnSelect(intImp)
                     Try
+                        ' Inside the Try, so a customer whose movements fail is reported and
+                        ' skipped, and the connections and file below are still closed.
+                        Call Exhibe_Cardex()
+                        Me.grdCli.UnSelect(intImp)
                         modFiltros = ""
                         modFiltros = modFiltros & "Del " & dtpFechaIni.Value.ToShortDateString & _
                         " al " & dtpFechaFin.Value.ToShortDateString
@@ -214,11 +216,15 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
                             modFiltros = modFiltros & ",  S:" & txtSel.Text & " " & strSelDes.Trim
                         End If
                         If txtCli.Text <> "" Then
-                            cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
-                            cnnBDOpeCli.Open()
-                            Call Leer_Cli()
-                            cnnBDOpeCli.Close()
-                            cnnBDOpeCli.Dispose()
+                            If cnnBDOpeCli.State <> ConnectionState.Open Then
+                                cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
+                                cnnBDOpeCli.Open()
+                                Call Leer_Cli()
+                                cnnBDOpeCli.Close()
+                                cnnBDOpeCli.Dispose()
+                            Else
+                                Call Leer_Cli()
+                            End If
                             If bolExisteCli = True Then
                                 modFiltros = modFiltros & ",  " & txtCli.Text & " " & _
                                 strNomCli.Trim
