@@ -53,7 +53,7 @@ Public Class frmCxc_ConsultarTipos
     bLoad = True
     Inicializar_Campos()
     bLoad = False
-    ' The query reads cmbNat.SelectedIndex, so the initial nature must already be set.
+    ' The initial filter reads cmbNat.SelectedIndex, so the initial nature must already be set.
     Exhibe_grid()
     If modNatX <> "" Then
       ' This runs with bLoad False, so it applies a RowFilter to the loaded view. Disabling
@@ -138,11 +138,7 @@ Public Class frmCxc_ConsultarTipos
     Try
       cnnBDCxc.ConnectionString = modstrcnnBDCxc
       cnnBDCxc.Open()
-      If cmbNat.SelectedIndex = 2 Then
-        strTip = "SELECT * FROM vwTip "
-      Else
-        strTip = "SELECT * FROM vwTip WHERE aNat = " & PreparaStr(cmbNat.SelectedIndex.ToString)
-      End If
+      strTip = "SELECT * FROM vwTip "
       dapTip = New SqlClient.SqlDataAdapter(strTip, cnnBDCxc)
       dasTip = New DataSet()
       dapTip.Fill(dasTip, "tabTip")
@@ -150,6 +146,7 @@ Public Class frmCxc_ConsultarTipos
       grdTip.DataSource = dasTip.Tables("tabTip")
       If Not grdTip.TableStyles.Contains(Me.DataGridTableStyle1) Then grdTip.TableStyles.Add(Me.DataGridTableStyle1)
       davTip = dasTip.Tables("tabTip").DefaultView
+      Ejecuta_Proceso()
     Catch ex As Exception
       MessageBox.Show("Error al exhibir grid: " + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     Finally
@@ -170,9 +167,9 @@ Public Class frmCxc_ConsultarTipos
         dr1 = dasGpo.Tables("tabGpo").Rows(intI)
         strCveGpo = dr1.Item("aCve")
         strNomGpo = dr1.Item("aDes")
-        For intJ = 0 To davTip.Count - 1
+        For intJ = 0 To dasTip.Tables("tabTip").Rows.Count - 1
           dr2 = dasTip.Tables("tabTip").Rows(intJ)
-          If dr2.Item("aGpo") = strCveGpo Then
+          If Not IsDBNull(dr2.Item("aGpo")) AndAlso dr2.Item("aGpo") = strCveGpo Then
             dr2.Item("aDgp") = strNomGpo
           End If
         Next
@@ -255,12 +252,13 @@ Public Class frmCxc_ConsultarTipos
       modDataView = davTip
       Dim frmp As New frmCxc_ImpReportes
       frmp.ShowDialog()
-      ' The audit entry is written only after the report dialog closes. Any error skips it
-      ' silently.
+      ' The audit entry is written only after the report dialog closes. Any error skips it and
+      ' is shown in a message.
       strTipo = "R"
       strActividad = "Reporte: Catálogo de tipos de movimiento"
       Call Registra_seguridad()
     Catch ex As Exception
+      MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
   End Try
   End Sub
 End Class
