@@ -558,13 +558,14 @@ Public Class frmCxc_FacturasDetalle
 
         ' A blank amount range becomes 0 to 999999999999 (twelve nines). The range is checked
         ' against aTotal.
-        If Len(txtImpIni.Text) = 0 Then
+        Dim decImp As Decimal
+        If Len(txtImpIni.Text) = 0 OrElse Not Decimal.TryParse(txtImpIni.Text, decImp) Then
             strImpIni = "0"
         Else
             strImpIni = txtImpIni.Text
         End If
 
-        If Len(txtImpFin.Text) = 0 Then
+        If Len(txtImpFin.Text) = 0 OrElse Not Decimal.TryParse(txtImpFin.Text, decImp) Then
             strImpFin = StrDup(12, "9")
         Else
             strImpFin = txtImpFin.Text
@@ -849,7 +850,7 @@ Public Class frmCxc_FacturasDetalle
 
         Catch exc3 As Exception
         Finally
-            cmdRfc.Dispose()
+            If Not cmdRfc Is Nothing Then cmdRfc.Dispose()
             cnnBDRFCFec.Close()
             cnnBDRFCFec.Dispose()
         End Try
@@ -881,7 +882,7 @@ Public Class frmCxc_FacturasDetalle
         Finally
             cmdConceptos.Dispose()
             dapConceptos.Dispose()
-            darConceptos.Close()
+            If Not darConceptos Is Nothing Then darConceptos.Close()
             cnnBDRFC.Close()
             cnnBDRFC.Dispose()
 
@@ -1053,7 +1054,7 @@ Public Class frmCxc_FacturasDetalle
         Finally
             cmdEve.Dispose()
             dapEve.Dispose()
-            darEve.Close()
+            If Not darEve Is Nothing Then darEve.Close()
             cnnBDRFCEve.Close()
             cnnBDRFCEve.Dispose()
 
