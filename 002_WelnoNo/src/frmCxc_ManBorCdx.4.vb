@@ -73,7 +73,7 @@ Partial Public Class frmCxc_ManBorCdx
     Private Sub txtImp_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
         ' Index 0 of cmbSigno means no amount comparison, so the amount filter is applied only
         ' after a sign is chosen.
-        If Len(Me.txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 Then
+        If Len(Me.txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 AndAlso IsNumeric(Me.txtImp.Text) Then
             Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
             Procesa_grid()
         End If
@@ -81,7 +81,7 @@ Partial Public Class frmCxc_ManBorCdx
 
     Private Sub txtImp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImp.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(Me.txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 Then
+            If Len(Me.txtImp.Text) <> 0 AndAlso cmbSigno.SelectedIndex <> 0 AndAlso IsNumeric(Me.txtImp.Text) Then
                 Me.txtImp.Text = Format(CDec(Me.txtImp.Text), "#,##0.00")
                 Procesa_grid()
             End If
@@ -550,7 +550,7 @@ Partial Public Class frmCxc_ManBorCdx
     Private Sub Verificar_PagosCxc()
         Try
             ' Reset first so a result from a previously clicked row never carries over. If the
-            ' query throws, the message is shown and bolPagos stays False.
+            ' query throws, the message is shown and bolPagos is set to True.
             bolPagos = False
             cnnBDCxcPag.ConnectionString = modstrcnnBDCxc
 
@@ -571,10 +571,11 @@ Partial Public Class frmCxc_ManBorCdx
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            bolPagos = True
         Finally
-            cmdPag.Dispose()
-            dapPag.Dispose()
-            darPag.Close()
+            If cmdPag IsNot Nothing Then cmdPag.Dispose()
+            If dapPag IsNot Nothing Then dapPag.Dispose()
+            If darPag IsNot Nothing Then darPag.Close()
             cnnBDCxcPag.Close()
             cnnBDCxcPag.Dispose()
         End Try
