@@ -216,6 +216,7 @@ Partial Public Class frmCxc_ManBorCdx
                     dr2 = dasCdx.Tables("tabCdx").Rows(0)
                 Catch objErr As Exception
                     'Si no hay abono
+                    dr2 = Nothing
                 End Try
                 Try
                     decAbo = dr2.Item("aHab")
@@ -279,14 +280,15 @@ Partial Public Class frmCxc_ManBorCdx
 
     Private Sub Ejecuta_Proceso()
 
-        ' '*' is the DataView LIKE wildcard, so the name matches anywhere in aNom.
-        strFilNombre = "(aNom LIKE '*" & txtNombre.Text & "*')"
+        ' '*' is the DataView LIKE wildcard, so the name matches anywhere in aNom. *, %, [ and ]
+        ' typed by the user are bracketed so they match literally.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
-        ' The upper bound is the day after dtpFechaFin, so movements timed during the last day
-        ' still pass. The date filter is always applied.
-        strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
+        ' Rows dated before the day after dtpFechaFin pass, so movements timed during the last
+        ' day still pass and those of the next day do not. The date filter is always applied.
+        strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec < " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
         strFilCli = "(aCli = " & PreparaStr(txtCli.Text.Trim) & ")"
         strFilDoc = "(aDoc = " & PreparaStr(txtDoc.Text.Trim) & ")"
         strFilSal = ""
@@ -330,8 +332,8 @@ Partial Public Class frmCxc_ManBorCdx
         davDoc.RowFilter = strFiltro
         modStrFiltro = strFiltro
 
-        ' txtImp must hold a number here, since CDec throws on other text.
-        If Len(txtImp.Text) <> 0 Then
+        ' Only a number in txtImp is reformatted; other text is left as typed.
+        If Len(txtImp.Text) <> 0 AndAlso IsNumeric(txtImp.Text) Then
             txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
         End If
     End Sub
@@ -411,7 +413,7 @@ Partial Public Class frmCxc_ManBorCdx
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -446,7 +448,7 @@ Partial Public Class frmCxc_ManBorCdx
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDCxcDoc.Close()
             cnnBDCxcDoc.Dispose()
         End Try
@@ -489,7 +491,7 @@ Partial Public Class frmCxc_ManBorCdx
     ''' <summary>
     ''' Sums aDeb and aHab over the rows the filter leaves. Example: debits of 1,000.00 and 500.00
     ''' with a credit of 200.00 show 1,500.00, 200.00 and a balance of 1,300.00. With no rows the
-    ''' labels keep their previous text.
+    ''' labels show zero.
     ''' </summary>
     Private Sub Exhibe_Totales()
 
@@ -506,8 +508,8 @@ Partial Public Class frmCxc_ManBorCdx
 
         'Ir sumando totales por instancia
         For intI = 0 To davDoc.Count - 1
-            decTotDeb = decTotDeb + davDoc.Item(grdDoc.CurrentRowIndex).Item("aDeb")
-            decTotHab = decTotHab + davDoc.Item(grdDoc.CurrentRowIndex).Item("aHab")
+            If Not IsDBNull(davDoc.Item(grdDoc.CurrentRowIndex).Item("aDeb")) Then decTotDeb = decTotDeb + davDoc.Item(grdDoc.CurrentRowIndex).Item("aDeb")
+            If Not IsDBNull(davDoc.Item(grdDoc.CurrentRowIndex).Item("aHab")) Then decTotHab = decTotHab + davDoc.Item(grdDoc.CurrentRowIndex).Item("aHab")
 
             'Selecciona movimiento
             grdDoc.UnSelect(grdDoc.CurrentRowIndex)
@@ -521,6 +523,11 @@ Partial Public Class frmCxc_ManBorCdx
             lblCar.Text = Format(decTotDeb, "#,##0.00")
             lblAbo.Text = Format(decTotHab, "#,##0.00")
             lblSal.Text = Format(decTotSal, "#,##0.00")
+        Else
+            lblDocs.Text = Format(0, "##0")
+            lblCar.Text = Format(0, "#,##0.00")
+            lblAbo.Text = Format(0, "#,##0.00")
+            lblSal.Text = Format(0, "#,##0.00")
         End If
 
         If davDoc.Count > 0 Then
