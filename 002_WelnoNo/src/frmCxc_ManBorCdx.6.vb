@@ -31,7 +31,7 @@ Partial Public Class frmCxc_ManBorCdx
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
 
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
@@ -142,7 +142,7 @@ Partial Public Class frmCxc_ManBorCdx
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
             cnnBDCxcPol.Close()
             cnnBDCxcPol.Dispose()
         End Try
@@ -161,7 +161,7 @@ Partial Public Class frmCxc_ManBorCdx
                 datFecha1 = dtpFechaIni.Value
             Catch ex As Exception
                 dtpFechaIni.Value = Today.Date
-                datFecha2 = Today.Date
+                datFecha1 = Today.Date
             End Try
 
             strFec = "SELECT MAX(CxcCdx_Ven) FROM CxcCdx"
@@ -250,7 +250,7 @@ Partial Public Class frmCxc_ManBorCdx
                 modFiltros = modFiltros & " al " & dtpFechaFin.Value.ToShortDateString
                 ' The balance filter goes into the caption only when a comparison sign other than
                 ' the first entry is chosen and an amount is typed. Text that is not a number
-                ' makes CDec throw, the empty Catch takes over, and no report is shown.
+                ' makes CDec throw, and the Catch shows the error instead of the report.
                 If cmbSigno.SelectedIndex <> 0 Then
                     If Len(txtImp.Text) <> 0 Then
                         modFiltros = modFiltros & ",  Saldo " & cmbSigno.Text & " " & Format(CDec(txtImp.Text), "#,##0.00")
@@ -319,6 +319,7 @@ Partial Public Class frmCxc_ManBorCdx
                 strActividad = "Reporte: Movimientos " & strMsg
                 Registra_seguridad()
             Catch ex As Exception
+                MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
         Cursor.Current = Cursors.Default
