@@ -185,7 +185,8 @@ Public Class frmCxc_ManCieAnu
     ''' <summary>
     ''' Order matters. The database is detached before its files are copied, the copy is attached
     ''' under the new name, and the old year is reattached afterwards. Each failing step up to the
-    ''' copy clears bolCierreAnual and stops.
+    ''' last attach clears bolCierreAnual and stops; a failed copy or new attach first reattaches
+    ''' the current year.
     ''' </summary>
     Private Sub Proceso_CierreAnual()
         strSistema = "Cuentas por Cobrar"
@@ -255,6 +256,7 @@ Public Class frmCxc_ManCieAnu
         '#List("02 Copiar")
         Copiar_BaseDatos()
         If bolCierreAnual = False Then
+            Adjuntar_BD()
             Exit Sub
         End If
 
@@ -265,6 +267,12 @@ Public Class frmCxc_ManCieAnu
 
         '#List("05 Adjuntar base de datos nueva")
         Adjuntar_BD()
+        If bolCierreAnual = False Then
+            strConecBD = strConecBDant
+            Adjuntar_BD()
+            bolCierreAnual = False
+            Exit Sub
+        End If
 
         pbar1.PerformStep()
 
@@ -291,7 +299,11 @@ Public Class frmCxc_ManCieAnu
         strCnnBDnva = strCnnBD
 
         '#List("08 Adjuntar base de datos nueva (2)")
+        bolCierreAnual = True
         Adjuntar_BD()
+        If bolCierreAnual = False Then
+            Exit Sub
+        End If
 
         pbar1.PerformStep()
 
@@ -444,6 +456,7 @@ Public Class frmCxc_ManCieAnu
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al adjuntar la Base de Datos: " & vbCr & ex.Message.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
         End Try
@@ -702,6 +715,8 @@ Public Class frmCxc_ManCieAnu
                 End Try
                 decSal = decCar - decAbo
             Catch ex As Exception
+                dr1.Item("aSta") = 0
+                Continue For
             End Try
 
             ' aAbo and aSal are stored before rounding; only the status test uses the rounded
