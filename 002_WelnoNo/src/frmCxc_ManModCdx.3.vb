@@ -78,7 +78,7 @@ Partial Public Class frmCxc_ManModCdx
 
     Private Sub txtImp_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtImp.LostFocus
 
-        If Len(txtImp.Text) <> 0 Then
+        If IsNumeric(txtImp.Text) Then
             If cmbSigno.SelectedIndex <> 0 Then
                 ' The amount filter applies only when a sign other than the first entry is chosen.
                 ' The amount is shown with separators and two decimals, e.g. 1234.5 becomes
@@ -93,7 +93,7 @@ Partial Public Class frmCxc_ManModCdx
     Private Sub txtImp_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImp.KeyDown
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtImp.Text) <> 0 Then
+            If IsNumeric(txtImp.Text) Then
                 If cmbSigno.SelectedIndex <> 0 Then
                     txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
                     Procesa_grid()
@@ -658,9 +658,9 @@ Partial Public Class frmCxc_ManModCdx
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdTip.Dispose()
+            If cmdTip IsNot Nothing Then cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
             cnnBDCxcTip.Close()
             cnnBDCxcTip.Dispose()
         End Try
@@ -703,9 +703,9 @@ Partial Public Class frmCxc_ManModCdx
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdTip.Dispose()
+            If cmdTip IsNot Nothing Then cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
             cnnBDCxcTip.Close()
             cnnBDCxcTip.Dispose()
         End Try
@@ -790,7 +790,7 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
