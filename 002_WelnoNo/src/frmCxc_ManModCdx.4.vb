@@ -8,6 +8,8 @@ Namespace WelnoNo
 Partial Public Class frmCxc_ManModCdx
     Inherits System.Windows.Forms.Form
 
+    Private bolFalloDatos As Boolean
+
     Private Sub grdDoc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles grdDoc.DoubleClick, grdDoc.Click
         intCRI = grdDoc.CurrentRowIndex
         grdDoc.CurrentRowIndex = intCRI
@@ -164,9 +166,10 @@ Partial Public Class frmCxc_ManModCdx
                 strDoc = "UPDATE CxcDoc SET CxcDoc_Imp = " & PreparaStr(decCargo) & " ,CxcDoc_Fec = " & PreparaStr(strFechaG) & " ,CxcDoc_Ven = " & PreparaStr(strFechaG2) & " ,CxcDoc_Tip = " & PreparaStr(txtTip.Text) & " WHERE CxcDoc_Cve = " & PreparaStr(strClave)
                 dapDoc.UpdateCommand = New SqlCommand(strDoc, cnnBDCxc)
                 strDatos = strDoc
-                ' Actualiza_datos shows its own errors and does not rethrow. The steps after it
-                ' still run when the statement fails.
+                ' Actualiza_datos shows its own errors and does not rethrow. A failed statement
+                ' ends the save here.
                 Actualiza_datos()
+                If bolFalloDatos Then Exit Sub
             End If
             Try : strDoc = lblDocX.Text.Trim : Catch ex As Exception : strDoc = "" : End Try
             ' A numeric document number shorter than 8 is left-padded with zeros, so "123" becomes
@@ -183,6 +186,7 @@ Partial Public Class frmCxc_ManModCdx
             dapDoc.UpdateCommand = New SqlCommand(strDoc, cnnBDCxc)
             strDatos = strDoc
             Actualiza_datos()
+            If bolFalloDatos Then Exit Sub
             ' "M" marks a modification in the entry written by Registra_seguridad.
             strTipo = "M"
             strActividad = "Modificación: Movimiento, " & lblDocX.Text & "/" & _
@@ -230,7 +234,6 @@ Partial Public Class frmCxc_ManModCdx
             Finally
                 dapDoc.Dispose()
             End Try
-        End If
         strTipo = "B"
         strActividad = "Modificación: Movimiento, " & lblDocX.Text & "/" & _
         lblNumX.Text & ", " & txtCarX.Text & "/" & _
@@ -240,6 +243,7 @@ Partial Public Class frmCxc_ManModCdx
         strNomCli
         Registra_seguridad()
         Beep()
+        End If
     End Sub
     Private Sub Proceso_BorrarPoliza()
         ' Character 6 of modVecCxc set to "1" keeps the accounting lines but blanks them as
@@ -312,7 +316,7 @@ Partial Public Class frmCxc_ManModCdx
                 Catch ex As Exception
                 End Try
                 ' With no summed row, the payments count as 0.
-                Try : decAbo = dr2("aHab") : Catch ex As Exception : decAbo = 0 : End Try
+                Try : decAbo = dasCdx.Tables("tabCdx").Compute("SUM(aHab)", "") : Catch ex As Exception : decAbo = 0 : End Try
                 decSal = decCar - decAbo
             Catch ex As Exception
             End Try
@@ -354,13 +358,14 @@ Partial Public Class frmCxc_ManModCdx
         End If
     End Sub
     Private Sub Ejecuta_Proceso()
-        ' Apostrophes are doubled so the name cannot end the RowFilter literal. The * wildcards
-        ' match the text anywhere in aNom.
-        strFilNombre = "(aNom LIKE '*" & txtNombre.Text.Replace("'", "''") & "*')"
+        ' Apostrophes are doubled so the name cannot end the RowFilter literal, and *, %, [ and ]
+        ' typed by the user are bracketed so they match literally. The outer * wildcards match the
+        ' text anywhere in aNom.
+        strFilNombre = "(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _
-        " AND aFec <= " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
+        " AND aFec < " & PreparaStr(dtpFechaFin.Value.AddDays(1).ToShortDateString) & ")"
         strFilCli = "(aCli = " & PreparaStr(txtCli.Text.Trim) & ")"
         strFilDoc = "(aDoc = " & PreparaStr(txtDoc.Text.Trim) & ")"
         strFilSal = ""
@@ -399,17 +404,19 @@ Partial Public Class frmCxc_ManModCdx
         ' The same filter is copied to modStrFiltro for use outside this routine.
         davDoc.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        If Len(txtImp.Text) <> 0 Then
+        If IsNumeric(txtImp.Text) Then
             txtImp.Text = Format(CDec(txtImp.Text), "#,##0.00")
         End If
     End Sub
     Private Sub Actualiza_datos()
+        bolFalloDatos = False
         Try
             cnnBDCxc.ConnectionString = modstrcnnBDCxc
             cnnBDCxc.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCxc)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolFalloDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
