@@ -33,9 +33,9 @@ Partial Public Class frmCxc_ManModCdx
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -73,7 +73,7 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -99,7 +99,7 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDCxcDoc.Close()
             cnnBDCxcDoc.Dispose()
         End Try
@@ -137,20 +137,24 @@ Partial Public Class frmCxc_ManModCdx
             ' Totals are added up by moving the grid's current row, not by reading davDoc at intI,
             ' so the grid must show davDoc in the same order. Example: aDeb 100 and 50 with aHab
             ' 30 give 150 charged, 30 paid and a balance of 120.
-            decTotDeb = decTotDeb + davDoc.Item(grdDoc.CurrentRowIndex)("aDeb")
-            decTotHab = decTotHab + davDoc.Item(grdDoc.CurrentRowIndex)("aHab")
+            If Not IsDBNull(davDoc.Item(grdDoc.CurrentRowIndex)("aDeb")) Then decTotDeb = decTotDeb + davDoc.Item(grdDoc.CurrentRowIndex)("aDeb")
+            If Not IsDBNull(davDoc.Item(grdDoc.CurrentRowIndex)("aHab")) Then decTotHab = decTotHab + davDoc.Item(grdDoc.CurrentRowIndex)("aHab")
             grdDoc.UnSelect(grdDoc.CurrentRowIndex)
             grdDoc.CurrentRowIndex = intI + 1
         Next intI
         If davDoc.Count > 0 Then
-            ' The balance is charges minus credits. The labels change only when rows exist, so an
-            ' empty result leaves the previous figures on screen.
+            ' The balance is charges minus credits. An empty result shows zero figures.
             decTotSal = decTotDeb - decTotHab
             decTotSal = decTotDeb - decTotHab
             lblDocs.Text = Format(davDoc.Count, "##0")
             lblCar.Text = Format(decTotDeb, "#,##0.00")
             lblAbo.Text = Format(decTotHab, "#,##0.00")
             lblSal.Text = Format(decTotSal, "#,##0.00")
+        Else
+            lblDocs.Text = Format(0, "##0")
+            lblCar.Text = Format(0, "#,##0.00")
+            lblAbo.Text = Format(0, "#,##0.00")
+            lblSal.Text = Format(0, "#,##0.00")
         End If
         If davDoc.Count > 0 Then
             ' The cursor goes back to the first row so the grid does not stay on the row where the
@@ -460,7 +464,7 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -512,7 +516,7 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
             cnnBDCxcPol.Close()
             cnnBDCxcPol.Dispose()
         End Try
