@@ -64,7 +64,7 @@ Partial Public Class frmCxc_ManModCdx
             dapCuenta.Dispose()
             ' The reader is closed on every path so the next row's query can run on the same
             ' connection.
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
         End Try
     End Sub
 
@@ -185,7 +185,7 @@ Partial Public Class frmCxc_ManModCdx
                 " al " & dtpFechaFin.Value.ToShortDateString
 
             ' The balance condition is added only when a sign is chosen and an amount is typed. A
-            ' non-numeric amount makes CDec throw, and the catch then ends without printing.
+            ' non-numeric amount makes CDec throw, and the catch shows the error without printing.
             If cmbSigno.SelectedIndex <> 0 And Len(txtImp.Text) <> 0 Then
                 modFiltros = modFiltros & ",  Saldo " & cmbSigno.Text & " " & _
                      Format(CDec(txtImp.Text), "#,##0.00")
@@ -267,7 +267,7 @@ Partial Public Class frmCxc_ManModCdx
             Registra_seguridad()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error en datos...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Cursor.Current = Cursors.Default
@@ -295,8 +295,8 @@ Partial Public Class frmCxc_ManModCdx
         Proceso_grabar()
 
         ' A journal entry is created and posted only when staCnx is "1", after the document is
-        ' saved.
-        If staCnx = "1" Then
+        ' saved; a failed save leaves the journal as it was.
+        If staCnx = "1" AndAlso Not bolFalloDatos Then
             Crear_PolizaContab()
             Grabar_poliza()
         End If
