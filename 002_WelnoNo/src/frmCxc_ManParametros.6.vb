@@ -98,7 +98,7 @@ Partial Public Class frmCxc_ManParametros
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
         End Try
 
     End Sub
@@ -667,9 +667,9 @@ Partial Public Class frmCxc_ManParametros
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdGpo.Dispose()
+            If cmdGpo IsNot Nothing Then cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -703,9 +703,9 @@ Partial Public Class frmCxc_ManParametros
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdSel.Dispose()
+            If cmdSel IsNot Nothing Then cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
