@@ -163,7 +163,7 @@ Partial Class frmCxc_ManParametros
         strCtaContab = ""
         'cuenta: '      1234 1234 1234 1234
         Select Case Len(strClave)
-            Case 1, 2, 4 '1 a 4
+            Case 1, 2, 3, 4 '1 a 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8 '5 a 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)
@@ -275,6 +275,7 @@ Partial Class frmCxc_ManParametros
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
             cnnBDCdx.Close()
@@ -293,6 +294,7 @@ Partial Class frmCxc_ManParametros
             davDoc = New DataView
             davDoc = dasDoc.Tables("tabDoc").DefaultView
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapDoc.Dispose()
             cnnBDDoc.Close()
@@ -300,7 +302,7 @@ Partial Class frmCxc_ManParametros
         End Try
     End Sub
     Private Sub Grabar_SvrLog()
-        Dim strSalidalog As IO.StreamWriter
+        Dim strSalidalog As IO.StreamWriter = Nothing
         Try
             ' The log goes on the drive of the current directory. For example, "C:" gives
             ' "C:\SierraDocs\Bitacoras\Bitacora_Cxc.log". True appends to the file.
@@ -309,6 +311,10 @@ Partial Class frmCxc_ManParametros
             strSalidalog.Close()
         Catch exc As Exception
 
+        Finally
+            If Not strSalidalog Is Nothing Then
+                strSalidalog.Close()
+            End If
         End Try
     End Sub
     Private Sub Grabar_Doc()
@@ -380,7 +386,9 @@ Partial Class frmCxc_ManParametros
             MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDoc.Close()
+            If Not darDoc Is Nothing Then
+                darDoc.Close()
+            End If
         End Try
     End Sub
     Private Sub Leer_Cli()
@@ -420,7 +428,9 @@ Partial Class frmCxc_ManParametros
             MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then
+                darCli.Close()
+            End If
         End Try
     End Sub
     Private Sub Leer_Tip()
@@ -446,8 +456,12 @@ Partial Class frmCxc_ManParametros
         Catch Exc As Exception
             MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
-            darTip.Close()
+            If Not cmdDatos Is Nothing Then
+                cmdDatos.Dispose()
+            End If
+            If Not darTip Is Nothing Then
+                darTip.Close()
+            End If
             cnnBDTip.Close()
             cnnBDTip.Dispose()
         End Try
