@@ -61,6 +61,7 @@ Partial Public Class frmCxc_ManParametros
 
         strCveAnt = ""
 
+        Try
         cnnBDCxc.ConnectionString = modstrcnnBDCxc
         cnnBDCxc.Open()
         ' This is a second connection to the receivables database, separate from cnnBDCxc.
@@ -190,6 +191,9 @@ Partial Public Class frmCxc_ManParametros
                     dapDoc.UpdateCommand = New SqlCommand(strDoc, cnnBDCxc)
                     cmdDoc.ExecuteNonQuery()
                 Catch ex As Exception
+                    strMsgLog = "Error al actualizar CxcDoc Cli: " + strCveCli + "  " + ex.Message
+                    Grabar_SvrLog()
+                    bolErr = True
 
                 End Try
             End If
@@ -224,18 +228,23 @@ Partial Public Class frmCxc_ManParametros
                     dapCdx.UpdateCommand = New SqlCommand(strCdx, cnnBDCxc)
                     cmdCdx.ExecuteNonQuery()
                 Catch ex As Exception
+                    strMsgLog = "Error al actualizar CxcCdx Cli: " + strCveCli + "  " + ex.Message
+                    Grabar_SvrLog()
+                    bolErr = True
 
                 End Try
             End If
         Next
         PBar1.Visible = False
 
+        Finally
         cnnBDCxc.Close()
         cnnBDCxc.Dispose()
         cnnBDDoc.Close()
         cnnBDDoc.Dispose()
         cnnBDCli.Close()
         cnnBDCli.Dispose()
+        End Try
         Beep()
         If bolErr = True Then
             Try
@@ -296,6 +305,7 @@ Partial Public Class frmCxc_ManParametros
         Grabar_SvrLog()
         bolErr = False
 
+        Try
         Exhibe_Facturas()
 
         cnnBDCxc.ConnectionString = modstrcnnBDCxc
@@ -431,12 +441,14 @@ Partial Public Class frmCxc_ManParametros
         Next
         PBar1.Visible = False
 
+        Finally
         cnnBDCxc.Close()
         cnnBDCxc.Dispose()
         cnnBDCxcDoc.Close()
         cnnBDCxcDoc.Dispose()
         cnnBDCli.Close()
         cnnBDCli.Dispose()
+        End Try
         Beep()
         If bolErr = True Then
             Try
