@@ -185,114 +185,111 @@ Partial Public Class frmCxc_MenuPrincipal
                     End Try
 
                     Try
-                        mSvrSmtp = darOpe.GetString(27).Trim
+                        mSvrSmtp = darCxc.GetString(27).Trim
                     Catch ex As Exception
                         mSvrSmtp = "smtp.live.com"
                     End Try
                     Try
-                        mCveSmtp = darOpe.GetString(28).Trim
+                        mCveSmtp = darCxc.GetString(28).Trim
                     Catch ex As Exception
                         mCveSmtp = ""
                     End Try
                     Try
-                        mSegSmtp = darOpe.GetString(29).Trim
+                        mSegSmtp = darCxc.GetString(29).Trim
                     Catch ex As Exception
                         mSegSmtp = "0"
                     End Try
                     Try
-                        mPtoSmtp = darOpe.GetString(30).Trim
+                        mPtoSmtp = darCxc.GetString(30).Trim
                     Catch ex As Exception
                         mPtoSmtp = "587"
                     End Try
 
                     Try
-                        mDeEmi = darOpe.GetString(31).Trim
+                        mDeEmi = darCxc.GetString(31).Trim
                     Catch ex As Exception
                         mDeEmi = ""
                     End Try
 
                     Try
-                        mPswEmi = darOpe.GetString(32).Trim
+                        mPswEmi = darCxc.GetString(32).Trim
                     Catch ex As Exception
                         mPswEmi = ""
                     End Try
 
                     Try
-                        mAsuEmi = darOpe.GetString(33).Trim
+                        mAsuEmi = darCxc.GetString(33).Trim
                     Catch ex As Exception
                         mAsuEmi = ""
                     End Try
 
                     Try
-                        mMsgEmi = darOpe.GetString(34).Trim
+                        mMsgEmi = darCxc.GetString(34).Trim
                     Catch ex As Exception
                         mMsgEmi = ""
                     End Try
 
                     Try
-                        mEmaGrl = darOpe.GetString(35).Trim
+                        mEmaGrl = darCxc.GetString(35).Trim
                     Catch ex As Exception
                         mEmaGrl = ""
                     End Try
                     Try
-                        mIva0 = darOpe.GetDecimal(36)
+                        mIva0 = darCxc.GetDecimal(36)
                     Catch ex As Exception
                         mIva0 = 16
                     End Try
                     Try
-                        mIva1 = darOpe.GetDecimal(37)
+                        mIva1 = darCxc.GetDecimal(37)
                     Catch ex As Exception
                         mIva1 = 11
                     End Try
                     Try
-                        mIva2 = darOpe.GetDecimal(38)
+                        mIva2 = darCxc.GetDecimal(38)
                     Catch ex As Exception
                         mIva2 = 0
                     End Try
                     Try
-                        mIva3 = darOpe.GetDecimal(39)
+                        mIva3 = darCxc.GetDecimal(39)
                     Catch ex As Exception
                         mIva3 = 0
                     End Try
 
+                    ' Without columns 103-106 the rates read from columns 36-39 stay.
                     Try
-                        mIva0 = darOpe.GetDecimal(103)
+                        mIva0 = darCxc.GetDecimal(103)
                     Catch ex As Exception
-                        mIva0 = 16
                     End Try
                     Try
-                        mIva1 = darOpe.GetDecimal(104)
+                        mIva1 = darCxc.GetDecimal(104)
                     Catch ex As Exception
-                        mIva1 = 11
                     End Try
                     Try
-                        mIva2 = darOpe.GetDecimal(105)
+                        mIva2 = darCxc.GetDecimal(105)
                     Catch ex As Exception
-                        mIva2 = 0
                     End Try
                     Try
-                        mIva3 = darOpe.GetDecimal(106)
+                        mIva3 = darCxc.GetDecimal(106)
                     Catch ex As Exception
-                        mIva3 = 0
                     End Try
 
                     Try
-                        mintRegFis = darPrm.GetInt32(116)
+                        mintRegFis = darCxc.GetInt32(116)
                     Catch ex As Exception
                         mintRegFis = 0
                     End Try
                     Try
-                        mintForPag = darPrm.GetInt32(117)
+                        mintForPag = darCxc.GetInt32(117)
                     Catch ex As Exception
                         mintForPag = 0
                     End Try
                     Try
-                        mintMetPag = darPrm.GetInt32(118)
+                        mintMetPag = darCxc.GetInt32(118)
                     Catch ex As Exception
                         mintMetPag = 0
                     End Try
                     Try
-                        mNumSuc = darPrm.GetString(119)
+                        mNumSuc = darCxc.GetString(119)
                     Catch ex As Exception
                         mNumSuc = "000"
                     End Try
@@ -311,7 +308,7 @@ Partial Public Class frmCxc_MenuPrincipal
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
-            darCxc.Close()
+            If darCxc IsNot Nothing Then darCxc.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try
@@ -384,8 +381,12 @@ Partial Public Class frmCxc_MenuPrincipal
         ' Draw the result onto the output Bitmap.
         ReDim Preserve corners(2)
         gr_rotated.DrawImage(original_bm, corners)
+        gr_rotated.Dispose()
+        original_bm.Dispose()
 
+        Dim old_image As Image = PicLogo.Image
         PicLogo.Image = rotated_bm
+        If old_image IsNot Nothing AndAlso old_image IsNot PicLogoF.Image Then old_image.Dispose()
 
         ' The animation makes one full turn. The timer then stops and the counter restarts at 1
         ' for the next run.
@@ -463,7 +464,7 @@ Partial Public Class frmCxc_MenuPrincipal
         ' failure here shows no message and only returns the error text.
         Mid(mVecCnx, 1, 1) = "0"
 
-        If cnnBDOpe.State <> ConnectionState.Open Then
+        If cnnBDPdv.State <> ConnectionState.Open Then
             Try
                 cnnBDPdv.ConnectionString = modstrcnnBDPdv
                 cnnBDPdv.Open()
@@ -559,10 +560,11 @@ Partial Public Class frmCxc_MenuPrincipal
             cmdParametros.Parameters.AddWithValue("@New", If(modPswSqlNew, String.Empty))
             cmdParametros.Parameters.AddWithValue("@Login", If(modSa, String.Empty))
             dapParametros.UpdateCommand = New SqlCommand(strParametros, cnnBDOpe)
-            ' Any failure ends in the empty Catch with no message. This method does not change
+            ' Any failure ends in the Catch, which shows the error. This method does not change
             ' modPswSql either way.
             cmdParametros.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
