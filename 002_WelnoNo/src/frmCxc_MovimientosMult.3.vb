@@ -341,7 +341,7 @@ Partial Public Class frmCxc_MovimientosMult
 		' which is why KeyDown pads with zeros.
 		If Len(txtDocA.Text) > modintDigDoc Then 'campo obligatorio, si la longitud del campo es menor a la longitud maxima no permite que se salga del campo
 			Beep()
-            ErrorProv.SetError(txtDoc, "No debe se mayor a " & modintDigDoc)
+            ErrorProv.SetError(txtDocA, "No debe se mayor a " & modintDigDoc)
             Exit Sub
         ElseIf Len(txtDocA.Text) = modintDigDoc Then 'campo obligatorio, si la longitud del campo es menor a la longitud maxima no permite que se salga del campo
 #Region "Para Modulo de Cargos Multiples"
@@ -394,7 +394,7 @@ Partial Public Class frmCxc_MovimientosMult
 			If Len(txtDocA.Text) <> 0 Then
 				' Zero-padding to modintDigDoc digits; with 6 digits, "123" becomes "000123" and
 				' fires TextChanged.
-				txtDocA.Text = StrDup(modintDigDoc - Len(txtDocA.Text), "0") & txtDocA.Text
+				If Len(txtDocA.Text) <= modintDigDoc Then txtDocA.Text = StrDup(modintDigDoc - Len(txtDocA.Text), "0") & txtDocA.Text
 			Else
 				txtImpA.Focus()
 			End If
@@ -450,9 +450,9 @@ Partial Public Class frmCxc_MovimientosMult
             Catch ex As Exception
                 decImpA = 0
             End Try
-            ' Text that cannot be parsed becomes 0 and is shown as "0.00", so the field is no
-            ' longer empty.
-            txtImpA.Text = Format(decImpA, "#,##0.00")
+            ' Text that cannot be parsed becomes 0 and is shown as "0.00"; an empty field stays
+            ' empty, meaning no advance.
+            If txtImpA.Text <> "" Then txtImpA.Text = Format(decImpA, "#,##0.00")
             ErrorProv.SetError(txtImpA, "")
 			txtImp.Focus()
 		End If
