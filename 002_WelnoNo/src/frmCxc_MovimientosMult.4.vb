@@ -84,7 +84,7 @@ Partial Public Class frmCxc_MovimientosMult
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDCxcDoc.Close()
             cnnBDCxcDoc.Dispose()
         End Try
@@ -108,7 +108,7 @@ Partial Public Class frmCxc_MovimientosMult
                     Try
                         lblCli.Text = darCli.GetString(2).Trim
                     Catch exN As Exception
-                        txtCli.Text = ""
+                        lblCli.Text = ""
                     End Try
                     Try
                         lblDom.Text = darCli.GetString(3).Trim
@@ -162,9 +162,9 @@ Partial Public Class frmCxc_MovimientosMult
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCli.Dispose()
+            If cmdCli IsNot Nothing Then cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If darCli IsNot Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -184,7 +184,7 @@ Partial Public Class frmCxc_MovimientosMult
                     Try
                         lblTip.Text = darTip.GetString(1).Trim
                     Catch exN As Exception
-                        txtTip.Text = ""
+                        lblTip.Text = ""
                     End Try
                     Try
                         ' The Catch falls back to "0", and Crear_PolizaContab then posts the type
@@ -224,7 +224,7 @@ Partial Public Class frmCxc_MovimientosMult
         Finally
             cmdTip.Dispose()
             dapTip.Dispose()
-            darTip.Close()
+            If darTip IsNot Nothing Then darTip.Close()
             cnnBDCxcTip.Close()
             cnnBDCxcTip.Dispose()
         End Try
@@ -254,7 +254,7 @@ Partial Public Class frmCxc_MovimientosMult
         Finally
             cmdNat.Dispose()
             dapNat.Dispose()
-            darNat.Close()
+            If darNat IsNot Nothing Then darNat.Close()
             cnnBDCxcNat.Close()
             cnnBDCxcNat.Dispose()
         End Try
@@ -284,7 +284,7 @@ Partial Public Class frmCxc_MovimientosMult
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
