@@ -127,7 +127,7 @@ Public Class frmCxc_TraerVtaPorFecha
                     ' Only downloaded days are added to the archive and counted; days restored
                     ' from the archive do not raise intDiasAcum.
                     Call Crear_back()
-                    intDiasAcum = intDiasAcum + 1
+                    If Not bolErrTransf Then intDiasAcum = intDiasAcum + 1
                 End If
             End If
             datFecha = datFecha.AddDays(1)
@@ -252,6 +252,8 @@ Public Class frmCxc_TraerVtaPorFecha
                 ZipForge1.AddFiles(strBKmmddaaaa)
             End If
         Catch ex As Exception
+            bolErrTransf = True
+            Exit Sub
 
         Finally
             ZipForge1.CloseArchive()
@@ -296,35 +298,35 @@ Public Class frmCxc_TraerVtaPorFecha
         ExisteCarpeta = System.IO.Directory.Exists(strCarp)
         Call Graba_Carp()
         strArch = Mid(CurDir(), 1, 2) & "\TrfCnr\Transf\Pos2Asc.exe"
-        ExisteArchivo = System.IO.Directory.Exists(strArch)
+        ExisteArchivo = System.IO.File.Exists(strArch)
         If ExisteArchivo = False Then
             str1 = strPF & strDirZalvirio & "\Utilerias de Base de Datos SQL\Pos2Asc.exe"
             str2 = strArch
             FileCopy(str1, str2)
         End If
         strArch = Mid(CurDir(), 1, 2) & "\TrfCnr\Transf\posb"
-        ExisteArchivo = System.IO.Directory.Exists(strArch)
+        ExisteArchivo = System.IO.File.Exists(strArch)
         If ExisteArchivo = False Then
             str1 = strPF & strDirZalvirio & "\Utilerias de Base de Datos SQL\posb"
             str2 = strArch
             FileCopy(str1, str2)
         End If
         strArch = Mid(CurDir(), 1, 2) & "\TrfCnr\Transf\SumPos2.exe"
-        ExisteArchivo = System.IO.Directory.Exists(strArch)
+        ExisteArchivo = System.IO.File.Exists(strArch)
         If ExisteArchivo = False Then
             str1 = strPF & strDirZalvirio & "\Utilerias de Base de Datos SQL\SumPos2.exe"
             str2 = strArch
             FileCopy(str1, str2)
         End If
         strArch = Mid(CurDir(), 1, 2) & "\TrfCnr\Transf\notepad.exe"
-        ExisteArchivo = System.IO.Directory.Exists(strArch)
+        ExisteArchivo = System.IO.File.Exists(strArch)
         If ExisteArchivo = False Then
             str1 = strPF & strDirZalvirio & "\Utilerias de Base de Datos SQL\notepad.exe"
             str2 = strArch
             FileCopy(str1, str2)
         End If
         strArch = Mid(CurDir(), 1, 2) & "\TrfCnr\Transf\wget.exe"
-        ExisteArchivo = System.IO.Directory.Exists(strArch)
+        ExisteArchivo = System.IO.File.Exists(strArch)
         If ExisteArchivo = False Then
             str1 = strPF & strDirZalvirio & "\Utilerias de Base de Datos SQL\wget.exe"
             str2 = strArch
@@ -420,9 +422,8 @@ Public Class frmCxc_TraerVtaPorFecha
         lblAcuDia.Visible = True
         lblFecMsg.Visible = True
         lblAvance.Visible = True
-        ' Acumula_Fechas runs on its own thread, so this handler returns at once.
-        Dim oThread As New System.Threading.Thread(AddressOf Acumula_Fechas)
-        oThread.Start()
+        ' Acumula_Fechas runs on the form's own thread, so it can update the controls directly.
+        Call Acumula_Fechas()
     End Sub
 
 End Class
