@@ -191,7 +191,8 @@ Public Class frmCxc_AltaSel2
     End Sub
 
     ''' <summary>
-    ''' Runs strSel with the key and the description as parameters; errors are shown here.
+    ''' Runs strSel with the key and the description as parameters; errors are rethrown, so the
+    ''' caller's Catch shows them and the change is not logged.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -202,7 +203,7 @@ Public Class frmCxc_AltaSel2
             cmdSel.Parameters.AddWithValue("@Des", txtDesc.Text.Trim)
             cmdSel.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdSel.Dispose()
             cnnBDOpe.Close()

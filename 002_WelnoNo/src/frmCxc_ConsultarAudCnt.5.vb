@@ -28,6 +28,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Catch ex As Exception
         End Try
         FileOpen(1, strArch, OpenMode.Output) ' Abre archivo de salida
+        Try
 
         bolStatus = False
 
@@ -105,6 +106,12 @@ Partial Public Class frmCxc_ConsultarAudCnt
                 intErr = intErr + 1
             End If
         Next intI
+        Catch ex As Exception
+            FileClose(1)
+            cnnBDCnt.Close()
+            cnnBDOpe.Close()
+            Throw
+        End Try
 
         Cursor.Current = Cursors.Default
         PBar1.Visible = False
@@ -180,6 +187,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
             Kill(strArch) ' Borra archivo existente.
         Catch ex As Exception
         End Try
+        Try
 
         bolStatus = False
 
@@ -263,6 +271,12 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
             FileClose(1)
         End If
+        Catch ex As Exception
+            FileClose(1)
+            cnnBDCnt.Close()
+            cnnBDOpe.Close()
+            Throw
+        End Try
 
         Beep()
         If bolStatus Then

@@ -213,8 +213,9 @@ Public Class frmCxc_ConsultarSaldos
     Private Sub Ejecuta_Proceso()
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            ' Filtro del DataView: * es el comodín.
-            Agrega_Filtro("(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')")
+            ' Filtro del DataView: * es el comodín; *, %, [ y ] escritos por el usuario van entre
+            ' corchetes para que se busquen tal cual.
+            Agrega_Filtro("(aNom LIKE '*" & System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "*')")
         End If
         If Val(txtCli.Text.Trim) > 0 And bolExisteCli Then
             Agrega_Filtro("(aCli = '" & Replace(txtCli.Text.Trim, "'", "''") & "')")

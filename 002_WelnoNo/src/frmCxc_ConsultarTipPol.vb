@@ -89,9 +89,10 @@ Public Class frmCxc_ConsultarTipPol
     End Sub
 
     Private Sub Ejecuta_Proceso()
-        ' Quotes are doubled so the text fits the RowFilter literal, and the asterisks match
-        ' anywhere in aNom: "O'Ne" gives (aNom LIKE '*O''Ne*'). An empty box clears the filter.
-        strFilNombre = "(aNom LIKE '*" + Replace(txtNombre.Text, "'", "''") + "*')"
+        ' Quotes are doubled so the text fits the RowFilter literal, *, %, [ and ] typed by the
+        ' user are bracketed so they match literally, and the outer asterisks match anywhere in
+        ' aNom: "O'Ne" gives (aNom LIKE '*O''Ne*'). An empty box clears the filter.
+        strFilNombre = "(aNom LIKE '*" + System.Text.RegularExpressions.Regex.Replace(txtNombre.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") + "*')"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre
@@ -210,6 +211,7 @@ Public Class frmCxc_ConsultarTipPol
             strActividad = "Reporte: Tipos de póliza."
             Call Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub

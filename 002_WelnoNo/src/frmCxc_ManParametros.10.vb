@@ -194,6 +194,7 @@ Partial Public Class frmCxc_ManParametros
             darNivInf = cmdNivInf.ExecuteReader()
             If darNivInf.HasRows Then bolExisteNivInf = True
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNivInf.Dispose()
@@ -619,7 +620,7 @@ Partial Public Class frmCxc_ManParametros
         strClave = strCve
         strCtaContab = ""
         Select Case Len(strClave)
-            Case 1, 2, 4
+            Case 1, 2, 3, 4
                 strCtaContab = Mid(strClave, 1, 4)
             Case 8
                 strCtaContab = Mid(strClave, 1, 4) & " " & Mid(strClave, 5, 4)

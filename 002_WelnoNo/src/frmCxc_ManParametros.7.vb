@@ -197,7 +197,7 @@ Partial Public Class frmCxc_ManParametros
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
-            darCxc.Close()
+            If darCxc IsNot Nothing Then darCxc.Close()
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try

@@ -213,8 +213,8 @@ Partial Public Class frmCxc_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show("Error al leer registro: " + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
-            darTemp.Close()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
         End Try
@@ -294,9 +294,9 @@ Partial Public Class frmCxc_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdOpe.Dispose()
+            If cmdOpe IsNot Nothing Then cmdOpe.Dispose()
             dapOpe.Dispose()
-            darOpe.Close()
+            If darOpe IsNot Nothing Then darOpe.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -385,8 +385,8 @@ Partial Public Class frmCxc_MenuPrincipal
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
-            darTemp.Close()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
         End Try

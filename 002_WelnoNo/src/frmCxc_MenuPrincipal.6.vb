@@ -142,9 +142,9 @@ Partial Public Class frmCxc_MenuPrincipal
         Finally
             ' The reader, command, adapter and connection are all released here, whether the read
             ' succeeded or failed.
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try

@@ -130,9 +130,9 @@ Partial Public Class frmCxc_MenuPrincipal
             ' above.
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPdv.Dispose()
+            If cmdPdv IsNot Nothing Then cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
         End Try
