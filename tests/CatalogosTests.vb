@@ -164,7 +164,10 @@ Public Class CatalogosTests
             Dim frm As frmCxc_MenuPrincipal = g.AbrirMenu()
             g.Al(Of frmCxc_AltaTipos)(Sub(f)
                                           f.txtCve.Text = "002" : f.txtDes.Text = "FACTURA" : f.cmbNat.SelectedIndex = 0 : f.txtGpo.Text = "001"
-                                          f.txtCc1.Text = "1105" : f.txtCc2.Text = "0001" : f.txtCc3.Text = "0001" : f.GuardarToolStripButton.PerformClick()
+                                          f.txtCc1.Text = "1105" : f.txtCc2.Text = "0001" : f.txtCc3.Text = "0001"
+                                          ' La cuenta complementaria se guarda con el nombre de su ultimo nivel.
+                                          f.txtCc1x.Text = "1105" : f.txtcc2x.Text = "0001" : f.txtcc3x.Text = "0002" : Guion.Tecla(f.txtcc4x, Keys.Enter)
+                                          f.GuardarToolStripButton.PerformClick()
                                           f.txtCve.Text = "003" : f.txtDes.Text = "NOTA DE CARGO" : f.cmbNat.SelectedIndex = 0 : f.txtGpo.Text = "001"
                                           f.txtCc1.Text = "1105" : f.txtCc2.Text = "0001" : f.txtCc3.Text = "0002" : f.GuardarToolStripButton.PerformClick()
                                           f.txtCve.Text = "002"
@@ -183,7 +186,7 @@ Public Class CatalogosTests
             g.Revisar()
         End Using
         Assert.Equal("Este campo requiere información", strMsg)
-        Assert.Equal("002|FACTURA DE CONTADO|0|001|MAYOREO|1105 0001 0001", Guion.Filas("BDCxc", "SELECT CxcTip_Tip, CxcTip_Des, CxcTip_Nat, CxcTip_Gpo, CxcTip_Dgp, CxcTip_Cta FROM CxcTip ORDER BY 1"))
+        Assert.Equal("002|FACTURA DE CONTADO|0|001|MAYOREO|1105 0001 0001|1105 0001 0002|FORANEOS", Guion.Filas("BDCxc", "SELECT CxcTip_Tip, CxcTip_Des, CxcTip_Nat, CxcTip_Gpo, CxcTip_Dgp, CxcTip_Cta, CxcTip_Ct2, CxcTip_Ct2Nom FROM CxcTip ORDER BY 1"))
     End Sub
 
     <Fact>
@@ -295,7 +298,8 @@ Public Class CatalogosTests
                                        f.GuardarToolStripButton.PerformClick()
                                        f.txtCve.Text = "1"
                                        Assert.Equal("16.0000", f.txtIva.Text)
-                                       f.txtIva.Text = "15" : Guion.Tecla(f.txtIva, Keys.Enter) : f.GuardarToolStripButton.PerformClick()
+                                       ' Guardar toma el porcentaje escrito aunque no se haya oprimido Enter.
+                                       f.txtIva.Text = "15" : f.GuardarToolStripButton.PerformClick()
                                        f.txtCve.Text = "3" : f.txtIva.Text = "" : f.GuardarToolStripButton.PerformClick()
                                        strMsg = f.ErrorProv.GetError(f.txtIva)
                                        f.NuevoToolStripButton.PerformClick()

@@ -289,6 +289,15 @@ Public Class ReportesTests
             Next
             Assert.Equal(1500D, decDeb)
             Assert.Equal(400D, decHab)
+            ' Hasta el dia anterior a A2: A2 no sale.
+            Abrir(v, frm.Movimientos3ToolStripMenuItem, Sub(f)
+                                                            Dim c = DirectCast(f, frmCxc_ConsultarCdx)
+                                                            c.txtCli.Text = "00001"
+                                                            c.cmbRep.SelectedIndex = 1
+                                                            c.dtpFechaFin.Value = Today.AddDays(-21)
+                                                            Click(c.ImprimirToolStripButton)
+                                                        End Sub)
+            Assert.Equal(2, Renglones().Count)
             frm.Dispose()
         End Using
     End Sub
