@@ -113,7 +113,7 @@ Friend Class Guion
 End Class
 
 ''' <summary>
-''' Los catalogos (issue 7), cada uno por su propia forma como la abre el menu o la forma que la llama: dos
+''' Los catalogos, cada uno por su propia forma como la abre el menu o la forma que la llama: dos
 ''' altas, un cambio, la consulta, una baja y un campo requerido vacio con el mensaje de la forma.
 ''' </summary>
 Public Class CatalogosTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Las busquedas y los reportes de catalogo (issue 6): cada busqueda lista, filtra por nombre y regresa la
+''' Las busquedas y los reportes de catalogo: cada busqueda lista, filtra por nombre y regresa la
 ''' clave escogida al campo de la forma que la abrio; Reportes > Catalogos > Grupos y > Selecciones imprimen
 ''' sus renglones por el sustituto de Crystal.
 ''' </summary>

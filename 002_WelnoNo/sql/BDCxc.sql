@@ -136,7 +136,7 @@ CREATE TABLE CxcCli (
 )
 GO
 
--- Security log (tools/DECISIONS.md): written by claseRegistraSeguridad; emptied by the
+-- Security log: written by claseRegistraSeguridad; emptied by the
 -- year-end close with TRUNCATE TABLE and DBCC CHECKIDENT(CxcSeguridad,RESEED,0).
 CREATE TABLE CxcSeguridad (
     CxcSeguridad_Con int IDENTITY(1,1) NOT NULL,

@@ -20,7 +20,7 @@ CREATE TABLE SegOpciones (
 )
 GO
 
--- Login table (tools/DECISIONS.md: the program names none, the login window needs one).
+-- Login table: read by the login window (frmCxc_Acceso).
 CREATE TABLE SegUsuarios (
     SegUsuarios_Clave char(4),
     SegUsuarios_Nombre char(80),
