@@ -62,7 +62,6 @@ Public Class claActBDCxc
     Dim strDesBS(92) As String
     Dim intMaxBan As Integer = 92
     Dim modstrcnnBDCxc As String
-    Dim bolDllAutVersion As Boolean
     Dim strDllMsg As String
     Dim strPF As String
     Dim strArch As String
@@ -87,8 +86,7 @@ Public Class claActBDCxc
             strPF = System.Environment.GetEnvironmentVariable("programfiles")
         End If
         Verifica_Version()
-        bolDllAutVersion = bolError
-        Return CStr(bolDllAutVersion)
+        Return CStr(bolError)
     End Function
 
 #Region "Actualiza Base de Datos Cxc"

@@ -31,8 +31,7 @@ Namespace ComponentAce.Compression.ZipForge
         ''' <summary>Adds the files matching the mask (an entry of the same name is replaced).</summary>
         Public Sub AddFiles(ByVal FileMask As String)
             Abierto()
-            Dim strBase As String = Carpeta()
-            Dim strRuta As String = Path.Combine(strBase, FileMask)
+            Dim strRuta As String = Path.Combine(Carpeta(), FileMask)
             For Each strArchivo In Directory.GetFiles(Path.GetDirectoryName(strRuta), Path.GetFileName(strRuta))
                 Dim strNombre As String = Path.GetFileName(strArchivo)
                 Dim ent = mZip.GetEntry(strNombre)
