@@ -84,11 +84,11 @@ Public Class frmCxc_ConsultaDocs
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         cmdSum.Parameters.AddWithValue("@Cli", ParametroStr(modClaveCli))
         Try
-            Dim dArg As Object = cmdSum.ExecuteScalar
-            If IsDBNull(dArg) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 mPagNoApl = 0
             Else
-                mPagNoApl = CDec(dArg)
+                mPagNoApl = CDec(objVal)
             End If
         Catch ex As Exception
             mPagNoApl = 0
@@ -97,11 +97,11 @@ Public Class frmCxc_ConsultaDocs
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDSum)
         cmdSum.Parameters.AddWithValue("@Cli", ParametroStr(modClaveCli))
         Try
-            Dim dArg As Object = cmdSum.ExecuteScalar
-            If IsDBNull(dArg) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 mNumPna = 0
             Else
-                mNumPna = CInt(dArg)
+                mNumPna = CInt(objVal)
             End If
         Catch ex As Exception
             mNumPna = 0

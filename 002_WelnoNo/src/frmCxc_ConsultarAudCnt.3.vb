@@ -15,11 +15,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         strSum = "SELECT SUM(aDeb) FROM vwCdx "
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decCar = 0
             Else
-                decCar = x_sys_char
+                decCar = objVal
             End If
         Catch ex As Exception
             decCar = 0
@@ -28,11 +28,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         strSum = "SELECT SUM(aHab) FROM vwCdx "
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decAbo = 0
             Else
-                decAbo = x_sys_char
+                decAbo = objVal
             End If
         Catch ex As Exception
             decAbo = 0
@@ -45,11 +45,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         strSum = "SELECT COUNT(aDoc) FROM vwDoc"
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decCar = 0
             Else
-                decCar = x_sys_char
+                decCar = objVal
             End If
         Catch ex As Exception
             decCar = 0
@@ -60,11 +60,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         strSum = "SELECT COUNT(aCve) FROM vwCdx"
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decCar = 0
             Else
-                decCar = x_sys_char
+                decCar = objVal
             End If
         Catch ex As Exception
             decCar = 0
@@ -74,11 +74,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         strSum = "SELECT COUNT(DISTINCT aCli) FROM vwDoc"
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decCar = 0
             Else
-                decCar = x_sys_char
+                decCar = objVal
             End If
         Catch ex As Exception
             decCar = 0
@@ -229,11 +229,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                     "WHERE CxcCdx_Cve = " & PreparaStr(strClave)
             cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
             Try
-                Dim x_sys_char As Object = cmdSum.ExecuteScalar
-                If IsDBNull(x_sys_char) Then
+                Dim objVal As Object = cmdSum.ExecuteScalar
+                If IsDBNull(objVal) Then
                     decCar = 0
                 Else
-                    decCar = x_sys_char
+                    decCar = objVal
                 End If
             Catch ex As Exception
                 ' A failed query also leaves 0 here, so a nonzero document is then reported as a
@@ -385,11 +385,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
                          "CxcCdx_Nat = " & PreparaStr("0")
             cmdSum = New SqlClient.SqlCommand(strSum, cnnBDCxcSal)
             Try
-                Dim x_sys_char As Object = cmdSum.ExecuteScalar
-                If IsDBNull(x_sys_char) Then
+                Dim objVal As Object = cmdSum.ExecuteScalar
+                If IsDBNull(objVal) Then
                     intKont = 0
                 Else
-                    intKont = x_sys_char
+                    intKont = objVal
                 End If
             Catch ex As Exception
                 intKont = 0

@@ -80,13 +80,13 @@ Partial Public Class frmCxc_ConsultarAudCnt
 
             cmdSum = New SqlCommand(strSum, cnnBDCxcSal)
             Try
-                Dim dblVal As Object = cmdSum.ExecuteScalar
+                Dim objVal As Object = cmdSum.ExecuteScalar
                 ' A null result counts as zero matches.
-                If IsDBNull(dblVal) Then
+                If IsDBNull(objVal) Then
                     intKont = 0
                     Exit Try
                 Else
-                    intKont = CInt(dblVal)
+                    intKont = CInt(objVal)
                 End If
             Catch ex As Exception
                 intKont = 0

@@ -151,11 +151,11 @@ Partial Public Class frmCxc_ConsultarAudCnt
         cmdSum = New SqlCommand(strSum, cnnBDCnt)
         cmdSum.Parameters.AddWithValue("@Cta", strCta)
         Try
-            Dim x_sys_char As Object = cmdSum.ExecuteScalar
-            If IsDBNull(x_sys_char) Then
+            Dim objVal As Object = cmdSum.ExecuteScalar
+            If IsDBNull(objVal) Then
                 decSalCnt = 0
             Else
-                decSalCnt = x_sys_char
+                decSalCnt = objVal
             End If
         Catch ex As Exception
             decSalCnt = 0
