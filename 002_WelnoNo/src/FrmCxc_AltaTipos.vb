@@ -95,7 +95,7 @@ Public Class frmCxc_AltaTipos
     ''' The order matters. modClaveTip is cleared so a key picked earlier is not reused, MsgErr is
     ''' filled before any validation reads it, and every field except the key starts disabled.
     ''' </summary>
-    Private Sub FrmCom_AltaCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_AltaTipos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveTip = ""
         Msg_Error()
         Inicializar_camposTxt()
@@ -119,7 +119,7 @@ Public Class frmCxc_AltaTipos
         txtCve.Focus()
     End Sub
 
-    Private Sub FrmCom_AltaCiudades_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCxc_AltaTipos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub

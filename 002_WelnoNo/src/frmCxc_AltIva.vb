@@ -37,7 +37,7 @@ Public Class frmCxc_AltIva
 
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_AltIva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'limpia las variables
         modClaveIva = ""
@@ -69,7 +69,7 @@ Public Class frmCxc_AltIva
         txtCve.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCxc_AltIva_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub

@@ -40,7 +40,7 @@ Public Class frmCxc_AltaAgente
     ''' modClaveAge is cleared so a value left by an earlier lookup dialog is not applied. The
     ''' fields stay disabled until a code is loaded.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_AltaAgente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveAge = ""
         strAge = ""
         Msg_Error()
@@ -76,7 +76,7 @@ Public Class frmCxc_AltaAgente
         txtCve.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCxc_AltaAgente_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         'Cuando se cierra la forma. Cancela el proceso
         Inicializar_camposTxt()
         txtCve.Focus()

@@ -4,7 +4,7 @@ Partial Public Class frmCxc_AltaBancos
 
     ' Cuentas contables
 
-    Private Sub frmCnt_AltaCenCosto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_AltaBancos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' ******************************************************************
         'verificar si es una pc de 32 o 64 BITS
@@ -60,7 +60,7 @@ Partial Public Class frmCxc_AltaBancos
         Me.txtBan.Focus()
     End Sub
 
-    Private Sub frmCnt_AltaCenCosto_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmCxc_AltaBancos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Call Inicializar_camposTxt()
         Me.txtBan.Focus()
     End Sub

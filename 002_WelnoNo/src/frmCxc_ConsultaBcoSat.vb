@@ -48,7 +48,7 @@ Public Class frmCxc_ConsultaBcoSat
     Dim intI As Int32
 #End Region
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultaBcoSat_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         Inicializar_filtros()

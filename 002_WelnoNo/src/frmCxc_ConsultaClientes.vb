@@ -68,7 +68,7 @@ Public Class frmCxc_ConsultaClientes
     Dim fs As FileStream
     Dim br As BinaryReader
 
-    Private Sub frmCom_ConsultaProveedores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultaClientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared first so the caller gets an empty key when the form closes without a choice.
         modClaveCli = ""
         ' Clearing the filter boxes fires their TextChanged handlers. Empty text never reaches the

@@ -65,7 +65,7 @@ Public Class frmCxc_ConsultaDocs
     ''' are loaded, then Calcular_Saldo fills aAbo, aSal, aSta and aDia. Only after that is the
     ''' filter applied, because the saldo filter depends on aSal.
     ''' </summary>
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultaDocs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveDoc = ""
         ' Limite_Fechas and cmbSigno set values that would otherwise fire Procesa_grid before
         ' davDoc holds any rows.

@@ -16,7 +16,7 @@ Public Class frmCxc_ConsultarAgentes
 
     Private strFiltro, strFilNombre As String
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarAgentes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim obj As claseResizeForm
         Dim ex As claseLogoSierra
 

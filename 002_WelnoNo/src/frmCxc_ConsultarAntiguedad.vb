@@ -144,7 +144,7 @@ Public Class frmCxc_ConsultarAntiguedad
 
     End Sub
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarAntiguedad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveDoc = ""
         ' bLoad stays True while the filters are reset, so handlers that test it skip their work.
         ' Calcular_CliSalTotal must follow Exhibe_grid because it shows davCli.Count.

@@ -3,7 +3,7 @@ Namespace WelnoNo
 Partial Public Class frmCxc_ConsultarAudCnt
     Inherits System.Windows.Forms.Form
 #Region " Windows Form Designer generated code "
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarAudCnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A 32-bit process on 64-bit Windows reports x86 here, and its ProgramFiles already points
         ' to the x86 folder. So both branches give the 32-bit folder that Exhibe_ArchivoTxt uses.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
