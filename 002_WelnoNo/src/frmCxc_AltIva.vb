@@ -152,7 +152,7 @@ Public Class frmCxc_AltIva
         End If
     End Sub
 
-    Private Sub mnuConIva_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConIva.Click
+    Private Sub mnuConIva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConIva.Click
         Dim fCatalogo As New frmCxc_ConsultarIvas
 
         fCatalogo.ShowDialog()

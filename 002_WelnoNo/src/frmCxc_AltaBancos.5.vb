@@ -121,7 +121,7 @@ Partial Public Class frmCxc_AltaBancos
         End If
     End Sub
 
-    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultaToolStripButton.Click
+    Private Sub ConsultaToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultaToolStripButton.Click
         Try
             Dim frmConsulta As Form
             frmConsulta = New frmCxc_ConsultarBancos
@@ -159,7 +159,7 @@ Partial Public Class frmCxc_AltaBancos
         Proceso_borrar()
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CtaCntToolStripButton.Click
+    Private Sub CtaCntToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CtaCntToolStripButton.Click
         txtCc1.Text = ""
         txtCc2.Text = ""
         txtCc3.Text = ""
@@ -167,7 +167,7 @@ Partial Public Class frmCxc_AltaBancos
         Inicializa_MensajeCuenta()
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComDlsToolStripButton.Click
+    Private Sub ComDlsToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComDlsToolStripButton.Click
         txtCc1x.Text = ""
         txtcc2x.Text = ""
         txtcc3x.Text = ""
@@ -175,7 +175,7 @@ Partial Public Class frmCxc_AltaBancos
         Inicializa_MensajeCuentax()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogoToolStripButton.Click
+    Private Sub LogoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogoToolStripButton.Click
         PicLogoBanco.Image = Nothing
         ' Both the selection and the typed text are cleared so no bank stays shown.
         cmbBan.SelectedItem = Nothing

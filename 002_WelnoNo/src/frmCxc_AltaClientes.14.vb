@@ -257,7 +257,7 @@ Partial Public Class frmCxc_AltaClientes
         End Try
     End Sub
 
-    Private Sub ComDlsToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeleccionToolStripButton.Click
+    Private Sub SeleccionToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeleccionToolStripButton.Click
 
         'refresca la vista del grid
         Dim frmAsignarSel As New frmCxc_AsignarSel()
@@ -324,13 +324,13 @@ Partial Public Class frmCxc_AltaClientes
 
     End Sub
 
-    Private Sub LogoToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PortalSatToolStripButton.Click
+    Private Sub PortalSatToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PortalSatToolStripButton.Click
         Cursor.Current = Cursors.WaitCursor
         Process.Start("http://www.sat.gob.mx/")
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyudaToolStripButton1.Click
+    Private Sub AyudaToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AyudaToolStripButton1.Click
 
         strPdf = strPF & strDirZalvirio & strDirFac & "\Ins_ConsultarRfcEnSAT.pdf"
         Try
@@ -345,7 +345,7 @@ Partial Public Class frmCxc_AltaClientes
         End Try
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarToolStripButton2.Click
+    Private Sub ImportarToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarToolStripButton2.Click
         Importar_Clientes()
     End Sub
 
