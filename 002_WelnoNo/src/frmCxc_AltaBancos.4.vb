@@ -55,14 +55,14 @@ Partial Public Class frmCxc_AltaBancos
     End Sub
 
     Private Sub txtCc4x_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc4x.KeyUp
-        If CBool(e.KeyCode = Keys.Up) Or _
-        CBool(e.KeyCode = Keys.Escape) Then
+        If e.KeyCode = Keys.Up Or _
+        e.KeyCode = Keys.Escape Then
             txtcc3x.Focus()
         End If
     End Sub
 
     Private Sub txtCc4x_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc4x.KeyDown
-        If CBool(e.KeyCode = Keys.Enter) Or CBool(e.KeyCode = Keys.Down) Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Dim i As Integer = Len(txtcc4x.Text)
             Select Case i
                 ' With an empty fourth segment, the three segments entered are checked as the
@@ -97,9 +97,9 @@ Partial Public Class frmCxc_AltaBancos
     Private Sub txtCc4x_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcc4x.KeyPress
         ' Enter, Tab and Escape are swallowed here because KeyDown and KeyUp handle navigation.
         ' Only digits and control keys such as Backspace reach the box.
-        If CBool(e.KeyChar = Chr(Keys.Enter)) Or _
-        CBool(e.KeyChar = Chr(Keys.Tab)) Or _
-        CBool(e.KeyChar = Chr(Keys.Escape)) Then
+        If e.KeyChar = Chr(Keys.Enter) Or _
+        e.KeyChar = Chr(Keys.Tab) Or _
+        e.KeyChar = Chr(Keys.Escape) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
             MyBase.OnKeyPress(e)

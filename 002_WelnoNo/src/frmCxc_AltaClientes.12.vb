@@ -197,7 +197,7 @@ Partial Public Class frmCxc_AltaClientes
                     CmbDayOfWeek.SelectedIndex = 0
                 End Try
                 Try
-                    TxbDiasF.Text = darCli.GetString(2).ToString
+                    TxbDiasF.Text = darCli.GetString(2)
                 Catch ex As Exception
                     TxbDiasF.Text = "0"
                 End Try

@@ -170,7 +170,7 @@ Partial Public Class frmCxc_AltaLoc
         Else
             Try
                 strFechag = Format(Today.Date, "yyyyMMdd")
-                strHorag = TimeOfDay.ToLongTimeString.ToString
+                strHorag = TimeOfDay.ToLongTimeString
                 prmDatos.Clear()
                 strLoc = "INSERT INTO CxcLoc VALUES (" & PreparaStr(txtClave.Text.Trim) & "," _
                               & PreparaStr(cstrLoc1.Text.Trim) & "," _

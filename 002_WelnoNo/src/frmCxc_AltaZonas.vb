@@ -86,7 +86,7 @@ Public Class frmCxc_AltaZonas
         Dim ObjFrm As claseLogoSierra
         Dim resizeForm As New claseResizeForm
 
-        resizeForm.ResizeForm(CType(Me, Form), mWidht, mHeight)
+        resizeForm.ResizeForm(Me, mWidht, mHeight)
         CenterToScreen()
 
         ObjFrm = New claseLogoSierra

@@ -574,7 +574,7 @@ Public Class frmCxc_ConsultaDocs
 
     Private Sub Calcula_total()
 
-        intReg = davDoc.Count.ToString
+        intReg = davDoc.Count
         grdDoc.CurrentRowIndex = 0
 
         decImp = 0

@@ -294,7 +294,7 @@ Public Class frmCxc_ConsultarAntiguedad
             txtCli.Focus()
             Exit Sub
         Else
-            txtCli.Text = CStr(modClaveCli)
+            txtCli.Text = modClaveCli
         End If
     End Sub
     Private Sub dtpFechaIni_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFechaIni.ValueChanged
@@ -474,7 +474,7 @@ Public Class frmCxc_ConsultarAntiguedad
             txtLoc.Focus()
             Exit Sub
         Else
-            txtLoc.Text = CStr(modClaveGpo)
+            txtLoc.Text = modClaveGpo
         End If
     End Sub
     Private Sub mnuConSel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConSel.Click
@@ -485,7 +485,7 @@ Public Class frmCxc_ConsultarAntiguedad
             txtSel.Focus()
             Exit Sub
         Else
-            txtSel.Text = CStr(modClaveSel)
+            txtSel.Text = modClaveSel
             txtNombre.Focus()
         End If
     End Sub
@@ -496,7 +496,7 @@ Public Class frmCxc_ConsultarAntiguedad
             txtGpo.Focus()
             Exit Sub
         Else
-            txtGpo.Text = CStr(modClaveGpo)
+            txtGpo.Text = modClaveGpo
             txtCli.Focus()
         End If
     End Sub
