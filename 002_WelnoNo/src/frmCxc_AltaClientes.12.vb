@@ -245,7 +245,7 @@ Partial Public Class frmCxc_AltaClientes
 
     End Sub
     Private Sub Iniciar_VarRfc()
-        strRfc = "XAXX010101000"
+        strRfc = mRfcPubNa
         strNom = "RESERVADO"
         strDom = ""
         strCol = ""

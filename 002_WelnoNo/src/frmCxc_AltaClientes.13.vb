@@ -586,7 +586,7 @@ Partial Public Class frmCxc_AltaClientes
             End If
         Else
             strClientes = "INSERT INTO OpeCli VALUES (" & PreparaStr(strNumCli) & "," _
-            & PreparaStr("XAXX010101000") & "," _
+            & PreparaStr(mRfcPubNa) & "," _
             & PreparaStr(strNomCli) & "," _
             & PreparaStr("") & "," _
             & PreparaStr("") & "," _

@@ -94,7 +94,7 @@ Partial Public Class frmCxc_AltaClientes
                         PreparaStr(0) & "," & _
                         PreparaStr(0) & "," & _
                         PreparaStr(0) & "," & _
-                        PreparaStr("XAXX010101000") & "," & _
+                        PreparaStr(mRfcPubNa) & "," & _
                         PreparaStr(2) & "," & _
                         PreparaStr("605") & "," & _
                         PreparaStr(2) & "," & _
@@ -169,7 +169,7 @@ Partial Public Class frmCxc_AltaClientes
             Try
                 strCliRfc = "INSERT INTO RfcClientes VALUES (" & _
                             PreparaStr(strNumCli) & "," & _
-                            PreparaStr("XAXX010101000") & "," & _
+                            PreparaStr(mRfcPubNa) & "," & _
                             PreparaStr("") & "," & _
                             PreparaStr(strNomCli) & "," & _
                             PreparaStr("") & "," & _
