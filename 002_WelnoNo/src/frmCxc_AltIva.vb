@@ -49,8 +49,8 @@ Public Class frmCxc_AltIva
         Inicializar_camposTxt()
         ActivarInactivar_campos(False)
         'REDIMENCIONAR_FORMA_(X/Y)
-        Dim Formulario = New claseResizeForm()
-        Formulario.ResizeForm(Me, mWidht, mHeight)
+        Dim objResize = New claseResizeForm()
+        objResize.ResizeForm(Me, mWidht, mHeight)
         Me.CenterToScreen()
         'MANDA_A_LLAMAR_AL_LOGO
         Dim logo = New claseLogoSierra

@@ -83,20 +83,20 @@ Public Class frmCxc_AltaZonas
         ' staCnx.
         Conexion_a_Contabilidad()
 
-        Dim ObjFrm As claseLogoSierra
+        Dim objLogo As claseLogoSierra
         Dim resizeForm As New claseResizeForm
 
         resizeForm.ResizeForm(Me, mWidht, mHeight)
         CenterToScreen()
 
-        ObjFrm = New claseLogoSierra
-        ObjFrm.clase_ExhibeLogo()
+        objLogo = New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         Try
-            PicLogo.Image = ObjFrm.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch ex As Exception
         End Try
         Try
-            Me.Icon = ObjFrm.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch ex As Exception
         End Try
 

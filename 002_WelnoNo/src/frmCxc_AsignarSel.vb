@@ -17,7 +17,7 @@ Public Class frmCxc_AsignarSel
 
     Private Sub frmCxc_AsignarSel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim obj As claseResizeForm
-        Dim ex As claseLogoSierra
+        Dim objLogo As claseLogoSierra
 
         ' A client with no vector yet gets one with nothing assigned.
         If modVecSel Is Nothing Then
@@ -35,14 +35,14 @@ Public Class frmCxc_AsignarSel
 
         Me.CenterToScreen()
 
-        ex = New claseLogoSierra
-        ex.clase_ExhibeLogo()
+        objLogo = New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         Try
-            PicLogo.Image = ex.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch de As Exception
         End Try
         Try
-            Me.Icon = ex.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch dw As Exception
         End Try
     End Sub

@@ -51,16 +51,16 @@ Partial Public Class frmCxc_ConsultaCiudades
         Me.CenterToScreen()
 
         'coloca icono en el form
-        Dim ClassLogoUnc As New claseLogoSierra
-        ClassLogoUnc.clase_ExhibeLogo()
+        Dim objLogo As New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         ' A failure here keeps the designer's logo and icon.
         Try
-            Me.PicLogo.Image = ClassLogoUnc.clase_picLogo1c
+            Me.PicLogo.Image = objLogo.clase_picLogo1c
         Catch ePiclogo As Exception
         End Try
 
         Try
-            Me.Icon = ClassLogoUnc.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch eIcon As Exception
         End Try
     End Sub

@@ -35,14 +35,14 @@ Partial Public Class frmCxc_ConsultarAudCnt
         mGrd = Me.grdDoc
         forma.ResizeGrid()
         Me.CenterToScreen()
-        Dim PicLogo As New claseLogoSierra
-        PicLogo.clase_ExhibeLogo()
+        Dim objLogo As New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         Try
-            Me.PicLogo.Image = PicLogo.clase_picLogo1c
+            Me.PicLogo.Image = objLogo.clase_picLogo1c
         Catch ex As Exception
         End Try
         Try
-            Me.Icon = PicLogo.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch ex As Exception
         End Try
         ''*****************************************************
