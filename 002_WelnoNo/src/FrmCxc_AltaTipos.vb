@@ -824,9 +824,7 @@ Public Class frmCxc_AltaTipos
     End Sub
     Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtCc2.Text)
-            Select Case intTam
+            Select Case Len(txtCc2.Text)
                 Case 0
                     strCtaContab = txtCc1.Text
                     Leer_CtaContab()
@@ -895,9 +893,7 @@ Public Class frmCxc_AltaTipos
     End Sub
     Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtCc3.Text)
-            Select Case intTam
+            Select Case Len(txtCc3.Text)
                 Case 0
                     ' With the third box empty, the key has two groups. It is accepted only when
                     ' it exists and has no sub-accounts.
@@ -992,9 +988,7 @@ Public Class frmCxc_AltaTipos
     End Sub
     Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtCc4.Text)
-            Select Case intTam
+            Select Case Len(txtCc4.Text)
                 Case 0
                     Verifica_Cc()
                     If bolExisteNivInf = False Then
@@ -1126,9 +1120,7 @@ Public Class frmCxc_AltaTipos
 
     Private Sub txtCc2x_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc2x.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtcc2x.Text)
-            Select Case intTam
+            Select Case Len(txtcc2x.Text)
                 Case 0
                     strCtaContab = txtCc1x.Text
                     Leer_CtaContab()
@@ -1194,9 +1186,7 @@ Public Class frmCxc_AltaTipos
 
     Private Sub txtCc3x_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc3x.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtcc3x.Text)
-            Select Case intTam
+            Select Case Len(txtcc3x.Text)
                 Case 0
                     Verifica_Ccx()
                     If bolExisteNivInf = False Then
@@ -1284,9 +1274,7 @@ Public Class frmCxc_AltaTipos
 
     Private Sub txtCc4x_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc4x.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim intTam As Integer
-            intTam = Len(txtcc4x.Text)
-            Select Case intTam
+            Select Case Len(txtcc4x.Text)
                 Case 0
                     Verifica_Ccx()
                     If bolExisteNivInf = False Then

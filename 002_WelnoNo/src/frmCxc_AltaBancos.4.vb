@@ -63,8 +63,7 @@ Partial Public Class frmCxc_AltaBancos
 
     Private Sub txtCc4x_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcc4x.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            Dim i As Integer = Len(txtcc4x.Text)
-            Select Case i
+            Select Case Len(txtcc4x.Text)
                 ' With an empty fourth segment, the three segments entered are checked as the
                 ' account. It is accepted only if it exists and has no child accounts.
                 Case 0

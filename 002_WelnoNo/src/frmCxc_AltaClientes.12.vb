@@ -316,10 +316,8 @@ Partial Public Class frmCxc_AltaClientes
 
         Asignar_Campos()
 
-        Dim intLon As Integer
         ' Length 12 gives tipo "0". Any other length, including 13 or empty, gives "1".
-        intLon = Len(strRfc)
-        If intLon = 12 Then
+        If Len(strRfc) = 12 Then
             strTipo = "0"
         Else
             strTipo = "1"

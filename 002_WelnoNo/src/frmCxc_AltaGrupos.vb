@@ -471,9 +471,7 @@ Public Class frmCxc_AltaGrupos
             ' Proceso_cancelar follows, and Leer_Grupo resets it for the next key.
             Existe_Grupo()
             If bolExisteGpo = True Then
-                Dim strMsg As String
-                strMsg = "No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a un insumo. "
-                MessageBox.Show(strMsg, "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a un insumo. ", "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
 
                 '***********************************************************************************
@@ -482,9 +480,7 @@ Public Class frmCxc_AltaGrupos
                 strGpo = "SELECT * FROM vwBas WHERE aGpo = " & PreparaStr(txtCve.Text)
                 Existe_Grupo()
                 If bolExisteGpo = True Then
-                    Dim strMsg As String
-                    strMsg = "No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a un básico. "
-                    MessageBox.Show(strMsg, "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    MessageBox.Show("No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a un básico. ", "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
 
                     '***********************************************************************************
@@ -493,9 +489,7 @@ Public Class frmCxc_AltaGrupos
                     strGpo = "SELECT * FROM vwRec WHERE aGpo = " & PreparaStr(txtCve.Text)
                     Existe_Grupo()
                     If bolExisteGpo = True Then
-                        Dim strMsg As String
-                        strMsg = "No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a una receta. "
-                        MessageBox.Show(strMsg, "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        MessageBox.Show("No se permite la baja de este grupo" & Chr(13) & txtCve.Text & "  " & txtDesc.Text.Trim & Chr(13) & "Ya que está asignado a una receta. ", "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
 
                         Try
