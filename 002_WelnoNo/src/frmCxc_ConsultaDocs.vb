@@ -550,12 +550,12 @@ Public Class frmCxc_ConsultaDocs
                     If strRefX = davDoc.Item(intI)("aRef") Then
                         Try
                             decSal = CDec(davDoc.Item(intI)("aSal"))
-                        Catch exaaa As Exception
+                        Catch ex As Exception
                             decSal = 0
                         End Try
                         Try
                             decPago = CDec(davDoc.Item(intI)("aPago"))
-                        Catch exbb As Exception
+                        Catch ex As Exception
                             decPago = 0
                         End Try
                         lblSaldo.Text = Format(decSal, "#,##0.00")

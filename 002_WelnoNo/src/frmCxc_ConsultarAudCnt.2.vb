@@ -142,8 +142,8 @@ Partial Public Class frmCxc_ConsultarAudCnt
                     intErr = intErr + 1
                     Me.Invoke(New MarcarCntDelegate(AddressOf Marcar_Cnt), dr1, "0")
                 End Try
-            Catch aa As Exception
-                MessageBox.Show(aa.Message.ToString)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message.ToString)
             End Try
         Next
         cnnBDCntPol.Close()
