@@ -39,7 +39,7 @@ Module Module1
         Dim Codigo As String
     End Structure
 
-    Public Structure RegEmpresa                     'MODIFICACION1
+    Public Structure RegEmpresa
         Dim strNombreEmpresa As String
     End Structure
 

@@ -329,7 +329,7 @@ Partial Public Class frmCxc_ConsultarAudCnt
         Try
             cnnBDCxc.ConnectionString = modstrcnnBDCxc
             cnnBDCxc.Open()
-            ' Per the existing note, this query uses a fixed key only to get vwCdx's columns so
+            ' This query uses a fixed key only to get vwCdx's columns so
             ' the grid has a layout.
             strDoc = "SELECT * FROM vwCdx WHERE aCve = " + PreparaStr("00000000") 'Ajustar solo para informacion de campos
             dapDoc.SelectCommand = New SqlCommand(strDoc, cnnBDCxc)
