@@ -23,7 +23,7 @@ Public Class frmCxc_ConsultarBcoSat
     Dim strBas As String
     Dim strCve, strPer As String
     Dim intI As Integer
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarBcoSat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_filtros()
         Call Exhibe_grid()
         Call Tool_tips()

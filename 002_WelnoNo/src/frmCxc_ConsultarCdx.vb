@@ -64,7 +64,7 @@ Public Class frmCxc_ConsultarCdx
     ''' bLoad stays True while the filters are reset, so the change handlers do not run Procesa_grid
     ''' before davDoc exists. Exhibe_grid must run before Verificar_NombreEnCdx, which walks davDoc.
     ''' </summary>
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarCdx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveDoc = ""
         bLoad = True
         Inicializar_filtros()

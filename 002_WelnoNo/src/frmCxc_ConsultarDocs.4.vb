@@ -7,7 +7,7 @@ Namespace WelnoNo
 Partial Public Class frmCxc_ConsultarDocs
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarDocs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveDoc = ""
 
         ' bLoad stays True while the filters are initialised. Handlers that check it skip client

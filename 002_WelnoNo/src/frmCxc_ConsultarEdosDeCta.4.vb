@@ -6,7 +6,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ConsultarEdosDeCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim SW1 As claseResizeForm
         Dim SW2 As claseLogoSierra
 

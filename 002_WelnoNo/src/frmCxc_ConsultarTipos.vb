@@ -47,7 +47,7 @@ Public Class frmCxc_ConsultarTipos
   ''' Setting SelectedIndex fires SelectedIndexChanged, so bLoad stays True until Inicializar_Campos
   ''' returns. Otherwise Procesa_grid would filter davTip before Exhibe_grid has loaded it.
   ''' </summary>
-  Private Sub frmCom_CatalogoCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmCxc_ConsultarTipos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' Cleared first so that closing without picking a type returns an empty key.
     modClaveTip = ""
     bLoad = True

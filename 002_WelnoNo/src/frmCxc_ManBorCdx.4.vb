@@ -17,7 +17,7 @@ Partial Public Class frmCxc_ManBorCdx
 #End Region
 
 #Region " --- Load --- "
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ManBorCdx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modClaveDoc = ""
         Inicializar_filtros()
         Exhibe_grid()

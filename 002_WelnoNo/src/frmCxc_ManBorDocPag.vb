@@ -69,7 +69,7 @@ Public Class frmCxc_ManBorDocPag
 
     End Sub
 
-    Private Sub frmCom_BorrarSeguridad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ManBorDocPag_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Carga_ParametrosImagenes()
         ' Starts the bar with a nonzero maximum before any documents are counted.
         intMax = 1

@@ -4,7 +4,7 @@ Namespace WelnoNo
 Partial Public Class frmCxc_ManModCdx
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_ManModCdx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The key is cleared so mnuConDoc_Click only reacts to a document picked while this form
         ' is open.

@@ -6,7 +6,7 @@ Partial Public Class frmCxc_Movimientos
 
 #End Region
 
-    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCxc_Movimientos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' PROCESSOR_ARCHITECTURE reports the architecture of this process, not of Windows, so a
         ' 32-bit build on 64-bit Windows reads "x86" and takes the other branch. strPf is the
         ' prefix for the program path built in Ejecutar_Recibo.
@@ -92,7 +92,7 @@ Partial Public Class frmCxc_Movimientos
         txtCli.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCxc_Movimientos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 #Region "Control"
     Private Sub Ejecutar_Recibo()

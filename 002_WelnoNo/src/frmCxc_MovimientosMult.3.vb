@@ -9,13 +9,13 @@ Namespace WelnoNo
 Partial Public Class frmCxc_MovimientosMult
     Inherits System.Windows.Forms.Form
 
-#Region "Declacion de variables del Formulario frmCom_Compras "
+#Region "Declacion de variables del Formulario frmCxc_MovimientosMult "
 
 #End Region
 
-#Region "Procedimientos del Formulario frmCom_Compras"
+#Region "Procedimientos del Formulario frmCxc_MovimientosMult"
 
-	Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmCxc_MovimientosMult_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' strPf points to the 32-bit Program Files folder when the process reports AMD64.
         strPf = Environment.GetEnvironmentVariable("processor_architecture")
         If strPf = "AMD64" Then strPf = Environment.GetEnvironmentVariable("programfiles(x86)") _
@@ -57,7 +57,7 @@ Partial Public Class frmCxc_MovimientosMult
         txtCli.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCxc_MovimientosMult_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
