@@ -64,10 +64,10 @@ Partial Public Class frmCxc_ManBorCdx
 
     Private Sub Leer_Pol()
         Try
-            cnnBDOpeCdx.ConnectionString = modstrcnnBDCnt
-            cnnBDOpeCdx.Open()
+            cnnBDCntPol.ConnectionString = modstrcnnBDCnt
+            cnnBDCntPol.Open()
             strCdx2 = "SELECT * FROM vwPolCdx WHERE aCve = " & PreparaStr(strClavePol)
-            dapCdx2.SelectCommand = New SqlCommand(strCdx2, cnnBDOpeCdx)
+            dapCdx2.SelectCommand = New SqlCommand(strCdx2, cnnBDCntPol)
             ' A new DataSet on every read keeps Fill from appending rows from the previous key to
             ' the same table.
             dasCdx2 = New DataSet()
@@ -82,8 +82,8 @@ Partial Public Class frmCxc_ManBorCdx
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
-            cnnBDOpeCdx.Close()
-            cnnBDOpeCdx.Dispose()
+            cnnBDCntPol.Close()
+            cnnBDCntPol.Dispose()
         End Try
         grdCdx2.CaptionBackColor = System.Drawing.Color.Orange
     End Sub

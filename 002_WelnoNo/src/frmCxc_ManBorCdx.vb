@@ -166,7 +166,7 @@ Partial Public Class frmCxc_ManBorCdx
     Dim cnnBDCxcPag As New System.Data.SqlClient.SqlConnection
     Dim cnnBDCnt As New System.Data.SqlClient.SqlConnection
     Dim cnnBDCxcPol As New System.Data.SqlClient.SqlConnection
-    Dim cnnBDOpeCdx As New System.Data.SqlClient.SqlConnection
+    Dim cnnBDCntPol As New System.Data.SqlClient.SqlConnection
     Dim cnnBDCxcFec As New System.Data.SqlClient.SqlConnection
     Dim cnnBDCxcDoc As New System.Data.SqlClient.SqlConnection
     Dim cnnBDOpeCli As New System.Data.SqlClient.SqlConnection

@@ -341,11 +341,11 @@ Partial Public Class frmCxc_ManModCdx
     Private Sub Leer_Pol()
         Try
             'Abre la base de datos de contabilidad: Poliza
-            cnnBDOpeCdx.ConnectionString = modstrcnnBDCnt
-            cnnBDOpeCdx.Open()
+            cnnBDCntPol.ConnectionString = modstrcnnBDCnt
+            cnnBDCntPol.Open()
             'Lee los documentos asociados a la poliza
             strCdx2 = "SELECT * FROM vwPolCdx WHERE aCve = " + PreparaStr(strClavePol)
-            dapCdx2.SelectCommand = New SqlClient.SqlCommand(strCdx2, cnnBDOpeCdx)
+            dapCdx2.SelectCommand = New SqlClient.SqlCommand(strCdx2, cnnBDCntPol)
             dasCdx2 = New DataSet
             dapCdx2.Fill(dasCdx2, "tblCdx2")
             If Not dasCdx2 Is Nothing Then
@@ -358,8 +358,8 @@ Partial Public Class frmCxc_ManModCdx
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
-            cnnBDOpeCdx.Close()
-            cnnBDOpeCdx.Dispose()
+            cnnBDCntPol.Close()
+            cnnBDCntPol.Dispose()
         End Try
         grdCdx2.CaptionBackColor = Color.Orange
     End Sub

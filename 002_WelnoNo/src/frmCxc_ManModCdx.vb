@@ -66,7 +66,7 @@ Partial Public Class frmCxc_ManModCdx
     Dim cnnBDCxcTip As New SqlClient.SqlConnection
     Dim cnnBDCxcNat As New SqlClient.SqlConnection
     Dim cnnBDOpeCli As New SqlClient.SqlConnection
-    Dim cnnBDOpeCdx As New SqlClient.SqlConnection
+    Dim cnnBDCntPol As New SqlClient.SqlConnection
     Dim cnnBDCntCdx As New SqlClient.SqlConnection
     Dim claImpTxt As New claseImporteAtexto
 

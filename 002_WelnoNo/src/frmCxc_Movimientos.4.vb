@@ -22,7 +22,7 @@ Partial Public Class frmCxc_Movimientos
         cnnBDOpeCiu = New SqlConnection()
         cnnBDOpeCdx = New SqlConnection()
         cnnBDCxcCdx = New SqlConnection()
-        cnnBDOpeCdx3 = New SqlConnection()
+        cnnBDCxcAnt = New SqlConnection()
         cnnBDCnt = New SqlConnection()
         cnnBDCntCdx = New SqlConnection()
         cnnBDCntImporte = New SqlConnection()
@@ -1197,9 +1197,9 @@ Partial Public Class frmCxc_Movimientos
         Cursor.Current = Cursors.WaitCursor
         Try
             dasCdx3 = New DataSet
-            cnnBDOpeCdx3.ConnectionString = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & strBDAnoPasado & ";POOLING=FALSE"
-            cnnBDOpeCdx3.Open()
-            dapCdx3 = New SqlDataAdapter("SELECT * FROM CxcCdx", cnnBDOpeCdx3)
+            cnnBDCxcAnt.ConnectionString = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & strBDAnoPasado & ";POOLING=FALSE"
+            cnnBDCxcAnt.Open()
+            dapCdx3 = New SqlDataAdapter("SELECT * FROM CxcCdx", cnnBDCxcAnt)
             dapCdx3.Fill(dasCdx3, "tabMovAnt")
             datCdx3 = dasCdx3.Tables("tabMovAnt")
         Catch ex As Exception
@@ -1207,8 +1207,8 @@ Partial Public Class frmCxc_Movimientos
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
-            cnnBDOpeCdx3.Close()
-            cnnBDOpeCdx3.Dispose()
+            cnnBDCxcAnt.Close()
+            cnnBDCxcAnt.Dispose()
         End Try
         Try
             cnnBDCxcCdx.ConnectionString = modstrcnnBDCxc

@@ -121,7 +121,7 @@ Partial Public Class frmCxc_Movimientos
     Dim cnnBDOpeCiu As SqlConnection
     Dim cnnBDOpeCdx As SqlConnection
     Dim cnnBDCxcCdx As SqlConnection
-    Dim cnnBDOpeCdx3 As SqlConnection
+    Dim cnnBDCxcAnt As SqlConnection
     Dim cnnBDCnt As SqlConnection
     Dim cnnBDCntCdx As SqlConnection
     Dim cnnBDCntImporte As SqlConnection
