@@ -396,14 +396,14 @@ Public Class frmCxc_ManCieAnu
         Dim das As New DataSet
         Dim strUsrBD As String
         Dim strNumUsr As String
-        Dim cnnMst As String
+        Dim strCnnMst As String
 
-        cnnMst = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=master"
+        strCnnMst = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=master"
 
         cnn = New SqlConnection
         Try
             bolCierreAnual = True
-            cnn.ConnectionString = cnnMst
+            cnn.ConnectionString = strCnnMst
             cnn.Open()
             strUsrBD = "select spid, loginame, hostname, cmd from master..sysprocesses where db_name(dbid)=@BD"
             dap = New SqlDataAdapter(strUsrBD, cnn)

@@ -302,18 +302,18 @@ Partial Class frmCxc_ManParametros
         End Try
     End Sub
     Private Sub Grabar_SvrLog()
-        Dim strSalidalog As IO.StreamWriter = Nothing
+        Dim archivo As IO.StreamWriter = Nothing
         Try
             ' The log goes on the drive of the current directory. For example, "C:" gives
             ' "C:\SierraDocs\Bitacoras\Bitacora_Cxc.log". True appends to the file.
-            strSalidalog = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\" & "SierraDocs\Bitacoras\Bitacora_Cxc.log", True)
-            strSalidalog.WriteLine(strMsgLog, False)
-            strSalidalog.Close()
+            archivo = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir(), 1, 2) & "\" & "SierraDocs\Bitacoras\Bitacora_Cxc.log", True)
+            archivo.WriteLine(strMsgLog, False)
+            archivo.Close()
         Catch exc As Exception
 
         Finally
-            If Not strSalidalog Is Nothing Then
-                strSalidalog.Close()
+            If Not archivo Is Nothing Then
+                archivo.Close()
             End If
         End Try
     End Sub

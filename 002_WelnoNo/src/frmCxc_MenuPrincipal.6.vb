@@ -360,20 +360,6 @@ Partial Public Class frmCxc_MenuPrincipal
         Next intI
     End Sub
     Private Sub Validar_CarpetaCxc()
-        Dim sError As Exception
-        Dim sError1 As Exception
-        Dim sError2 As Exception
-
-        Dim sError3 As Exception
-        Dim sError4 As Exception
-        Dim sError5 As Exception
-
-        Dim sError6 As Exception
-        Dim sError7 As Exception
-
-        Dim sError10 As Exception
-        Dim sError11 As Exception
-
         ' When modCnx is 0 or 2, folders are created on the current drive. When it is 1, they are
         ' created through the c share of the SQL server host. Any other value creates nothing.
         Select Case modCnx
@@ -384,7 +370,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError10
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -392,7 +378,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError11
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -401,7 +387,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError2
+                    Catch ex As Exception
                     End Try
                 End If
                 ' Los estados de cuenta en PDF (Crear_Pdf, Enviar_Email) van a esta carpeta.
@@ -411,7 +397,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -419,7 +405,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError1
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -430,7 +416,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError3
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -438,7 +424,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError4
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -446,7 +432,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError5
+                    Catch ex As Exception
                     End Try
                 End If
                 ' Los estados de cuenta en PDF (Crear_Pdf, Enviar_Email) van a esta carpeta.
@@ -456,7 +442,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError6
+                    Catch ex As Exception
                     End Try
                 End If
 
@@ -464,7 +450,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 If Not (System.IO.Directory.Exists(strPath)) Then
                     Try
                         System.IO.Directory.CreateDirectory(strPath)
-                    Catch sError7
+                    Catch ex As Exception
                     End Try
                 End If
         End Select
