@@ -195,39 +195,37 @@ Partial Public Class frmCxc_ImpReportes
             Case 5
                 Select Case mRep
                     Case 0 'Catalogo de Ciudades
-                        ' This local cyrReporte8 hides the field of the same name inside this
-                        ' branch only. Case 8 still uses the field's cyrEdosCta2 instance.
-                        Dim cyrReporte8 As New cyrCiudades
+                        Dim cyrReporte5 As New cyrCiudades
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte8.SetDataSource(datTabla)
-                            cyrReporte8.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            CrystalReportViewer1.ReportSource = cyrReporte8
+                            cyrReporte5.SetDataSource(datTabla)
+                            cyrReporte5.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            CrystalReportViewer1.ReportSource = cyrReporte5
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Case 1 'Catálogo de CLAVES SAT
-                        Dim cyrReporte8 As New cyrCatSat
+                        Dim cyrReporte5 As New cyrCatSat
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte8.SetDataSource(datTabla)
-                            cyrReporte8.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            CrystalReportViewer1.ReportSource = cyrReporte8
+                            cyrReporte5.SetDataSource(datTabla)
+                            cyrReporte5.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            CrystalReportViewer1.ReportSource = cyrReporte5
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Case 2 'Catalogo Monedas
-                        Dim cyrReporte8 As New cyrCatMon
+                        Dim cyrReporte5 As New cyrCatMon
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte8.SetDataSource(datTabla)
-                            cyrReporte8.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            CrystalReportViewer1.ReportSource = cyrReporte8
+                            cyrReporte5.SetDataSource(datTabla)
+                            cyrReporte5.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            CrystalReportViewer1.ReportSource = cyrReporte5
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -400,29 +398,27 @@ Partial Public Class frmCxc_ImpReportes
             Case 15
                 Select Case mTipRep
                     Case 0 'Auxiliar de Movimientos Cxc Detallado
-                        ' The local cyrReporte14 is a new cyrCdx1 or cyrCdx1e. The field
-                        ' cyrReporte14 (cyrCdx0) is used only by Case 14.
-                        Dim cyrReporte14 As New cyrCdx1
+                        Dim cyrReporte15 As New cyrCdx1
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte14.SetDataSource(datTabla)
-                            cyrReporte14.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            cyrReporte14.SetParameterValue("Filtros", modFiltros)
-                            CrystalReportViewer1.ReportSource = cyrReporte14
+                            cyrReporte15.SetDataSource(datTabla)
+                            cyrReporte15.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            cyrReporte15.SetParameterValue("Filtros", modFiltros)
+                            CrystalReportViewer1.ReportSource = cyrReporte15
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Case 1
-                        Dim cyrReporte14 As New cyrCdx1e
+                        Dim cyrReporte15 As New cyrCdx1e
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte14.SetDataSource(datTabla)
-                            cyrReporte14.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            cyrReporte14.SetParameterValue("Filtros", modFiltros)
-                            CrystalReportViewer1.ReportSource = cyrReporte14
+                            cyrReporte15.SetDataSource(datTabla)
+                            cyrReporte15.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            cyrReporte15.SetParameterValue("Filtros", modFiltros)
+                            CrystalReportViewer1.ReportSource = cyrReporte15
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -617,46 +613,44 @@ Partial Public Class frmCxc_ImpReportes
             Case 25 'Imprime recibos de ingreso del dia    
                 Select Case mintRep
                     Case 0 'Cobranza por dia
-                        ' The local cyrReporte26 hides the cyrIvas field inside Case 25. Case 26
-                        ' still binds the field.
-                        Dim cyrReporte26 As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+                        Dim cyrReporte25 As New CrystalDecisions.CrystalReports.Engine.ReportDocument
                         Try
                             ' The receipt layout is loaded from disk and gets no data source;
                             ' everything it prints comes from the parameters. With modForRec =
                             ' "1", the file is "\Recibo1.rpt" under the same Reps folder as the
                             ' statements.
                             strEdoCta = strPF & strDirZalvirio & strDirCxc & "\Recibo" & modForRec & ".rpt"
-                            cyrReporte26.Load(strEdoCta)
-                            cyrReporte26.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            cyrReporte26.SetParameterValue("Doc", modClaveDoc)
-                            cyrReporte26.SetParameterValue("Num", modClaveNum)
-                            cyrReporte26.SetParameterValue("Cliente", modClaveCli)
-                            cyrReporte26.SetParameterValue("Nombre", modClaveNom)
-                            cyrReporte26.SetParameterValue("Abono", modClaveAbo)
-                            cyrReporte26.SetParameterValue("ImpTexto", modImpTexto)
-                            CrystalReportViewer1.ReportSource = cyrReporte26
+                            cyrReporte25.Load(strEdoCta)
+                            cyrReporte25.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            cyrReporte25.SetParameterValue("Doc", modClaveDoc)
+                            cyrReporte25.SetParameterValue("Num", modClaveNum)
+                            cyrReporte25.SetParameterValue("Cliente", modClaveCli)
+                            cyrReporte25.SetParameterValue("Nombre", modClaveNom)
+                            cyrReporte25.SetParameterValue("Abono", modClaveAbo)
+                            cyrReporte25.SetParameterValue("ImpTexto", modImpTexto)
+                            CrystalReportViewer1.ReportSource = cyrReporte25
                             CrystalReportViewer1.Zoom(1)
                             ' Character 4 of modVecCxc = "1" keeps the receipt on screen. Any
                             ' other value, including a string shorter than 4 characters, prints
                             ' one copy and closes the form.
                             If Mid(modVecCxc, 4, 1) = "1" Then
-                                CrystalReportViewer1.ReportSource = cyrReporte26
+                                CrystalReportViewer1.ReportSource = cyrReporte25
                                 CrystalReportViewer1.Zoom(1)
                             Else
-                                cyrReporte26.PrintToPrinter(1, False, 0, 0)
+                                cyrReporte25.PrintToPrinter(1, False, 0, 0)
                                 Me.Close()
                             End If
                         Catch ex As Exception
                             MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Case 1 'Cobranza por Ejecutivo
-                        Dim cyrReporte26 As New cyrAgentes
+                        Dim cyrReporte25 As New cyrAgentes
                         Try
                             davCdx = modDataView
                             Call Convierte_DataView_en_Tabla()
-                            cyrReporte26.SetDataSource(datTabla)
-                            cyrReporte26.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-                            CrystalReportViewer1.ReportSource = cyrReporte26
+                            cyrReporte25.SetDataSource(datTabla)
+                            cyrReporte25.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                            CrystalReportViewer1.ReportSource = cyrReporte25
                             CrystalReportViewer1.Zoom(1)
                         Catch ex As Exception
                             MessageBox.Show("Error al exhibir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
