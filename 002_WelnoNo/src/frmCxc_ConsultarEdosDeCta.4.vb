@@ -7,8 +7,8 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
 
     Private Sub frmCxc_ConsultarEdosDeCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim SW1 As claseResizeForm
-        Dim SW2 As claseLogoSierra
+        Dim objResize As claseResizeForm
+        Dim objLogo As claseLogoSierra
 
 
         modClaveDoc = ""
@@ -71,23 +71,23 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         End If
         '***********************************************
 
-        SW1 = New claseResizeForm
-        SW1.ResizeForm(Me, mWidht, mHeight)
+        objResize = New claseResizeForm
+        objResize.ResizeForm(Me, mWidht, mHeight)
         mGrd = grdCli
-        SW1.ResizeGrid()
+        objResize.ResizeGrid()
         mGrd = grdCdx
-        SW1.ResizeGrid()
+        objResize.ResizeGrid()
 
         Me.CenterToScreen()
 
-        SW2 = New claseLogoSierra
-        SW2.clase_ExhibeLogo()
+        objLogo = New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         Try
-            PicLogo.Image = SW2.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch ex As Exception
         End Try
         Try
-            Icon = SW2.clase_icon
+            Icon = objLogo.clase_icon
         Catch ex As Exception
         End Try
 

@@ -64,21 +64,21 @@ Public Class frmCxc_ConsultarTipos
     ' Must follow Exhibe_grid because it writes group names into the rows of tabTip.
     Cargar_Grupos()
     Tool_tips()
-        Dim val As New claseResizeForm            'SE AGREGO PARA RESOLUCION DE PANTALLA
-        val.ResizeForm(Me, mWidht, mHeight)    'SE AGREGO PARA RESOLUCION DE PANTALLA
+        Dim objResize As New claseResizeForm            'SE AGREGO PARA RESOLUCION DE PANTALLA
+        objResize.ResizeForm(Me, mWidht, mHeight)    'SE AGREGO PARA RESOLUCION DE PANTALLA
         ' ResizeGrid works on mGrd, so mGrd is assigned first.
         mGrd = grdTip                       'SE AGREGO PARA RESOLUCION DE PANTALLA
-        val.ResizeGrid()                      'SE AGREGO PARA RESOLUCION DE PANTALLA
+        objResize.ResizeGrid()                      'SE AGREGO PARA RESOLUCION DE PANTALLA
         Me.CenterToScreen()                  'SE AGREGO PARA RESOLUCION DE PANTALLA
-        Dim ex As New claseLogoSierra
-        ex.clase_ExhibeLogo()
+        Dim objLogo As New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
     ' If the logo or icon fails to load, the designer image and default icon stay.
     Try
-            PicLogo.Image = ex.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch ex1 As Exception
         End Try
         Try
-            Me.Icon = ex.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch ex1 As Exception
         End Try
     modStrSort = ""

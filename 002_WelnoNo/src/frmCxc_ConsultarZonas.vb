@@ -13,7 +13,7 @@ Public Class frmCxc_ConsultarZonas
 
     Private Sub frmCxc_ConsultarZonas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim obj As claseResizeForm
-        Dim ex As claseLogoSierra
+        Dim objLogo As claseLogoSierra
 
         ' Cleared first so that closing without choosing a row leaves no zone key.
         modClaveZon = ""
@@ -35,17 +35,17 @@ Public Class frmCxc_ConsultarZonas
 
         Me.CenterToScreen()
 
-        ex = New claseLogoSierra
-        ex.clase_ExhibeLogo()
+        objLogo = New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
 
         ' A missing logo or icon is ignored so the form still opens.
         Try
-            PicLogo.Image = ex.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch de As Exception
         End Try
 
         Try
-            Me.Icon = ex.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch dw As Exception
         End Try
 

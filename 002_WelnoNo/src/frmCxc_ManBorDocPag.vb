@@ -75,18 +75,18 @@ Public Class frmCxc_ManBorDocPag
         intMax = 1
         Parametros_ProgressBar()
         lblFinProceso.Text = ""
-        Dim i As New claseResizeForm
-        i.ResizeForm(Me, mWidht, mHeight)
+        Dim objResize As New claseResizeForm
+        objResize.ResizeForm(Me, mWidht, mHeight)
         Me.CenterToScreen()
-        Dim j As New claseLogoSierra
-        j.clase_ExhibeLogo()
+        Dim objLogo As New claseLogoSierra
+        objLogo.clase_ExhibeLogo()
         Try
-            PicLogo.Image = j.clase_picLogo1c
+            PicLogo.Image = objLogo.clase_picLogo1c
         Catch Ex As Exception
 
         End Try
         Try
-            Me.Icon = j.clase_icon
+            Me.Icon = objLogo.clase_icon
         Catch Ex As Exception
 
         End Try

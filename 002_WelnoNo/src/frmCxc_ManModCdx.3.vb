@@ -41,14 +41,14 @@ Partial Public Class frmCxc_ManModCdx
         InsertarToolStripButton.Enabled = False
 
         'Ajusta los componentes en tiempo de ejecucion:  
-        Dim mFrm As New claseResizeForm
-        mFrm.ResizeForm(Me, mWidht, mHeight)
+        Dim objResize As New claseResizeForm
+        objResize.ResizeForm(Me, mWidht, mHeight)
         ' ResizeGrid takes no argument, so mGrd is set just before each call to choose the grid it
         ' resizes.
         mGrd = grdDoc
-        mFrm.ResizeGrid()
+        objResize.ResizeGrid()
         mGrd = grdCdx2
-        mFrm.ResizeGrid()
+        objResize.ResizeGrid()
         CenterToScreen()
 
         Dim oLogo As New claseLogoSierra

@@ -82,8 +82,8 @@ Public Class frmCxc_TraerVtaPorFecha
         ' Creates the TrfCnr folders and copies helper tools into Transf before any transfer runs.
         Call Validar_CarpetaTrf()
 
-        Dim mVtaTickets As New claseResizeForm
-        mVtaTickets.ResizeForm(Me, mWidht, mHeight)
+        Dim objResize As New claseResizeForm
+        objResize.ResizeForm(Me, mWidht, mHeight)
         Me.CenterToScreen()
 
         Dim ObjLogo As New claseLogoSierra
