@@ -359,7 +359,6 @@ errores:
                 ' sets "0" so a cleared reference falls into this filter.
                 davDoc.RowFilter = "(NOT aRef > " & PreparaStr(0) & ")"
         End Select
-        davDoc = davDoc
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

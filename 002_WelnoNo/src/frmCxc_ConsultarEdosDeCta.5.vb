@@ -187,7 +187,6 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
             ' full balance. The two sums below cover every vwCdx row with that aCve, not just the
             ' rows inside the date range.
             If chkVen.Checked = True AndAlso modDecVenc > 0 Then
-                modDecVenc = modDecVenc
                 For intCdx = 0 To davCdx.Count - 1
                     ' The cursor is moved to each row because the reads below index by
                     ' CurrentRowIndex, which must equal intCdx.

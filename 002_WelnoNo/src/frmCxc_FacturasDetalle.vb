@@ -217,9 +217,6 @@ Public Class frmCxc_FacturasDetalle
             Catch exc0 As Exception
                 strLocEveX = ""
             End Try
-            If strLocEveX = "8" Then
-                strLocEveX = strLocEveX
-            End If
 
             Try
                 datFecTkt = CType(davCdx(intI).Item("aFecTkt"), Date)

@@ -382,7 +382,6 @@ Partial Public Class frmCxc_MovimientosMult
             ' instalments share one number and differ only by suffix.
             txtDoc.Text = txtDocA.Text
             txtDoc.Enabled = False
-            lblCli.Text.Trim
             txtImpA.Focus()
 #End Region
 
