@@ -376,7 +376,7 @@ Public Class frmCxc_ConsultarCdx
         strSum = "SELECT SUM(aDeb) FROM vwCdx "
         cmdSum = New SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim dObj As Object = CType(cmdSum.ExecuteScalar(), Object)
+            Dim dObj As Object = cmdSum.ExecuteScalar()
             If IsDBNull(dObj) Then
                 decCar = 0
             Else
@@ -388,7 +388,7 @@ Public Class frmCxc_ConsultarCdx
         strSum = "SELECT SUM(aHab) FROM vwCdx "
         cmdSum = New SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim dObj As Object = CType(cmdSum.ExecuteScalar(), Object)
+            Dim dObj As Object = cmdSum.ExecuteScalar()
             If IsDBNull(dObj) Then
                 decAbo = 0
             Else
@@ -402,7 +402,7 @@ Public Class frmCxc_ConsultarCdx
         strSum = "SELECT COUNT(aDoc) FROM vwDoc "
         cmdSum = New SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim dObj As Object = CType(cmdSum.ExecuteScalar(), Object)
+            Dim dObj As Object = cmdSum.ExecuteScalar()
             If IsDBNull(dObj) Then
                 decCar = 0
             Else
@@ -415,7 +415,7 @@ Public Class frmCxc_ConsultarCdx
         strSum = "SELECT COUNT(aCve) FROM vwCdx"
         cmdSum = New SqlCommand(strSum, cnnBDCxcSal)
         Try
-            Dim dObj As Object = CType(cmdSum.ExecuteScalar(), Object)
+            Dim dObj As Object = cmdSum.ExecuteScalar()
             If IsDBNull(dObj) Then
                 decCar = 0
             Else
@@ -430,7 +430,7 @@ Public Class frmCxc_ConsultarCdx
         strSum = "SELECT COUNT(aCve) FROM vwCli "
         cmdSum = New SqlCommand(strSum, cnnBDOpe)
         Try
-            Dim dObj As Object = CType(cmdSum.ExecuteScalar(), Object)
+            Dim dObj As Object = cmdSum.ExecuteScalar()
             If IsDBNull(dObj) Then
                 intCli = 0
             Else
@@ -461,7 +461,7 @@ Public Class frmCxc_ConsultarCdx
             If darGpo.HasRows Then
                 If darGpo.Read Then
                     Try
-                        Me.lblGpo.Text = CStr(darGpo.GetString(1)).Trim
+                        Me.lblGpo.Text = darGpo.GetString(1).Trim
                         bolExisteGpo = True
                     Catch ex As Exception
                         Me.lblGpo.Text = ""
@@ -657,7 +657,7 @@ Public Class frmCxc_ConsultarCdx
             If darCli.HasRows Then
                 If darCli.Read Then
                     Try
-                        strNomCli = CStr(darCli.GetString(2)).Trim
+                        strNomCli = darCli.GetString(2).Trim
                     Catch ex As Exception
                         strNomCli = ""
                     End Try
@@ -709,8 +709,8 @@ Public Class frmCxc_ConsultarCdx
         Next intI
         If Me.davDoc.Count > 0 Then : decTotSal = decTotDeb - decTotHab
             decTotSal = decTotDeb - decTotHab : Me.lblMov.Text = Format(Me.davDoc.Count, "##0")
-            Me.lblCar.Text = Format(CDec(decTotDeb), "#,##0.00") : Me.lblAbo.Text = Format(CDec(decTotHab), "#,##0.00")
-            Me.lblSal.Text = Format(CDec(decTotSal), "#,##0.00")
+            Me.lblCar.Text = Format(decTotDeb, "#,##0.00") : Me.lblAbo.Text = Format(decTotHab, "#,##0.00")
+            Me.lblSal.Text = Format(decTotSal, "#,##0.00")
         End If
     End Sub
     ''' <summary>

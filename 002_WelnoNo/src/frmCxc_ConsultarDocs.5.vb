@@ -59,7 +59,7 @@ Partial Public Class frmCxc_ConsultarDocs
             End Try
 
             ' For example, a charge of 1,000.00 with 400.00 paid gives a balance of 600.00.
-            decSal = CDec(decCar) - CDec(decAbo)
+            decSal = decCar - decAbo
             davDoc(intI).Item("aAbo") = decAbo
             davDoc(intI).Item("aSal") = decSal
 

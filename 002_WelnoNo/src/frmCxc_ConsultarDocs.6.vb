@@ -139,7 +139,7 @@ Partial Public Class frmCxc_ConsultarDocs
             Else
                 ' The end date found above is always replaced: it becomes today in the working
                 ' year modAno, otherwise 31 December of modAno.
-                dtpFechaFin.Value = CDate(DateSerial(modAno, "12", "31"))
+                dtpFechaFin.Value = DateSerial(modAno, "12", "31")
             End If
             ' Both pickers are limited to the same range; any failure in this block is swallowed
             ' and leaves the pickers partly set.

@@ -506,7 +506,7 @@ Sig_TotEnt:
 
     Private Sub ReferenciaToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferenciaToolStripButton2.Click
         ' Visibility is keyed on GroupBox11 alone, and Panel1 is always set to match it.
-        Select Case CType(GroupBox11.Visible, Boolean)
+        Select Case GroupBox11.Visible
             Case False
                 GroupBox11.Visible = True
 

@@ -60,7 +60,7 @@ Public Class frmCxc_ConsultarSaldos
             Leer_Gpo()
         End If
         If Val(modClaveCli) > 0 Then
-            txtCli.Text = StrDup(5 - Len(CStr(modClaveCli).Trim), "0") & CStr(modClaveCli).Trim
+            txtCli.Text = StrDup(5 - Len(modClaveCli.Trim), "0") & modClaveCli.Trim
             Leer_Cli()
         End If
         Calcular_Saldos()
@@ -412,10 +412,10 @@ Public Class frmCxc_ConsultarSaldos
         modStaRep = 0
         Dim frmNew_Consulta_clientes As New frmCxc_ConsultaClientes
         frmNew_Consulta_clientes.ShowDialog()
-        If modClaveCli Is Nothing OrElse CStr(modClaveCli).Trim = "" Then
+        If modClaveCli Is Nothing OrElse modClaveCli.Trim = "" Then
             txtCli.Focus()
         Else
-            txtCli.Text = CStr(modClaveCli).Trim
+            txtCli.Text = modClaveCli.Trim
         End If
     End Sub
 

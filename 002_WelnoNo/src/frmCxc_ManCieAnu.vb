@@ -591,13 +591,13 @@ Public Class frmCxc_ManCieAnu
                 Case 1
                     ' A paid document is removed from CxcDoc together with all its movements in
                     ' CxcCdx, matched by key.
-                    strCxc = "DELETE FROM CxcDoc WHERE CxcDoc_Cve = " & PreparaStr(CStr(strClave))
+                    strCxc = "DELETE FROM CxcDoc WHERE CxcDoc_Cve = " & PreparaStr(strClave)
 
                     dapCxc.DeleteCommand = New SqlCommand(strCxc, cnnBDCxc)
                     strDatos = strCxc
                     Actualiza_Datos2()
 
-                    strCxc = "DELETE FROM CxcCdx WHERE CxcCdx_Cve = " & PreparaStr(CStr(strClave))
+                    strCxc = "DELETE FROM CxcCdx WHERE CxcCdx_Cve = " & PreparaStr(strClave)
                     dapCxc.DeleteCommand = New SqlCommand(strCxc, cnnBDCxc)
                     strDatos = strCxc
                     Actualiza_Datos2()

@@ -496,9 +496,9 @@ Partial Public Class frmCxc_ManModCdx
             cmdPol = New SqlCommand(strPol, cnnBDCxcPol)
             ' The command and the adapter's select command are separate SqlCommand objects, so
             ' each needs its own parameter. Only cmdPol is executed.
-            cmdPol.Parameters.AddWithValue("@Doc", CStr(strClave) & "")
+            cmdPol.Parameters.AddWithValue("@Doc", strClave & "")
             dapPol.SelectCommand = New SqlClient.SqlCommand(strPol, cnnBDCxcPol)
-            dapPol.SelectCommand.Parameters.AddWithValue("@Doc", CStr(strClave) & "")
+            dapPol.SelectCommand.Parameters.AddWithValue("@Doc", strClave & "")
             darPol = cmdPol.ExecuteReader
             If darPol.HasRows Then
                 If darPol.Read() Then

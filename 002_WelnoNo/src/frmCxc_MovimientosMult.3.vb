@@ -143,13 +143,13 @@ Partial Public Class frmCxc_MovimientosMult
                     ' month's last day, so 31 January gives 28 or 29 February and then 31 March;
                     ' the shortened day does not carry forward.
                     datTem = datVen.AddMonths(intDoc - 1)
-                    strFechaG2 = Format(CDate(datTem.Date), "yyyyMMdd").ToString 'Formatea la fecha para guardarlo
+                    strFechaG2 = Format(datTem.Date, "yyyyMMdd").ToString 'Formatea la fecha para guardarlo
                 Else
                     ' The first instalment falls one full step after dtpVen, not on it. With 30
                     ' days and dtpVen on 1 March, instalments fall on 31 March, 30 April and so
                     ' on.
                     datTem = datVen.AddDays(intDoc * cmbDias.SelectedItem)
-                    strFechaG2 = Format(CDate(datTem.Date), "yyyyMMdd").ToString 'Formatea la fecha para guardarlo
+                    strFechaG2 = Format(datTem.Date, "yyyyMMdd").ToString 'Formatea la fecha para guardarlo
                 End If
 
                 Grabar_Doc()
