@@ -360,7 +360,7 @@ Partial Public Class frmCxc_ConsultarDocs
                 cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
                 cnnBDOpeCli.Open()
                 strCli = "SELECT * FROM OpeCli " & _
-                         "WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text.ToString())
+                         "WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text)
                 Leer_Cli()
                 cnnBDOpeCli.Close()
 

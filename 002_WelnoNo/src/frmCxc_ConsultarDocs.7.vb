@@ -58,7 +58,7 @@ Partial Public Class frmCxc_ConsultarDocs
                     cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
                     cnnBDOpeCli.Open()
 
-                    strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text.ToString)
+                    strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text)
                     strCveCli = txtCli.Text
                     Leer_Cli()
 

@@ -294,7 +294,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
             intDias = 0
             mCli = ""
             mEmp = ""
-            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text.ToString)
+            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text)
             cmdCli = New SqlCommand(strCli, cnnBDOpeCli)
 
             dapCli.SelectCommand = New SqlCommand(strCli, cnnBDOpeCli)

@@ -389,7 +389,7 @@ Partial Public Class frmCxc_ManBorCdx
             intDias = 0
             cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCli.Open()
-            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text.ToString)
+            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text)
             cmdCli = New SqlCommand(strCli, cnnBDOpeCli)
             dapCli.SelectCommand = New SqlCommand(strCli, cnnBDOpeCli)
 

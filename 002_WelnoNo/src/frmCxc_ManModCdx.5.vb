@@ -14,7 +14,7 @@ Partial Public Class frmCxc_ManModCdx
             cnnBDOpeCli.Open()
             ' A blank key becomes the unquoted literal NULL. "= NULL" matches no row, so
             ' bolExisteCli stays False.
-            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " + PreparaStr(txtCli.Text.ToString)
+            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " + PreparaStr(txtCli.Text)
             cmdCli = New SqlCommand(strCli, cnnBDOpeCli)
             dapCli.SelectCommand = New SqlClient.SqlCommand(strCli, cnnBDOpeCli)
             darCli = cmdCli.ExecuteReader

@@ -96,7 +96,7 @@ Partial Public Class frmCxc_MovimientosMult
             intDias = 0
             cnnBDOpeCli.ConnectionString = modstrcnnBDOpe
             cnnBDOpeCli.Open()
-            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text.ToString)
+            strCli = "SELECT * FROM OpeCli WHERE OpeCli_Cve = " & PreparaStr(txtCli.Text)
             cmdCli = New SqlCommand(strCli, cnnBDOpeCli)
             dapCli.SelectCommand = New SqlCommand(strCli, cnnBDOpeCli)
             darCli = cmdCli.ExecuteReader
@@ -175,7 +175,7 @@ Partial Public Class frmCxc_MovimientosMult
             bolExisteTip = False
             cnnBDCxcTip.ConnectionString = modstrcnnBDCxc
             cnnBDCxcTip.Open()
-            strTip = "SELECT * FROM CxcTip WHERE CxcTip_Tip = " & PreparaStr(txtTip.Text.ToString)
+            strTip = "SELECT * FROM CxcTip WHERE CxcTip_Tip = " & PreparaStr(txtTip.Text)
             cmdTip = New SqlCommand(strTip, cnnBDCxcTip)
             dapTip.SelectCommand = New SqlCommand(strTip, cnnBDCxcTip)
             darTip = cmdTip.ExecuteReader
