@@ -664,7 +664,7 @@ Public Class frmCxc_FacturasDetalle
     ''' </summary>
     Private Sub Calcula_totales()
         Inicializa_tot()
-        intJ = Val(davCdx.Count.ToString)
+        intJ = davCdx.Count
         If datCdx.Rows.Count > 0 Then
 
             Try

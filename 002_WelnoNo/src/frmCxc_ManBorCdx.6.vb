@@ -91,7 +91,7 @@ Partial Public Class frmCxc_ManBorCdx
     Private Sub Calcula_total2()
         decDebe = 0
         decHaber = 0
-        intReg = CInt(davCdx2.Count.ToString)
+        intReg = davCdx2.Count
         grdCdx2.CurrentRowIndex = 0
         ' Each pass reads the row at the grid's current index and then moves the index to intI, so
         ' pass 1 reads row 0 and pass n reads row n-1. An empty view skips the loop and leaves

@@ -240,7 +240,7 @@ Partial Public Class frmCxc_ManModCdx
     End Sub
     Private Sub Calcula_total2()
         decDebe = 0 : decHaber = 0
-        intReg = davCdx2.Count.ToString
+        intReg = davCdx2.Count
         grdCdx2.CurrentRowIndex = 0
         ' intReg is the row count. When the loop ends the cursor sits one past the last row, and
         ' the final line moves it back onto the last row.
