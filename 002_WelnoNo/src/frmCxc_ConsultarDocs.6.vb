@@ -105,8 +105,6 @@ Partial Public Class frmCxc_ConsultarDocs
     End Function
 
     Private Sub Limite_Fechas()
-        Dim dt1 As Date
-        Dim dt2 As Date
         '*** Obtiene el rango de fechas
         Try
             cnnBDCxcFec.ConnectionString = modstrcnnBDCxc

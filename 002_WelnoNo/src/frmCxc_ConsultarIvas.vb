@@ -169,9 +169,7 @@ Public Class frmCxc_ConsultarIvas
 
         Catch ex As System.Exception
             'error
-            Dim strError As String
-            strError = ex.Message.ToString
-            System.Windows.Forms.MessageBox.Show(strError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' termina la ejecución
             Exit Sub
         Finally

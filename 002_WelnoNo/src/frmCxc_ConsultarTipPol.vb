@@ -19,11 +19,8 @@ Public Class frmCxc_ConsultarTipPol
         ' Cleared first so that closing without a choice hands back an empty key.
         modClaveTipPol = ""
 
-        Dim strRetorno As String
         ' Returns "" when the connection opens, otherwise the error text.
-        strRetorno = PruebaConexion_BDCnt()
-
-        If strRetorno <> "" Then
+        If PruebaConexion_BDCnt() <> "" Then
             MessageBox.Show("Interfase a Contabilidad Inactivada." & Chr(13) & modstrBDCnt & " sin conexión.", "Consulta no autorizada...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Exit right after Close so the grid is never loaded without a connection.
             Me.Close()

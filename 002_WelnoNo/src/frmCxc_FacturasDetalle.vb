@@ -138,10 +138,8 @@ Public Class frmCxc_FacturasDetalle
             cmbStaFac.SelectedIndex = 1
             cmbStaFac.Enabled = False
         End If
-        Dim strWork As String
         ' Character 49 of mVecRfc decides whether the event option is shown.
-        strWork = Mid(mVecRfc, 49, 1)
-        If strWork = "1" Then
+        If Mid(mVecRfc, 49, 1) = "1" Then
             chkEve.Visible = True
         Else
             chkEve.Visible = False
@@ -1120,9 +1118,7 @@ Public Class frmCxc_FacturasDetalle
         Cursor.Current = Cursors.WaitCursor
         Inicializar_campos()
         Procesa_grid()
-        Dim strWork As String
-        strWork = Mid(mVecRfc, 49, 1)
-        If strWork = "1" Then
+        If Mid(mVecRfc, 49, 1) = "1" Then
             chkEve.Visible = True
         Else
             chkEve.Visible = False

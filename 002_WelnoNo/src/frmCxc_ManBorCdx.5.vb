@@ -634,10 +634,7 @@ Partial Public Class frmCxc_ManBorCdx
         'Interface con el modulo de contabilidad
 
         'Verifica la conexión a la BD de Contabilidad
-        Dim strValConexCnt As String
-        strValConexCnt = PruebaConexion_BDCnt("", "", "")
-
-        If strValConexCnt <> "" Then
+        If PruebaConexion_BDCnt("", "", "") <> "" Then
             'BDCnt no conectada
             lblMsgBD.ForeColor = Color.Red
             lblMsgBD.Text = "Interfase a Contabilidad Inactivada.  " & modstrBDCnt & " sin conexión."

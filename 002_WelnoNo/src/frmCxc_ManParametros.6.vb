@@ -212,9 +212,6 @@ Partial Public Class frmCxc_ManParametros
     End Sub
 
     Private Sub chkIntCnt_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIntCnt.CheckedChanged
-        Dim k As Boolean
-
-        k = chkIntCnt.Checked
     End Sub
 
     Private Sub txtGpo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGpo.TextChanged

@@ -11,10 +11,8 @@ Partial Class frmCxc_ManParametros
     ''' here because KeyPress swallows them.
     ''' </summary>
     Private Sub txtCc4y_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4y.KeyDown
-        Dim intAux As Integer
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            intAux = Len(txtCc4y.Text)
-            Select Case intAux
+            Select Case Len(txtCc4y.Text)
                 ' The fourth segment is empty, so the account ends at the third level. It is
                 ' refused if it still has subaccounts, because only last-level accounts may take
                 ' entries.

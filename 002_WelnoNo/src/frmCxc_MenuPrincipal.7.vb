@@ -165,7 +165,6 @@ Partial Public Class frmCxc_MenuPrincipal
     ''' 14 values must follow the table's column order.
     ''' </summary>
     Private Sub Grabar_Doc()
-        Dim Mensaje As String
         Dim ex As Exception
         Try
             'para insertar un nuevo registro
@@ -195,14 +194,12 @@ Partial Public Class frmCxc_MenuPrincipal
                 ' command are reported by the outer Catch.
                 dapDoc.InsertCommand.ExecuteNonQuery()
             Catch ex
-                Mensaje = "Error al actualizar datos:" + (Err.Number).ToString + " " + Err.Description
-                MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Error al actualizar datos:" + (Err.Number).ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapDoc.InsertCommand.Dispose()
             End Try
         Catch ex
-            Mensaje = ex.Message.ToString
-            MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapDoc.Dispose()
         End Try
@@ -212,7 +209,6 @@ Partial Public Class frmCxc_MenuPrincipal
     ''' complete statement that needs none.
     ''' </summary>
     Private Sub Actualiza_datosCxc()
-        Dim strMsg As String
         Dim ex As Exception
 
         Try
@@ -223,8 +219,7 @@ Partial Public Class frmCxc_MenuPrincipal
 
 
         Catch ex
-            strMsg = "Error al actualizar datos:" + (Err.Number).ToString + " " + Err.Description
-            MessageBox.Show(strMsg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error al actualizar datos:" + (Err.Number).ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
@@ -234,7 +229,6 @@ Partial Public Class frmCxc_MenuPrincipal
     ''' cnnBDDoc, which must be open at the time of the call.
     ''' </summary>
     Private Sub Verificar_Doc()
-        Dim Mensaje As String
         Dim ex As Exception
 
         Try
@@ -250,8 +244,7 @@ Partial Public Class frmCxc_MenuPrincipal
             End If
         Catch ex
             'en caso de haber error, se desplegara el mensaje de error generado por el sistema.
-            Mensaje = ex.Message.ToString
-            MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             darDoc.Close()
@@ -264,7 +257,6 @@ Partial Public Class frmCxc_MenuPrincipal
     ''' </summary>
     Private Sub Leer_Cli()
         Dim ex As Exception
-        Dim Mensaje As String
 
         Try
             bolExiste = False
@@ -301,8 +293,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 End If
             End If
         Catch ex
-            Mensaje = ex.Message.ToString
-            MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             darCli.Close()
@@ -314,7 +305,6 @@ Partial Public Class frmCxc_MenuPrincipal
     ''' </summary>
     Private Sub Leer_Tip()
         Dim ex As Exception
-        Dim Mensaje As String
         Try
 
             strCveTip = "001"
@@ -336,8 +326,7 @@ Partial Public Class frmCxc_MenuPrincipal
                 End If
             End If
         Catch ex
-            Mensaje = ex.Message.ToString
-            MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             darTip.Close()
@@ -420,7 +409,6 @@ Partial Public Class frmCxc_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
     Private Sub CalculadoraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculadoraToolStripMenuItem.Click
-        Dim Mensaje As String
         Dim ex As Exception
 
         ' The calculator path is built from strPF and strDirZalvirio. A failed start is shown to the
@@ -429,8 +417,7 @@ Partial Public Class frmCxc_MenuPrincipal
         Try
             Process.Start(strPathCalc)
         Catch ex
-            Mensaje = ex.Message.ToString
-            MessageBox.Show(Mensaje, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub ManualDeoperaciónToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualDeoperaciónToolStripMenuItem.Click

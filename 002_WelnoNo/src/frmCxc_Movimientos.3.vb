@@ -17,12 +17,10 @@ Partial Public Class frmCxc_Movimientos
             strPf = System.Environment.GetEnvironmentVariable("programfiles")
         End If
 
-        Dim i As Int32 = 2
-
         Call Msg_Error()
         ' Pads the current month to two digits, e.g. 3 becomes "03". The second line leaves a
         ' two-digit value unchanged.
-        modMesOpe = StrDup(i - Len(Month(Today).ToString.Trim()), "0") & Month(Today).ToString.Trim
+        modMesOpe = StrDup(2 - Len(Month(Today).ToString.Trim()), "0") & Month(Today).ToString.Trim
         modMesOpe = StrDup(2 - Len(modMesOpe.Trim()), "0") & modMesOpe.Trim
 
         Call Nombre_Mes()
