@@ -708,7 +708,7 @@ Public Class frmCxc_ConsultarCdx
             Me.grdDoc.UnSelect(intI)
         Next intI
         If Me.davDoc.Count > 0 Then : decTotSal = decTotDeb - decTotHab
-            decTotSal = decTotDeb - decTotHab : Me.lblMov.Text = Format(Me.davDoc.Count, "##0")
+            Me.lblMov.Text = Format(Me.davDoc.Count, "##0")
             Me.lblCar.Text = Format(decTotDeb, "#,##0.00") : Me.lblAbo.Text = Format(decTotHab, "#,##0.00")
             Me.lblSal.Text = Format(decTotSal, "#,##0.00")
         End If

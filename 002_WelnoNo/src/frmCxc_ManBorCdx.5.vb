@@ -372,7 +372,6 @@ Partial Public Class frmCxc_ManBorCdx
         modClaveNum = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNum").ToString.Trim
         modClaveCli = davDoc.Item(grdDoc.CurrentRowIndex).Item("aCli").ToString.Trim
         modClaveNom = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNom").ToString.Trim
-        modClaveNum = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNum").ToString.Trim
         modClaveAbo = davDoc.Item(grdDoc.CurrentRowIndex).Item("aHab")
 
     End Sub
@@ -517,7 +516,6 @@ Partial Public Class frmCxc_ManBorCdx
         Next
 
         If davDoc.Count > 0 Then
-            decTotSal = decTotDeb - decTotHab
             decTotSal = decTotDeb - decTotHab
             lblDocs.Text = Format(davDoc.Count, "##0")
             lblCar.Text = Format(decTotDeb, "#,##0.00")

@@ -437,7 +437,6 @@ Partial Public Class frmCxc_ManModCdx
         modClaveNum = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNum").ToString.Trim
         modClaveCli = davDoc.Item(grdDoc.CurrentRowIndex).Item("aCli").ToString.Trim
         modClaveNom = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNom").ToString.Trim
-        modClaveNum = davDoc.Item(grdDoc.CurrentRowIndex).Item("aNum").ToString.Trim
         modClaveAbo = davDoc.Item(grdDoc.CurrentRowIndex).Item("aHab")
     End Sub
     Private Sub Tool_tips()

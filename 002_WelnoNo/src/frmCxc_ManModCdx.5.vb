@@ -145,7 +145,6 @@ Partial Public Class frmCxc_ManModCdx
         If davDoc.Count > 0 Then
             ' The balance is charges minus credits. An empty result shows zero figures.
             decTotSal = decTotDeb - decTotHab
-            decTotSal = decTotDeb - decTotHab
             lblDocs.Text = Format(davDoc.Count, "##0")
             lblCar.Text = Format(decTotDeb, "#,##0.00")
             lblAbo.Text = Format(decTotHab, "#,##0.00")
