@@ -480,7 +480,7 @@ Partial Public Class frmCxc_ManParametros
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub btnLoc_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoc.Click
+    Private Sub btnLoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoc.Click
         modStaRep = 0
         Dim frmA As New frmCxc_ConsultaLoc
         frmA.ShowDialog()

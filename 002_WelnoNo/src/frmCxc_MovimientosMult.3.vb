@@ -500,7 +500,7 @@ Partial Public Class frmCxc_MovimientosMult
 		txtDias.Focus()
 	End Sub
 
-    Private Sub txtDias_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDias.KeyDown
+    Private Sub txtDias_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDias.KeyDown
 		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
 			Try
 				intDias = CInt(txtDias.Text)
@@ -515,7 +515,7 @@ Partial Public Class frmCxc_MovimientosMult
         End If
     End Sub
 
-    Private Sub txtDias_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDias.KeyPress
+    Private Sub txtDias_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDias.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
@@ -525,7 +525,7 @@ Partial Public Class frmCxc_MovimientosMult
         End If
     End Sub
 
-    Private Sub txtDias_KeyUp1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDias.KeyUp
+    Private Sub txtDias_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDias.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtImpA.Focus()
         End If
