@@ -228,8 +228,8 @@ Public Class frmCxc_ConsultarIvas
             ' order.
             modDataView = davIva
 
-            Dim frmCxc_ImpReportes As New frmCxc_ImpReportes
-            frmCxc_ImpReportes.ShowDialog()
+            Dim frmImpReportes As New frmCxc_ImpReportes
+            frmImpReportes.ShowDialog()
 
             ' The security entry is written only after the report dialog closes. If anything
             ' before it throws, no entry is written and the error is swallowed.

@@ -221,8 +221,8 @@ Partial Public Class frmCxc_ManBorCdx
 
 #Region "   Consulta de documentos "
     Private Sub mnuConDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConDoc.Click
-        Dim FConClie As New frmCxc_ConsultarDocs
-        FConClie.ShowDialog()
+        Dim FConDoc As New frmCxc_ConsultarDocs
+        FConDoc.ShowDialog()
         ' An empty modClaveDoc means the document search was closed without a selection.
         If Len(modClaveDoc) <> 0 Then
             txtDoc.Text = modClaveDoc
