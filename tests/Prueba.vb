@@ -33,11 +33,11 @@ Public Module Prueba
         Return "Data Source=" & Servidor() & ";User ID=sa;Password=" & Password() & ";Initial Catalog=" & strBD & ";POOLING=FALSE"
     End Function
 
-    ''' <summary>Crea de nuevo la base strBD con uno de los scripts de 002_WelnoNo/sql.</summary>
+    ''' <summary>Crea de nuevo la base strBD con uno de los scripts de WelnoNo/sql.</summary>
     Public Sub CrearBase(ByVal strBD As String, ByVal strScript As String)
         Dim strDll As String = """" & If(Environment.GetEnvironmentVariable("SQLSERVER_DLL"), Path.Combine(Raiz(), "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")) & """"
         Correr("dotnet", strDll & " drop " & strBD)
-        Correr("dotnet", strDll & " apply " & strBD & " """ & Path.Combine(Raiz(), "002_WelnoNo", "sql", strScript) & """")
+        Correr("dotnet", strDll & " apply " & strBD & " """ & Path.Combine(Raiz(), "WelnoNo", "sql", strScript) & """")
     End Sub
 
     Private Sub Correr(ByVal strPrograma As String, ByVal strArgumentos As String)
@@ -66,7 +66,7 @@ Public Module Prueba
     ''' </summary>
     Public Sub CrearBases()
         If Not bolBasesCreadas Then
-            Correr("bash", """" & Path.Combine(Raiz(), "002_WelnoNo", "sql", "crear-bases.sh") & """ " & Licencia & " " & Ano)
+            Correr("bash", """" & Path.Combine(Raiz(), "WelnoNo", "sql", "crear-bases.sh") & """ " & Licencia & " " & Ano)
             Call New dllActualizaBDCxc.claActBDCxc().AutVerCxc(Cadena("BDCxc"))
             dtParametros = Tabla("BDCxc", "SELECT * FROM CxcPrm")
             bolBasesCreadas = True

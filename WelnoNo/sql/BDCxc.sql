@@ -1,6 +1,6 @@
 -- BDCxc_<lic>_<year>: the receivables database (connection modstrcnnBDCxc). Applied to an
 -- existing database (no CREATE DATABASE / USE).
--- The tables stand as they were BEFORE the updater library (001_dllActualizaBDCxc,
+-- The tables stand as they were BEFORE the updater library (dllActualizaBDCxc,
 -- claActBDCxc.AutVerCxc) runs: its twelve blocks add CxcDoc_Erp and CxcDoc_Ref, CxcCdx_Fol,
 -- CxcPrm columns 18-39, the tables CxcLoc, CxcCre, CxcCob, the views vwDoc, vwCdx, vwLoc,
 -- vwCre, vwCob, and widen CxcDoc_Nom, CxcCdx_Nom and CxcCdx_Des. The program's start adds
