@@ -186,7 +186,8 @@ Public Class MantenimientoTests
 
     ''' <summary>
     ''' Borrar documentos pagados del ano anterior: se va solo el pagado por completo (con sus movimientos); quedan
-    ''' el que tiene saldo, el que se termino de pagar este ano y el de este ano, fuera del rango.
+    ''' el que tiene saldo, el que se termino de pagar este ano, el pagado del dia siguiente al final del rango y
+    ''' el de este ano, fuera del rango.
     ''' </summary>
     <Fact>
     Public Sub Borrar_documentos_pagados_quita_solo_los_pagados_por_completo()
@@ -200,9 +201,11 @@ Public Class MantenimientoTests
             PonerPago("00000003", New Date(2026, 1, 10), 100D, "")
             PonerCargo("00000004", New Date(2026, 2, 3), 100D, "")
             PonerPago("00000004", New Date(2026, 2, 10), 100D, "")
+            PonerCargo("00000005", New Date(2025, 7, 1), 100D, "")
+            PonerPago("00000005", New Date(2025, 7, 2), 100D, "")
             v.Manejador = EnForma(Of frmCxc_ManBorDocPag)(v, Sub(f)
                                                                  f.dtpFecha1.Value = New Date(2025, 2, 3)
-                                                                 f.dtpFecha2.Value = New Date(2025, 12, 31)
+                                                                 f.dtpFecha2.Value = New Date(2025, 6, 30)
                                                                  f.IniciarToolStripButton.PerformClick()
                                                                  Do While f.Bw1.IsBusy
                                                                      Application.DoEvents()
@@ -211,12 +214,13 @@ Public Class MantenimientoTests
             frm.BorrarDocumentosPagadosToolStripMenuItem.PerformClick()
             Assert.Contains("Fueron borrados 1 documentos.", v.Todo())
             Dim dt As DataTable = Prueba.Tabla("BDCxc", "SELECT CxcDoc_Doc FROM CxcDoc ORDER BY CxcDoc_Doc")
-            Assert.Equal(3, dt.Rows.Count)
+            Assert.Equal(4, dt.Rows.Count)
             Assert.Equal("00000002", CStr(dt.Rows(0)(0)).Trim)
             Assert.Equal("00000003", CStr(dt.Rows(1)(0)).Trim)
             Assert.Equal("00000004", CStr(dt.Rows(2)(0)).Trim)
+            Assert.Equal("00000005", CStr(dt.Rows(3)(0)).Trim)
             Assert.Equal(0, CInt(Prueba.Escalar("BDCxc", "SELECT COUNT(*) FROM CxcCdx WHERE CxcCdx_Doc = '00000001'")))
-            Assert.Equal(6, CInt(Prueba.Escalar("BDCxc", "SELECT COUNT(*) FROM CxcCdx")))
+            Assert.Equal(8, CInt(Prueba.Escalar("BDCxc", "SELECT COUNT(*) FROM CxcCdx")))
             frm.Dispose()
         End Using
     End Sub

@@ -167,23 +167,27 @@ Public Class frmCxc_ManBorDocPag
                     ' below asks whether the document has any movement in modAno; the picked range
                     ' is not reapplied after Cargar_Docs.
                     strFilFecha = "(YEAR(aFec) = " + PreparaStr(modAno) + ")"
+                    bolError = False
                     Cargar_Cdx()
                     ' A document is deleted only when it is fully paid and has no current-year
-                    ' movement, which matches the confirmation note shown before starting.
-                    If davCdx.Count = 0 Then
+                    ' movement, which matches the confirmation note shown before starting. A failed
+                    ' lookup keeps it.
+                    If davCdx.Count = 0 AndAlso Not bolError Then
                         ' Borra encabezado del documento
                         strCxc = "DELETE FROM CxcDoc WHERE CxcDoc_Cve = " + PreparaStr(strClave)
                         dapCxc.DeleteCommand = New SqlCommand(strCxc, cnnBDCxc)
                         strDatos = strCxc
                         Actualiza_datos2()
+                        ' A header that could not be deleted keeps its movements too.
+                        If bolError Then Continue For
                         ' Borra movimientos del documento
                         strCxc = "DELETE FROM CxcCdx WHERE CxcCdx_Cve = " + PreparaStr(strClave)
                         dapCxc.DeleteCommand = New SqlCommand(strCxc, cnnBDCxc)
                         strDatos = strCxc
                         Actualiza_datos2()
-                        ' Counts documents that reached both deletes; this count is later
+                        ' Counts documents whose two deletes succeeded; this count is later
                         ' subtracted from the total shown in lblDocs.
-                        intBor = intBor + 1
+                        If Not bolError Then intBor = intBor + 1
                     End If
                 End If
 
@@ -292,6 +296,7 @@ Public Class frmCxc_ManBorDocPag
             End If
 
         Catch Ex As Exception
+            bolError = True
             MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
@@ -321,7 +326,7 @@ Public Class frmCxc_ManBorDocPag
 
     ''' <summary>
     ''' Expects cnnBDCxc to be already open, which makes it suitable inside the loop;
-    ''' Actualiza_datos opens and closes its own connection.
+    ''' Actualiza_datos opens and closes its own connection. A failed statement sets bolError.
     ''' </summary>
     Private Sub Actualiza_datos2()
 
@@ -331,6 +336,7 @@ Public Class frmCxc_ManBorDocPag
             cmdDatos.ExecuteNonQuery()
 
         Catch Ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" + CStr(Err.Number) + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -431,10 +437,10 @@ Public Class frmCxc_ManBorDocPag
         lblFinProceso.Text = ""
 
         strFechag1 = Format(dtpFecha1.Value.Date, "yyyyMMdd").ToString
-        ' One day is added and the upper bound is inclusive, so a range ending on the 31st filters
-        ' up to and including midnight of the 1st of the next month.
+        ' One day is added and the upper bound is exclusive, so a range ending on the 31st takes
+        ' the whole 31st and nothing of the 1st of the next month.
         strFechag2 = Format(dtpFecha2.Value.Date.AddDays(1), "yyyyMMdd").ToString
-        strFilFecha = "(aFec >= " + PreparaStr(strFechag1) + " AND aFec <= " + PreparaStr(strFechag2) + ")"
+        strFilFecha = "(aFec >= " + PreparaStr(strFechag1) + " AND aFec < " + PreparaStr(strFechag2) + ")"
         Cargar_Docs()
         lblDocs.Text = davDoc.Count.ToString
 
