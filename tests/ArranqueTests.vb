@@ -25,7 +25,7 @@ Public Class ArranqueTests
     <Fact>
     Public Sub Detras_de_la_licencia_entra_el_usuario_y_abre_el_menu_con_sus_opciones()
         Prueba.CrearBases()
-        Dim strVector As String = "1" & "0" & New String("1"c, 98)
+        Dim strVector As String = "1" & "0" & "11111" & "0" & New String("1"c, 92)
         Menu.PrepararSeguridad(strVector)
         Menu.PonerLicencia()
         Using v As New Vigia(Function(f) Menu.Contestar(f, "equivocada"))
@@ -41,6 +41,8 @@ Public Class ArranqueTests
             Assert.Equal(Menu.Usuario, frm.sbaPrincipal.Panels(2).Text)
             Assert.True(frm.MovimientosToolStripMenuItem.Enabled)
             Assert.False(frm.CargosMúltiplesToolStripMenuItem.Enabled)
+            Assert.False(frm.ClientesToolStripMenuItem1.Enabled)
+            Assert.True(frm.CiudadesToolStripMenuItem1.Enabled)
             Assert.Equal(modNomMes, frm.lblNomMes.Text)
             Assert.False(String.IsNullOrEmpty(frm.lblNomMes.Text))
             frm.Timer1.Enabled = False

@@ -442,8 +442,7 @@ Partial Public Class frmCxc_MenuPrincipal
 
     ''' <summary>
     ''' Each position of strVectorOpciones drives one menu item: "1" enables it, and any other
-    ''' character, or a position past the end of the string, disables it. Positions 8 and 10 both
-    ''' set ClientesToolStripMenuItem1; the later line wins, so position 10 alone decides that item.
+    ''' character, or a position past the end of the string, disables it.
     ''' </summary>
     Private Sub Autoriza_Opciones()
         For intJ = 1 To intMaxOpc
@@ -457,7 +456,7 @@ Partial Public Class frmCxc_MenuPrincipal
 
             If Mid(strVectorOpciones, 8, 1) = "1" Then ClientesToolStripMenuItem1.Enabled = True Else ClientesToolStripMenuItem1.Enabled = False
             If Mid(strVectorOpciones, 9, 1) = "1" Then TiposDeMovimiento2ToolStripMenuItem1.Enabled = True Else TiposDeMovimiento2ToolStripMenuItem1.Enabled = False
-            If Mid(strVectorOpciones, 10, 1) = "1" Then ClientesToolStripMenuItem1.Enabled = True Else ClientesToolStripMenuItem1.Enabled = False
+            If Mid(strVectorOpciones, 10, 1) = "1" Then CiudadesToolStripMenuItem1.Enabled = True Else CiudadesToolStripMenuItem1.Enabled = False
             If Mid(strVectorOpciones, 11, 1) = "1" Then GruposToolStripMenuItem1.Enabled = True Else GruposToolStripMenuItem1.Enabled = False
             If Mid(strVectorOpciones, 12, 1) = "1" Then SeleccionesToolStripMenuItem1.Enabled = True Else SeleccionesToolStripMenuItem1.Enabled = False
 
