@@ -458,18 +458,24 @@ Public Class CatalogosTests
         Assert.Equal("01|BANAMEX|NORTE|111|1102 0001|1|0|4|001|10|002|N", Guion.Filas("BDCnt", "SELECT ChpBan_Num, ChpBan_Nom, ChpBan_Suc, ChpBan_CtaBco, ChpBan_CtaCnt, ChpBan_Fol, ChpBan_Mon, ChpBan_DigFol, ChpBan_Che, ChpBan_MaxMov, ChpBan_SatCveBan, ChpBan_NalExt FROM ChpBan ORDER BY 1"))
     End Sub
 
-    ''' <summary>Una zona asignada a un cliente y un tipo con movimientos no se dan de baja: cada forma dice por que.</summary>
+    ''' <summary>
+    ''' Una zona asignada a un cliente, un tipo con movimientos y una ciudad de un proveedor no se dan de baja:
+    ''' cada forma dice por que.
+    ''' </summary>
     <Fact>
     Public Sub Bajas_de_zonas_y_tipos_en_uso_se_rechazan()
         Prueba.CrearBases()
-        Prueba.Vaciar("BDOpe", "OpeZon", "OpeCli")
+        Prueba.Vaciar("BDOpe", "OpeZon", "OpeCli", "OpeCiu", "OpePrv")
         Prueba.Vaciar("BDCxc", "CxcTip", "CxcCdx")
         Prueba.Ejecutar("BDOpe", "INSERT INTO OpeZon VALUES ('001', 'NORTE', NULL, NULL, '1', NULL)")
         Prueba.Ejecutar("BDOpe", "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Nom, OpeCli_Zon) VALUES ('00001', 'CLIENTE UNO', '001')")
         Prueba.Ejecutar("BDCxc", "INSERT INTO CxcTip (CxcTip_Tip, CxcTip_Des, CxcTip_Nat) VALUES ('002', 'FACTURA', '0')")
         Prueba.Ejecutar("BDCxc", "INSERT INTO CxcCdx (CxcCdx_Cli, CxcCdx_Tip) VALUES ('00001', '002')")
+        Prueba.Ejecutar("BDOpe", "INSERT INTO OpeCiu VALUES ('003', 'TIJUANA', 'BAJA CALIFORNIA', 'MEXICO')")
+        Prueba.Ejecutar("BDOpe", "INSERT INTO OpePrv (OpePrv_Ciu) VALUES ('003')")
         Dim strZona As String = "No se permite la baja de esta zona" & vbCr & "001  NORTE" & vbCr & "Ya que está asignada a un cliente. "
         Dim strTipo As String = "No se permite la baja de este registro " & vbCr & "002 FACTURA" & vbCr & "Ya está asignado a un movimiento. "
+        Dim strCiudad As String = "No se permite la baja de este registro " & vbCr & "003 TIJUANA" & vbCr & "Ya está asignado a un proveedor. "
         Using g As New Guion()
             Dim frm As frmCxc_MenuPrincipal = g.AbrirMenu()
             g.Al(Of frmCxc_AltaZonas)(Sub(f)
@@ -480,10 +486,15 @@ Public Class CatalogosTests
                                           f.txtCve.Text = "002" : f.BorrarToolStripButton.PerformClick()
                                       End Sub)
             frm.TipoDeMovimientoToolStripMenuItem.PerformClick()
-            g.Revisar(strZona, strTipo)
-            Assert.Equal(New String() {strZona, strTipo}, g.Vigia.Mensajes.ToArray())
+            g.Al(Of frmCxc_AltaCiudades)(Sub(f)
+                                             f.txtClaveCiudad.Text = "003" : f.BorrarToolStripButton.PerformClick()
+                                         End Sub)
+            frm.CiudadesToolStripMenuItem.PerformClick()
+            g.Revisar(strZona, strTipo, strCiudad)
+            Assert.Equal(New String() {strZona, strTipo, strCiudad}, g.Vigia.Mensajes.ToArray())
         End Using
         Assert.Equal("001", Guion.Filas("BDOpe", "SELECT OpeZon_Cve FROM OpeZon"))
         Assert.Equal("002", Guion.Filas("BDCxc", "SELECT CxcTip_Tip FROM CxcTip"))
+        Assert.Equal("003", Guion.Filas("BDOpe", "SELECT OpeCiu_Cve FROM OpeCiu"))
     End Sub
 End Class

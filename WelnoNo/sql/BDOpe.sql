@@ -282,9 +282,11 @@ CREATE TABLE OpeFacturas (
 )
 GO
 
--- SELECT * FROM OpePrv / OpeTri WHERE ..._Zon = zone (frmCxc_AltaZonas.vb Proceso_borrar).
+-- SELECT * FROM OpePrv / OpeTri WHERE ..._Zon = zone (frmCxc_AltaZonas.vb Proceso_borrar);
+-- SELECT * FROM OpePrv WHERE OpePrv_Ciu = city (frmCxc_AltaCiudades.vb Leer_Trans).
 CREATE TABLE OpePrv (
-    OpePrv_Zon char(3)
+    OpePrv_Zon char(3),
+    OpePrv_Ciu char(3)
 )
 GO
 

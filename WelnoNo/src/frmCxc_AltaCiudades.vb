@@ -482,8 +482,31 @@ Public Class frmCxc_AltaCiudades
                 MessageBox.Show("El registro está relacionado", "Opción no permitida!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Select
     End Sub
+    ''' <summary>
+    ''' bolExiste becomes True when a supplier in OpePrv has the city. It is cleared first, so it
+    ''' stays False if the query fails.
+    ''' </summary>
     Private Sub Leer_Trans()
-
+        bolExiste = False
+        Try
+            cnnBDOpeTrans.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeTrans.Open()
+            lstParametros.Clear()
+            strTrans = "SELECT * FROM OpePrv WHERE OpePrv_Ciu = " & PreparaStr(txtClaveCiudad.Text.Trim)
+            cmdTrans = New SqlCommand(strTrans, cnnBDOpeTrans)
+            cmdTrans.Parameters.AddRange(lstParametros.ToArray())
+            darTrans = cmdTrans.ExecuteReader
+            If darTrans.HasRows Then
+                bolExiste = True
+            End If
+        Catch objError As Exception
+            MessageBox.Show(objError.Message.ToString)
+        Finally
+            cmdTrans.Dispose()
+            If darTrans IsNot Nothing Then darTrans.Close()
+            cnnBDOpeTrans.Close()
+            cnnBDOpeTrans.Dispose()
+        End Try
     End Sub
     Private Sub ConsultaToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultaToolStripButton.Click
         Try
@@ -506,7 +529,8 @@ Public Class frmCxc_AltaCiudades
         End Try
     End Sub
     Private Sub BorrarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarToolStripButton.Click
-        ' While bolExiste is True, the delete is refused and Proceso_borrar is not called.
+        ' A city that a supplier has is not deleted, and Proceso_borrar is not called.
+        Leer_Trans()
         If bolExiste = True Then
             MessageBox.Show("No se permite la baja de este registro " & vbCr & txtClaveCiudad.Text & " " & cstrNombreCiudad.Text & vbCr & "Ya está asignado a un proveedor. ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
