@@ -9,6 +9,7 @@ Imports CrystalDecisions.Shared
 Namespace WelnoNo
 Partial Public Class frmCxc_ManBorCdx
     Inherits System.Windows.Forms.Form
+    Private bolFalloDatos As Boolean
 
 #Region "Rutinas Generales"
     ''' <summary>
@@ -69,9 +70,10 @@ Partial Public Class frmCxc_ManBorCdx
                              "WHERE CxcDoc_Cve = " & PreparaStr(strClave)
                     dapDoc.DeleteCommand = New SqlCommand(strDoc, cnnBDCxc)
                     strDatos = strDoc
-                    ' Actualiza_datos shows and swallows its own errors, so a failed delete does
-                    ' not stop the next delete or the log entry.
+                    ' Actualiza_datos shows its own errors and does not rethrow. A failed delete
+                    ' ends the process here.
                     Call Actualiza_datos()
+                    If bolFalloDatos Then Exit Sub
                 Catch objerr As Exception
                     MessageBox.Show(objerr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
@@ -87,14 +89,14 @@ Partial Public Class frmCxc_ManBorCdx
                 dapDoc.DeleteCommand = New SqlCommand(strDoc, cnnBDCxc)
                 strDatos = strDoc
                 Call Actualiza_datos()
+                If bolFalloDatos Then Exit Sub
             Catch objerr As Exception
                 MessageBox.Show(objerr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapDoc.Dispose()
             End Try
 
-            ' The log entry is written after both deletes whether or not they succeeded. "B" marks
-            ' a deletion.
+            ' The log entry is written only after both deletes succeeded. "B" marks a deletion.
             strTipo = "B"
             strActividad = "Baja: Movimiento" & ", " & lblDocX.Text & "/" & lblNumX.Text & ", " & txtCarX.Text & "/" & txtAboX.Text & ", " & dtpFecX.Value.ToShortDateString & " " & dtpVenX.Value.ToShortDateString & ", " & strNumCli & " " & strNomCli
             Call Registra_seguridad()
@@ -339,6 +341,7 @@ Partial Public Class frmCxc_ManBorCdx
     End Sub
 
     Private Sub Actualiza_datos()
+        bolFalloDatos = False
         Try
             cnnBDCxc.ConnectionString = modstrcnnBDCxc
             cnnBDCxc.Open()
@@ -347,6 +350,7 @@ Partial Public Class frmCxc_ManBorCdx
             cmdDatos.ExecuteNonQuery()
 
         Catch objerr As Exception
+            bolFalloDatos = True
             MessageBox.Show(objerr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
