@@ -218,6 +218,38 @@ Public Class MovimientosTests
         Preparar(New String("0"c, 12) & "1")
         Cargo("101", 1000D)
         Cargo("102", 500D)
+        Pagar_101_y_102(Sub(d)
+                            d.radTot.Checked = True
+                            For i As Integer = 0 To 1
+                                d.grdDoc.CurrentRowIndex = i
+                                Clic(d.grdDoc)
+                            Next
+                        End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Con la opcion 13 y "aplicar a todos los de la referencia" (radTod), el clic en un documento paga los
+    ''' documentos de su referencia; uno sin referencia no se toca.
+    ''' </summary>
+    <Fact>
+    Public Sub Un_pago_con_la_opcion_13_se_aplica_a_los_documentos_de_la_referencia()
+        Preparar(New String("0"c, 12) & "1")
+        Cargo("100", 200D)
+        Prueba.Ejecutar("BDCxc", "UPDATE CxcDoc SET CxcDoc_Ref = NULL")
+        Cargo("101", 1000D)
+        Cargo("102", 500D)
+        Pagar_101_y_102(Sub(d)
+                            d.radTod.Checked = True
+                            d.grdDoc.CurrentRowIndex = 1
+                            Clic(d.grdDoc)
+                        End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Registra un pago de 1,500.00 del cliente, escoge en frmCxc_ConsultaDocs con elegir y revisa que se
+    ''' grabaron, sin mensajes, los abonos de 1,000.00 al documento 101 y de 500.00 al 102.
+    ''' </summary>
+    Private Sub Pagar_101_y_102(ByVal elegir As Action(Of frmCxc_ConsultaDocs))
         Dim v As Vigia = Registrar(Sub(frm)
                                        frm.txtCli.Text = Cliente
                                        frm.txtTip.Text = "101"
@@ -227,14 +259,7 @@ Public Class MovimientosTests
                                    End Sub,
                                    Function(f)
                                        If TypeOf f Is frmCxc_ConsultaDocs Then
-                                           Dim d As frmCxc_ConsultaDocs = DirectCast(f, frmCxc_ConsultaDocs)
-                                           f.BeginInvoke(New MethodInvoker(Sub()
-                                                                               d.radTot.Checked = True
-                                                                               For i As Integer = 0 To 1
-                                                                                   d.grdDoc.CurrentRowIndex = i
-                                                                                   Clic(d.grdDoc)
-                                                                               Next
-                                                                           End Sub))
+                                           f.BeginInvoke(New MethodInvoker(Sub() elegir(DirectCast(f, frmCxc_ConsultaDocs))))
                                            Return True
                                        End If
                                        Return False

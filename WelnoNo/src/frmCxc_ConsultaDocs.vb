@@ -547,7 +547,8 @@ Public Class frmCxc_ConsultaDocs
             If radTod.Checked = True Then
                 strRefX = strRef
                 For intI = 0 To davDoc.Count - 1
-                    If strRefX = davDoc.Item(intI)("aRef") Then
+                    ' Compared as text, so a document with no reference matches none.
+                    If strRefX <> "" AndAlso strRefX = davDoc.Item(intI)("aRef").ToString Then
                         Try
                             decSal = CDec(davDoc.Item(intI)("aSal"))
                         Catch ex As Exception
