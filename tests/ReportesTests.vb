@@ -240,12 +240,13 @@ Public Class ReportesTests
 
     ''' <summary>
     ''' Reportes > Documentos: Calcular y el reporte por cliente de un cliente; cada documento lleva su
-    ''' importe, lo pagado y el saldo (importe - pagos).
+    ''' importe, lo pagado y el saldo (importe - pagos). Un nombre que no existe deja los totales en cero.
     ''' </summary>
     <Fact>
     Public Sub Documentos_calcula_e_imprime_saldos_por_cliente()
         Using v As New Vigia()
             Dim frm = Preparar(v)
+            Dim strTotales As String = ""
             Abrir(v, frm.DocumentosToolStripMenuItem1, Sub(f)
                                                            Dim c = DirectCast(f, frmCxc_ConsultarDocs)
                                                            Click(c.NuevoToolStripButton)
@@ -254,7 +255,10 @@ Public Class ReportesTests
                                                            c.txtCli.Text = "00001"
                                                            c.cmbRep.SelectedIndex = 1
                                                            Click(c.ImprimirToolStripButton)
+                                                           c.txtNombre.Text = "NO EXISTE"
+                                                           strTotales = c.lblDocs.Text & " " & c.lblCar.Text & " " & c.lblSal.Text
                                                        End Sub)
+            Assert.Equal("0 0.00 0.00", strTotales)
             Assert.Equal("cyrDocs3", Nombre())
             Assert.Contains("Filtros = Subtotal por cliente", Pagina().HeaderText)
             Assert.Equal(2, Renglones().Count)
@@ -267,17 +271,24 @@ Public Class ReportesTests
         End Using
     End Sub
 
-    ''' <summary>Reportes > Movimientos: los cargos y abonos de un cliente, por cliente.</summary>
+    ''' <summary>
+    ''' Reportes > Movimientos: los cargos y abonos de un cliente, por cliente. Un nombre que no existe deja los
+    ''' totales en cero.
+    ''' </summary>
     <Fact>
     Public Sub Movimientos_imprime_los_cargos_y_abonos_de_un_cliente()
         Using v As New Vigia()
             Dim frm = Preparar(v)
+            Dim strTotales As String = ""
             Abrir(v, frm.Movimientos3ToolStripMenuItem, Sub(f)
                                                             Dim c = DirectCast(f, frmCxc_ConsultarCdx)
                                                             c.txtCli.Text = "00001"
                                                             c.cmbRep.SelectedIndex = 1
                                                             Click(c.ImprimirToolStripButton)
+                                                            c.txtNombre.Text = "NO EXISTE"
+                                                            strTotales = c.lblMov.Text & " " & c.lblCar.Text & " " & c.lblSal.Text
                                                         End Sub)
+            Assert.Equal("0 0.00 0.00", strTotales)
             Assert.Equal("cyrCdx1", Nombre())
             Dim lst = Renglones()
             Assert.Equal(3, lst.Count)

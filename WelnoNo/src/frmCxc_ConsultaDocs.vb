@@ -1062,6 +1062,11 @@ Public Class frmCxc_ConsultaDocs
             lblCar.Text = Format(decTotDeb, "#,##0.00")
             lblAbo.Text = Format(decTotHab, "#,##0.00")
             lblSal.Text = Format(decTotSal, "#,##0.00")
+        Else
+            lblDocs.Text = Format(0, "##0")
+            lblCar.Text = Format(0, "#,##0.00")
+            lblAbo.Text = Format(0, "#,##0.00")
+            lblSal.Text = Format(0, "#,##0.00")
         End If
 
         If davDoc.Count > 0 Then grdDoc.CurrentRowIndex = 0

@@ -697,8 +697,7 @@ Public Class frmCxc_ConsultarCdx
     End Sub
     ''' <summary>
     ''' The period totals cover only the rows that pass the current filter. CDec throws on DBNull,
-    ''' so aDeb and aHab must never be null in vwCdx. With an empty view the labels are left as they
-    ''' were.
+    ''' so aDeb and aHab must never be null in vwCdx. With an empty view the labels show zero figures.
     ''' </summary>
     Private Sub Exhibe_Totales()
         decTotDeb = 0 : decTotHab = 0 : decTotSal = 0
@@ -711,6 +710,9 @@ Public Class frmCxc_ConsultarCdx
             Me.lblMov.Text = Format(Me.davDoc.Count, "##0")
             Me.lblCar.Text = Format(decTotDeb, "#,##0.00") : Me.lblAbo.Text = Format(decTotHab, "#,##0.00")
             Me.lblSal.Text = Format(decTotSal, "#,##0.00")
+        Else : Me.lblMov.Text = Format(0, "##0")
+            Me.lblCar.Text = Format(0, "#,##0.00") : Me.lblAbo.Text = Format(0, "#,##0.00")
+            Me.lblSal.Text = Format(0, "#,##0.00")
         End If
     End Sub
     ''' <summary>

@@ -60,7 +60,7 @@ Partial Public Class frmCxc_ConsultarDocs
             grdDoc.UnSelect(intI)
         Next
 
-        ' With no rows the labels keep the figures from the previous query.
+        ' With no rows the labels show zero figures.
         If davDoc.Count > 0 Then
             ' The balance is recomputed as charges minus payments, so the per-row aSal sum from
             ' the loop is not what gets shown. Example: charges 1,000.00 and payments 400.00 give
@@ -77,6 +77,11 @@ Partial Public Class frmCxc_ConsultarDocs
             End If
             lblAbo.Text = Format(decTotHab, "#,##0.00")
             lblSal.Text = Format(decTotSal, "#,##0.00")
+        Else
+            lblDocs.Text = Format(0, "##0")
+            lblCar.Text = Format(0, "#,##0.00")
+            lblAbo.Text = Format(0, "#,##0.00")
+            lblSal.Text = Format(0, "#,##0.00")
         End If
     End Sub
 
