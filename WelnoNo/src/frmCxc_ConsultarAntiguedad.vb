@@ -639,6 +639,7 @@ Public Class frmCxc_ConsultarAntiguedad
         Bw1.CancelAsync()
     End Sub
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
+        grdCli.DataSource = davCli
         If e.Cancelled = True Then
             ImprimirToolStripButton.Enabled = False
             CalcularToolStripButton1.Enabled = True
@@ -1402,8 +1403,10 @@ Public Class frmCxc_ConsultarAntiguedad
         Parametros_ProgressBar()
         CalcularToolStripButton1.Enabled = False
         ' The filter controls are disabled so RowFilter cannot change davCli.Count while the
-        ' worker indexes it by position.
+        ' worker indexes it by position. The grid lets go of davCli until the worker ends, so the
+        ' rows it writes do not reach the grid from the worker thread.
         ActivarInactivar_Campos(False)
+        grdCli.DataSource = Nothing
         btnCancelar.Visible = True
         Bw1.WorkerReportsProgress = True
         Bw1.WorkerSupportsCancellation = True

@@ -236,6 +236,7 @@ Partial Public Class frmCxc_ConsultarDocs
     End Sub
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
+        grdDoc.DataSource = davDoc
         ' After a cancel, printing stays off and Calcular is enabled again, so the user can run it
         ' again. A successful run does the opposite.
         If e.Cancelled Then

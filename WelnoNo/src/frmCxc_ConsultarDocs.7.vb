@@ -495,6 +495,9 @@ Sig_TotEnt:
         ' if called while it is still busy.
         CalcularToolStripButton1.Enabled = False
         ActivarInactivar_Campos(False)
+        ' The grid lets go of davDoc until the worker ends, so the rows it writes do not reach the
+        ' grid from the worker thread.
+        grdDoc.DataSource = Nothing
         btnCancelar.Visible = True
         ' Progress reporting and cancellation must be enabled before RunWorkerAsync, since the
         ' worker reads these settings when it starts.

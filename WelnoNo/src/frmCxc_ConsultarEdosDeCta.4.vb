@@ -573,6 +573,7 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
           Handles Bw1.RunWorkerCompleted
+        grdCli.DataSource = davCli
         If e.Cancelled Then
             CalcularToolStripButton1.Enabled = True
 

@@ -326,6 +326,9 @@ Partial Public Class frmCxc_ConsultarEdosDeCta
         ' already busy.
         Me.CalcularToolStripButton1.Enabled = False
         Call ActivarInactivar_Campos(False)
+        ' The grid lets go of davCli until the worker ends, so the rows it writes do not reach the
+        ' grid from the worker thread.
+        grdCli.DataSource = Nothing
         btnCancelar.Visible = True
         ' Both flags are set before the run starts. ReportProgress and CancelAsync throw if their
         ' flag is off.
